@@ -1,0 +1,4 @@
+Public Enum ConfigFileType
+    WebConfig
+    AppConfig
+End Enum

@@ -1,0 +1,55 @@
+Partial Class frmRoomStateView
+    Inherits System.Windows.Forms.Form
+
+    Friend WithEvents GroupBox1 As System.Windows.Forms.GroupBox
+    Friend WithEvents Button1 As System.Windows.Forms.Button
+    Friend WithEvents Button3 As System.Windows.Forms.Button
+    Friend WithEvents Button2 As System.Windows.Forms.Button
+    Friend WithEvents ComboBox1 As System.Windows.Forms.ComboBox
+    Friend WithEvents Label1 As System.Windows.Forms.Label
+    Friend WithEvents ImageList1 As System.Windows.Forms.ImageList
+    Friend WithEvents GroupBox2 As System.Windows.Forms.GroupBox
+    Friend WithEvents UcWaiterFor1 As VipApp.ucWaiterFor
+    Friend WithEvents RoomView As System.Windows.Forms.Panel
+    Friend WithEvents RoomNo01 As VipApp.RoomSuit
+    Friend WithEvents RoomNo10 As VipApp.RoomSuit
+    Friend WithEvents RoomNo09 As VipApp.RoomSuit
+    Friend WithEvents RoomNo08 As VipApp.RoomSuit
+    Friend WithEvents RoomNo07 As VipApp.RoomSuit
+    Friend WithEvents RoomNo06 As VipApp.RoomSuit
+    Friend WithEvents RoomNo05 As VipApp.RoomSuit
+    Friend WithEvents RoomNo04 As VipApp.RoomSuit
+    Friend WithEvents RoomNo03 As VipApp.RoomSuit
+    Friend WithEvents RoomNo02 As VipApp.RoomSuit
+    Friend WithEvents RoomNo30 As VipApp.RoomSuit
+    Friend WithEvents RoomNo29 As VipApp.RoomSuit
+    Friend WithEvents RoomNo28 As VipApp.RoomSuit
+    Friend WithEvents RoomNo27 As VipApp.RoomSuit
+    Friend WithEvents RoomNo26 As VipApp.RoomSuit
+    Friend WithEvents RoomNo25 As VipApp.RoomSuit
+    Friend WithEvents RoomNo24 As VipApp.RoomSuit
+    Friend WithEvents RoomNo23 As VipApp.RoomSuit
+    Friend WithEvents RoomNo22 As VipApp.RoomSuit
+    Friend WithEvents RoomNo21 As VipApp.RoomSuit
+    Friend WithEvents RoomNo20 As VipApp.RoomSuit
+    Friend WithEvents RoomNo19 As VipApp.RoomSuit
+    Friend WithEvents RoomNo18 As VipApp.RoomSuit
+    Friend WithEvents RoomNo17 As VipApp.RoomSuit
+    Friend WithEvents RoomNo16 As VipApp.RoomSuit
+    Friend WithEvents RoomNo15 As VipApp.RoomSuit
+    Friend WithEvents RoomNo14 As VipApp.RoomSuit
+    Friend WithEvents RoomNo13 As VipApp.RoomSuit
+    Friend WithEvents RoomNo12 As VipApp.RoomSuit
+    Friend WithEvents RoomNo11 As VipApp.RoomSuit
+    Friend WithEvents RoomNoC0 As VipApp.RoomSuit
+    Friend WithEvents RoomNoB0 As VipApp.RoomSuit
+    Friend WithEvents RoomNoB9 As VipApp.RoomSuit
+    Friend WithEvents RoomNoB8 As VipApp.RoomSuit
+    Friend WithEvents RoomNoA9 As VipApp.RoomSuit
+    Friend WithEvents RoomNoB7 As VipApp.RoomSuit
+    Friend WithEvents RoomNoA8 As VipApp.RoomSuit
+    Friend WithEvents RoomNoB6 As VipApp.RoomSuit
+    Friend WithEvents RoomNoA7 As VipApp.RoomSuit
+    Friend WithEvents RoomNoB5 As VipApp.RoomSuit
+    Friend WithEvents RoomNoA6 As VipApp.RoomSuit
+End Class

@@ -1,0 +1,53 @@
+Partial Class frmRoomStateView
+    Inherits System.Windows.Forms.Form
+
+    Friend WithEvents RoomNoB4 As RoomSuit
+    Friend WithEvents RoomNoA5 As RoomSuit
+    Friend WithEvents RoomNoB3 As RoomSuit
+    Friend WithEvents RoomNoA4 As RoomSuit
+    Friend WithEvents RoomNoB2 As RoomSuit
+    Friend WithEvents RoomNoA3 As RoomSuit
+    Friend WithEvents RoomNoB1 As RoomSuit
+    Friend WithEvents RoomNoA2 As RoomSuit
+    Friend WithEvents RoomNoA1 As RoomSuit
+    Friend WithEvents RoomNoA0 As RoomSuit
+    Friend WithEvents RoomNo99 As RoomSuit
+    Friend WithEvents RoomNo98 As RoomSuit
+    Friend WithEvents RoomNo97 As RoomSuit
+    Friend WithEvents RoomNo96 As RoomSuit
+    Friend WithEvents RoomNo95 As RoomSuit
+    Friend WithEvents RoomNo94 As RoomSuit
+    Friend WithEvents RoomNo93 As RoomSuit
+    Friend WithEvents RoomNo92 As RoomSuit
+    Friend WithEvents RoomNo91 As RoomSuit
+    Friend WithEvents RoomNo90 As RoomSuit
+    Friend WithEvents RoomNo80 As RoomSuit
+    Friend WithEvents RoomNo89 As RoomSuit
+    Friend WithEvents RoomNo88 As RoomSuit
+    Friend WithEvents RoomNo79 As RoomSuit
+    Friend WithEvents RoomNo87 As RoomSuit
+    Friend WithEvents RoomNo78 As RoomSuit
+    Friend WithEvents RoomNo86 As RoomSuit
+    Friend WithEvents RoomNo77 As RoomSuit
+    Friend WithEvents RoomNo85 As RoomSuit
+    Friend WithEvents RoomNo76 As RoomSuit
+    Friend WithEvents RoomNo84 As RoomSuit
+    Friend WithEvents RoomNo75 As RoomSuit
+    Friend WithEvents RoomNo83 As RoomSuit
+    Friend WithEvents RoomNo74 As RoomSuit
+    Friend WithEvents RoomNo82 As RoomSuit
+    Friend WithEvents RoomNo73 As RoomSuit
+    Friend WithEvents RoomNo81 As RoomSuit
+    Friend WithEvents RoomNo72 As RoomSuit
+    Friend WithEvents RoomNo71 As RoomSuit
+    Friend WithEvents RoomNo70 As RoomSuit
+    Friend WithEvents RoomNo69 As RoomSuit
+    Friend WithEvents RoomNo68 As RoomSuit
+    Friend WithEvents RoomNo67 As RoomSuit
+    Friend WithEvents RoomNo66 As RoomSuit
+    Friend WithEvents RoomNo65 As RoomSuit
+    Friend WithEvents RoomNo64 As RoomSuit
+    Friend WithEvents RoomNo63 As RoomSuit
+    Friend WithEvents RoomNo62 As RoomSuit
+    Friend WithEvents RoomNo61 As RoomSuit
+End Class

@@ -1,0 +1,54 @@
+Partial Class frmRoomStateView
+    Inherits System.Windows.Forms.Form
+
+    Friend WithEvents RoomNo60 As VipApp.RoomSuit
+    Friend WithEvents RoomNo50 As VipApp.RoomSuit
+    Friend WithEvents RoomNo59 As VipApp.RoomSuit
+    Friend WithEvents RoomNo58 As VipApp.RoomSuit
+    Friend WithEvents RoomNo49 As VipApp.RoomSuit
+    Friend WithEvents RoomNo57 As VipApp.RoomSuit
+    Friend WithEvents RoomNo48 As VipApp.RoomSuit
+    Friend WithEvents RoomNo56 As VipApp.RoomSuit
+    Friend WithEvents RoomNo47 As VipApp.RoomSuit
+    Friend WithEvents RoomNo55 As VipApp.RoomSuit
+    Friend WithEvents RoomNo46 As VipApp.RoomSuit
+    Friend WithEvents RoomNo54 As VipApp.RoomSuit
+    Friend WithEvents RoomNo45 As VipApp.RoomSuit
+    Friend WithEvents RoomNo53 As VipApp.RoomSuit
+    Friend WithEvents RoomNo44 As VipApp.RoomSuit
+    Friend WithEvents RoomNo52 As VipApp.RoomSuit
+    Friend WithEvents RoomNo43 As VipApp.RoomSuit
+    Friend WithEvents RoomNo51 As VipApp.RoomSuit
+    Friend WithEvents RoomNo42 As VipApp.RoomSuit
+    Friend WithEvents RoomNo41 As VipApp.RoomSuit
+    Friend WithEvents RoomNo40 As VipApp.RoomSuit
+    Friend WithEvents RoomNo39 As VipApp.RoomSuit
+    Friend WithEvents RoomNo38 As VipApp.RoomSuit
+    Friend WithEvents RoomNo37 As VipApp.RoomSuit
+    Friend WithEvents RoomNo36 As VipApp.RoomSuit
+    Friend WithEvents RoomNo35 As VipApp.RoomSuit
+    Friend WithEvents RoomNo34 As VipApp.RoomSuit
+    Friend WithEvents RoomNo33 As VipApp.RoomSuit
+    Friend WithEvents RoomNo32 As VipApp.RoomSuit
+    Friend WithEvents RoomNo31 As VipApp.RoomSuit
+    Friend WithEvents ComboBox2 As System.Windows.Forms.ComboBox
+    Friend WithEvents Label3 As System.Windows.Forms.Label
+    Friend WithEvents RoomNoF0 As VipApp.RoomSuit
+    Friend WithEvents RoomNoE0 As VipApp.RoomSuit
+    Friend WithEvents RoomNoE9 As VipApp.RoomSuit
+    Friend WithEvents RoomNoE8 As VipApp.RoomSuit
+    Friend WithEvents RoomNoD9 As VipApp.RoomSuit
+    Friend WithEvents RoomNoE7 As VipApp.RoomSuit
+    Friend WithEvents RoomNoD8 As VipApp.RoomSuit
+    Friend WithEvents RoomNoE6 As VipApp.RoomSuit
+    Friend WithEvents RoomNoD7 As VipApp.RoomSuit
+    Friend WithEvents RoomNoE5 As VipApp.RoomSuit
+    Friend WithEvents RoomNoD6 As VipApp.RoomSuit
+    Friend WithEvents RoomNoD3 As VipApp.RoomSuit
+    Friend WithEvents RoomNoE1 As VipApp.RoomSuit
+    Friend WithEvents RoomNoE2 As VipApp.RoomSuit
+    Friend WithEvents RoomNoD4 As VipApp.RoomSuit
+    Friend WithEvents RoomNoE3 As VipApp.RoomSuit
+    Friend WithEvents RoomNoD5 As VipApp.RoomSuit
+    Friend WithEvents RoomNoE4 As VipApp.RoomSuit
+End Class

@@ -1,0 +1,52 @@
+Partial Class frmRoomStateView
+    Inherits System.Windows.Forms.Form
+
+    Friend WithEvents RoomNoD2 As RoomSuit
+    Friend WithEvents RoomNoD1 As RoomSuit
+    Friend WithEvents RoomNoD0 As RoomSuit
+    Friend WithEvents RoomNoC9 As RoomSuit
+    Friend WithEvents RoomNoC8 As RoomSuit
+    Friend WithEvents RoomNoC7 As RoomSuit
+    Friend WithEvents RoomNoC6 As RoomSuit
+    Friend WithEvents RoomNoC5 As RoomSuit
+    Friend WithEvents RoomNoC4 As RoomSuit
+    Friend WithEvents RoomNoC3 As RoomSuit
+    Friend WithEvents RoomNoC2 As RoomSuit
+    Friend WithEvents RoomNoC1 As RoomSuit
+    Friend WithEvents RoomNoG0 As RoomSuit
+    Friend WithEvents RoomNoF9 As RoomSuit
+    Friend WithEvents RoomNoF8 As RoomSuit
+    Friend WithEvents RoomNoF7 As RoomSuit
+    Friend WithEvents RoomNoF6 As RoomSuit
+    Friend WithEvents RoomNoF5 As RoomSuit
+    Friend WithEvents RoomNoF4 As RoomSuit
+    Friend WithEvents RoomNoF3 As RoomSuit
+    Friend WithEvents RoomNoF2 As RoomSuit
+    Friend WithEvents RoomNoF1 As RoomSuit
+    Friend WithEvents RoomNoH0 As RoomSuit
+    Friend WithEvents RoomNoG9 As RoomSuit
+    Friend WithEvents RoomNoG8 As RoomSuit
+    Friend WithEvents RoomNoG7 As RoomSuit
+    Friend WithEvents RoomNoG6 As RoomSuit
+    Friend WithEvents RoomNoG5 As RoomSuit
+    Friend WithEvents RoomNoG4 As RoomSuit
+    Friend WithEvents RoomNoG3 As RoomSuit
+    Friend WithEvents RoomNoG2 As RoomSuit
+    Friend WithEvents RoomNoG1 As RoomSuit
+    Friend WithEvents RoomNoJ0 As RoomSuit
+    Friend WithEvents RoomNoI9 As RoomSuit
+    Friend WithEvents RoomNoI8 As RoomSuit
+    Friend WithEvents RoomNoI7 As RoomSuit
+    Friend WithEvents RoomNoI6 As RoomSuit
+    Friend WithEvents RoomNoI5 As RoomSuit
+    Friend WithEvents RoomNoI4 As RoomSuit
+    Friend WithEvents RoomNoI3 As RoomSuit
+    Friend WithEvents RoomNoI2 As RoomSuit
+    Friend WithEvents RoomNoI1 As RoomSuit
+    Friend WithEvents RoomNoI0 As RoomSuit
+    Friend WithEvents RoomNoH9 As RoomSuit
+    Friend WithEvents RoomNoH8 As RoomSuit
+    Friend WithEvents RoomNoH7 As RoomSuit
+    Friend WithEvents RoomNoH6 As RoomSuit
+    Friend WithEvents RoomNoH5 As RoomSuit
+End Class
