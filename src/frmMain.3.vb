@@ -23,7 +23,7 @@ Partial Public Class frmMain
     ''' The timer is stopped first so that no further Tick runs while or after ReleaseSystem does
     ''' its work.
     ''' </summary>
-    Private Sub frmMain_FormClosing(ByVal sender As Object, ByVal e As System.Windows.Forms.FormClosingEventArgs)
+    Private Sub frmMain_FormClosing(ByVal sender As Object, ByVal e As System.Windows.Forms.FormClosingEventArgs) Handles MyBase.FormClosing
         Timer1.Enabled = False
         ReleaseSystem()
     End Sub
@@ -33,7 +33,7 @@ Partial Public Class frmMain
     ''' reaches the login dialog, and the licence check runs only after a successful login. If
     ''' either step fails, the window closes and the timers are never started.
     ''' </summary>
-    Private Sub frmMain_Load(ByVal sender As System.Object, ByVal e As System.EventArgs)
+    Private Sub frmMain_Load(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles MyBase.Load
 
         InitAppCommPart()
 

@@ -70,4 +70,40 @@ Partial Class frmReportVIPMarketSaleTJ
     Friend WithEvents LabelPA2 As System.Windows.Forms.Label
     Friend WithEvents LabelP7 As System.Windows.Forms.Label
     Friend WithEvents LabelP6 As System.Windows.Forms.Label
+    Friend WithEvents PanelP3 As System.Windows.Forms.Panel
+    Friend WithEvents ListView4 As System.Windows.Forms.ListView
+    Friend WithEvents ColumnHeader32 As System.Windows.Forms.ColumnHeader
+    Friend WithEvents ColumnHeader33 As System.Windows.Forms.ColumnHeader
+    Friend WithEvents ColumnHeader34 As System.Windows.Forms.ColumnHeader
+    Friend WithEvents ColumnHeader35 As System.Windows.Forms.ColumnHeader
+    Friend WithEvents ColumnHeader36 As System.Windows.Forms.ColumnHeader
+    Friend WithEvents ColumnHeader37 As System.Windows.Forms.ColumnHeader
+    Friend WithEvents ColumnHeader38 As System.Windows.Forms.ColumnHeader
+    Friend WithEvents ColumnHeader39 As System.Windows.Forms.ColumnHeader
+    Friend WithEvents ColumnHeader40 As System.Windows.Forms.ColumnHeader
+    Friend WithEvents LabelPC6 As System.Windows.Forms.Label
+    Friend WithEvents LabelPB6 As System.Windows.Forms.Label
+    Friend WithEvents LabelPA6 As System.Windows.Forms.Label
+    Friend WithEvents LabelP12 As System.Windows.Forms.Label
+    Friend WithEvents Panel3 As System.Windows.Forms.Panel
+    Friend WithEvents LabelPC5 As System.Windows.Forms.Label
+    Friend WithEvents LabelPC4 As System.Windows.Forms.Label
+    Friend WithEvents LabelPC3 As System.Windows.Forms.Label
+    Friend WithEvents LabelPC2 As System.Windows.Forms.Label
+    Friend WithEvents LabelPC1 As System.Windows.Forms.Label
+    Friend WithEvents LabelPB5 As System.Windows.Forms.Label
+    Friend WithEvents LabelPB4 As System.Windows.Forms.Label
+    Friend WithEvents LabelPB3 As System.Windows.Forms.Label
+    Friend WithEvents LabelPB2 As System.Windows.Forms.Label
+    Friend WithEvents LabelPB1 As System.Windows.Forms.Label
+    Friend WithEvents LabelPA5 As System.Windows.Forms.Label
+    Friend WithEvents Panel2 As System.Windows.Forms.Panel
+    Friend WithEvents LabelP3 As System.Windows.Forms.Label
+    Friend WithEvents LabelP2 As System.Windows.Forms.Label
+    Friend WithEvents Panel1 As System.Windows.Forms.Panel
+    Friend WithEvents GroupBoxB0 As System.Windows.Forms.GroupBox
+    Friend WithEvents Label8 As System.Windows.Forms.Label
+    Friend WithEvents ColumnHeader42 As System.Windows.Forms.ColumnHeader
+    Friend WithEvents ColumnHeader15 As System.Windows.Forms.ColumnHeader
+    Friend WithEvents ColumnHeader41 As System.Windows.Forms.ColumnHeader
 End Class

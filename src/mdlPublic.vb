@@ -4,6 +4,9 @@ Module mdlPublic
     Public Declare Ansi Function lstrlen Lib "kernel32" Alias "lstrlenA" (ByVal lpString As String) As Integer
     Public main_ParamList As New clsParamList
     Public main_blnSaveConfig As Boolean = True
+    Public Const conMsgTitle As String = "提示"
+    Public Const DataSource_Local As Integer = 0 '本地数据库
+    Public Const DataSource_NetWork As Integer = 1 '远程服务
     ''' <summary>
     ''' Order matters here. Parameters are saved while main_ParamList still exists. webQUAVOTIXService
     ''' must not already be Nothing (as DisposeWebService leaves it), because Close below has no
