@@ -1360,9 +1360,10 @@ insert into Sys_Menu_List (Modul_Name, Modul_Caption, Parent_Modul, App_TypeID, 
     ('men_bar155', '四级审核', 'men_bar151', 0, 99),
     ('men_bar156', '删除支出申请', 'men_bar151', 0, 100);
 
--- One administrator group of the branch (the trigger gives it a rights row per key) with
--- every right granted, and its user admin whose password is admin (stored as
--- mdlPublic.CipherString("admin") gives it).
+-- One administrator group (the trigger gives it a rights row per key) with every right
+-- granted, and its user admin whose password is admin (stored as mdlPublic.CipherString("admin")
+-- gives it). The group is bound to the branch, not to <所有>, because frmLoad lists only the
+-- users of groups bound to the chosen branch; men_bar80 still opens every branch to it.
 insert into User_Group (Group_No, Group_Name, Chain_No) values (1, '系统管理员', '001');
 alter table User_Group alter column Group_No restart with 2;
 update Sys_Group_Quanxian set Use_Flag = 1 where Group_No = 1;
