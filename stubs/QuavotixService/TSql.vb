@@ -117,7 +117,7 @@ Public Module TSql
         Return -1
     End Function
 
-    ' Index of the ")" that closes the "(" at i (or the last token).
+    ' Index of the ")" that closes the "(" at i, or t.Count if none does.
     Private Function CloseParen(ByVal t As List(Of Tok), ByVal i As Integer) As Integer
         Dim depth As Integer = 0
         For j As Integer = i To t.Count - 1
@@ -125,7 +125,7 @@ Public Module TSql
             If t(j).Text = ")" Then depth -= 1
             If depth = 0 Then Return j
         Next
-        Return t.Count - 1
+        Return t.Count
     End Function
 
     Private Function Part(ByVal t As List(Of Tok), ByVal a As Integer, ByVal b As Integer) As List(Of Tok)
@@ -197,7 +197,7 @@ Public Module TSql
             Dim n As Integer = NextSig(t, i)
             If tk.Text = "(" Then
                 Dim q As Integer = CloseParen(t, i)
-                sb.Append("(").Append(RenderExpr(Part(t, i + 1, q - 1))).Append(If(q > i AndAlso t(q).Text = ")", ")", ""))
+                sb.Append("(").Append(RenderExpr(Part(t, i + 1, q - 1))).Append(If(q < t.Count, ")", ""))
                 i = q + 1
                 Continue While
             ElseIf tk.IsWord("TOP") AndAlso n >= 0 AndAlso PrevSig(t, i) >= 0 _
