@@ -226,5 +226,97 @@ L0:
     End Function
 #End Region
 
+#Region "带参数的数据获取与保存"
+    ''' <summary>
+    ''' 取数据库函数(带参数)：SQL语句中以?标记参数，参数值按顺序在p_objValues中。
+    ''' 本地状态时作为OleDb参数绑定；远程服务只接受SQL文本，故远程状态时写为T-SQL常量
+    ''' </summary>
+    Public Function GetDateSet(ByVal p_strSql As String, ByVal p_objValues() As Object, Optional ByVal p_blnKeyFlg As Boolean = True) As System.Data.DataSet
+        On Error GoTo L0
+        Dim ds As New System.Data.DataSet
+        Dim DataAdapter As OleDbDataAdapter
+        If main_ParamList.m_intDataSourceType = 0 Then '系统状态为本地状态时
+            If Trim(main_ParamList.m_strConnectionString1) = "NO" Then
+                main_ParamList.m_strConnectionString1 = objDBConn.GetConnectString(1)
+            End If
+            DataAdapter = New OleDbDataAdapter(p_strSql, main_ParamList.m_strConnectionString1)
+            Call AddOleDbValues(DataAdapter.SelectCommand, p_objValues)
+            DataAdapter.Fill(ds)
+            DataAdapter.SelectCommand.Connection.Dispose()
+            Return ds
+        Else
+            Return GetDateSet(GetSqlWithValues(p_strSql, p_objValues), p_blnKeyFlg)
+        End If
+L0:
+        MsgBox(Err.Description, MsgBoxStyle.Exclamation, "数据错误")
+        Err.Clear()
+    End Function
+
+    ''' <summary>
+    ''' 运行SQL命令(带参数)：参数用法同带参数的GetDateSet
+    ''' </summary>
+    Public Function RunCommSql(ByVal p_strSql As String, ByVal p_objValues() As Object, Optional ByVal p_blnKeyFlg As Boolean = True, Optional ByVal p_blnHaveWhere As Boolean = False) As Boolean
+        On Error GoTo L0
+        Dim cmd As OleDbCommand, connTemp As OleDbConnection
+        If main_ParamList.m_intDataSourceType = 0 Then '单机或局域网版本
+            If Trim(main_ParamList.m_strConnectionString1) = "NO" Then
+                main_ParamList.m_strConnectionString1 = objDBConn.GetConnectString(1)
+            End If
+            connTemp = New OleDbConnection(main_ParamList.m_strConnectionString1)
+            cmd = New OleDbCommand(p_strSql, connTemp)
+            Call AddOleDbValues(cmd, p_objValues)
+            connTemp.Open()
+            cmd.ExecuteNonQuery()
+            connTemp.Close()
+            cmd.Dispose()
+            connTemp.Dispose()
+            Return True
+        Else
+            Return RunCommSql(GetSqlWithValues(p_strSql, p_objValues), p_blnKeyFlg, p_blnHaveWhere)
+        End If
+L0:
+        MsgBox(Err.Description, MsgBoxStyle.Exclamation, "数据错误")
+        Err.Clear()
+    End Function
+
+    Private Sub AddOleDbValues(ByVal p_cmd As OleDbCommand, ByVal p_objValues() As Object)
+        Dim objValue As Object
+        For Each objValue In p_objValues
+            If objValue Is Nothing Then objValue = DBNull.Value
+            p_cmd.Parameters.AddWithValue("?", objValue)
+        Next
+    End Sub
+
+    ''' <summary>
+    ''' 将参数值按顺序写入SQL语句中的?处(字符串常量中的?不计)：文本加引号并双写其中的引号，数值与日期按固定格式
+    ''' </summary>
+    Private Function GetSqlWithValues(ByVal p_strSql As String, ByVal p_objValues() As Object) As String
+        Dim sb As New System.Text.StringBuilder
+        Dim blnInText As Boolean = False
+        Dim intNo As Integer = 0
+        Dim objValue As Object
+        For Each ch As Char In p_strSql
+            If ch = "'"c Then blnInText = Not blnInText
+            If ch = "?"c And Not blnInText Then
+                objValue = p_objValues(intNo)
+                intNo = intNo + 1
+                If objValue Is Nothing OrElse IsDBNull(objValue) Then
+                    sb.Append("NULL")
+                ElseIf TypeOf objValue Is String OrElse TypeOf objValue Is Char Then
+                    sb.Append("'").Append(Replace(CStr(objValue), "'", "''")).Append("'")
+                ElseIf TypeOf objValue Is Date Then
+                    sb.Append("'").Append(CDate(objValue).ToString("yyyy-MM-dd HH:mm:ss", System.Globalization.CultureInfo.InvariantCulture)).Append("'")
+                ElseIf TypeOf objValue Is Boolean Then
+                    sb.Append(IIf(CBool(objValue), "1", "0"))
+                Else
+                    sb.Append(Convert.ToString(objValue, System.Globalization.CultureInfo.InvariantCulture))
+                End If
+            Else
+                sb.Append(ch)
+            End If
+        Next
+        Return sb.ToString
+    End Function
+#End Region
 
 End Module
