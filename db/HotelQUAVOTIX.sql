@@ -192,6 +192,7 @@ create table VIP_Item (
     Tack_Email   varchar,
     SpellCode    varchar,
     LastTime     timestamp,
+    Sub_Pswd     varchar,       -- card password, CipherString of the text (frmVipDubt sets it)
     Card_Deposit numeric(18,2) default 0
 );
 
