@@ -8,6 +8,96 @@ Partial Public Class frmReportVIPMarketSaleTJ
 
     Friend WithEvents TextBoxX2 As DevComponents.DotNetBar.Controls.TextBoxX
 
+    Private Sub frmReportVIPMarketSaleTJ_Load(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles MyBase.Load
+        SetFormIcon(Me)
+        DateTimePicker1.Value = Today
+        DateTimePicker2.Value = Today
+        '营业分店只有可以查看所有分店时才能选择
+        If main_ParamList.m_blnIsAllChain And main_ParamList.m_blnReportCanSelChain Then
+            ComboBox1.Enabled = True
+        Else
+            ComboBox1.Enabled = False
+        End If
+        Call InitBasic()
+        If main_ParamList.m_intDataSourceType = 0 Then Call RefreshMarketVIP()
+    End Sub
+
+    ''' <summary>
+    ''' 营业分店(ComboBox1,"No|Name")与会员类型(ComboBox2)
+    ''' </summary>
+    Private Sub InitBasic()
+        On Error GoTo L0
+        Dim lngTemp As Long, i As Long
+        Dim strTemp As String
+        UcWaiterFor1.ShowWaitFor("正在连接远程服务,获取信息,请稍后...", 0)
+        ComboBox1.Items.Clear()
+        ComboBox2.Items.Clear()
+        ComboBox1.Items.Add("<所有>")
+        ComboBox2.Items.Add("<所有>")
+        strTemp = Trim(main_ParamList.m_strSelChainNo) & "|" & Trim(main_ParamList.m_strSelChainName)
+        ComboBox1.Items.Add(strTemp)
+        sqlstr = "Select 2 As IdTemp,'会员类型' As Basic_Type,Type_Name As ItemText,'' As ItemNo From VIP_Type"
+        If ComboBox1.Enabled Then
+            sqlstr = "Select 1 As IdTemp,'分店名称' As Basic_Type,Chain_Name As ItemText,Chain_No As ItemNo From Chain_Infor Where Chain_No<>? UNION " & sqlstr
+        End If
+        sqlstr = sqlstr & " Order By IdTemp"
+        If ComboBox1.Enabled Then
+            mds = GetDateSet(sqlstr, New Object() {Trim(main_ParamList.m_strSelChainNo)}, True)
+        Else
+            mds = GetDateSet(sqlstr, True)
+        End If
+        If Not (mds Is Nothing) Then
+            If mds.Tables.Count > 0 Then
+                lngTemp = mds.Tables(0).Rows.Count - 1
+                For i = 0 To lngTemp
+                    If Trim(mds.Tables(0).Rows(i).Item("Basic_Type").ToString) = "分店名称" Then
+                        ComboBox1.Items.Add(Trim(mds.Tables(0).Rows(i).Item("ItemNo").ToString) & "|" & Trim(mds.Tables(0).Rows(i).Item("ItemText").ToString))
+                    ElseIf Not IsDBNull(mds.Tables(0).Rows(i).Item("ItemText")) Then
+                        ComboBox2.Items.Add(Trim(mds.Tables(0).Rows(i).Item("ItemText").ToString))
+                    End If
+                Next
+            End If
+            mds.Clear()
+        End If
+        strTemp = Trim(main_ParamList.m_strSelChainNo) & "|" & Trim(main_ParamList.m_strSelChainName)
+        ComboBox1.Text = strTemp
+        ComboBox2.Text = "<所有>"
+        UcWaiterFor1.CloseWaitFor()
+        Exit Sub
+L0:
+        UcWaiterFor1.CloseWaitFor()
+        Err.Clear()
+    End Sub
+
+    Private Sub frmReportVIPMarketSaleTJ_Resize(ByVal sender As Object, ByVal e As System.EventArgs) Handles MyBase.Resize
+        GroupBox1.Width = Me.Width - 7
+        TabControl1.Width = GroupBox1.Width
+        TabControl1.Height = Me.Height - TabControl1.Top - 27
+    End Sub
+
+    Private Sub TabControlPanel1_Resize(ByVal sender As Object, ByVal e As System.EventArgs) Handles TabControlPanel1.Resize
+        GroupBoxA.Width = TabControlPanel1.Width - 6
+        GroupBoxA.Height = TabControlPanel1.Height - GroupBoxA.Top - 3
+        ListView1.Width = GroupBoxA.Width - 4
+        ListView1.Height = GroupBoxA.Height - 10
+    End Sub
+
+    Private Sub TabControlPanel2_Resize(ByVal sender As Object, ByVal e As System.EventArgs) Handles TabControlPanel2.Resize
+        GroupBoxB.Width = TabControlPanel2.Width - 6
+        GroupBoxB.Height = TabControlPanel2.Height - GroupBoxB.Top - 3
+        ListView2.Width = GroupBoxB.Width - 4
+        ListView2.Height = GroupBoxB.Height - 10
+    End Sub
+
+    Private Sub TabControlPanel4_Resize(ByVal sender As Object, ByVal e As System.EventArgs) Handles TabControlPanel4.Resize
+        GroupBoxD.Width = TabControlPanel4.Width - 6
+        GroupBoxD.Height = TabControlPanel4.Height - GroupBoxD.Top - 3
+        PanelP3.Width = GroupBoxD.Width - PanelP3.Left * 2
+        PanelP3.Height = GroupBoxD.Height - PanelP3.Top - 6
+        ListView4.Width = PanelP3.Width - 2
+        ListView4.Height = PanelP3.Height - 2
+    End Sub
+
     ''' <summary>
     ''' Fills ListView1 with top members and how many members sit two and three levels below each,
     ''' then appends a cyan totals row.
