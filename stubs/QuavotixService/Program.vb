@@ -102,6 +102,9 @@ Module Program
 
     Private Sub Send(ByVal p_response As HttpListenerResponse, ByVal p_intStatus As Integer, ByVal p_strType As String, ByVal p_bytBody As Byte())
         p_response.StatusCode = p_intStatus
+        ' One request per connection: Mono's client hangs until its timeout when it reuses a kept-alive
+        ' connection that the listener has meanwhile closed.
+        p_response.KeepAlive = False
         p_response.ContentType = p_strType
         p_response.ContentLength64 = p_bytBody.Length
         p_response.OutputStream.Write(p_bytBody, 0, p_bytBody.Length)

@@ -1,0 +1,75 @@
+Imports System.Reflection
+
+''' <summary>
+''' The program as its start runs it, for the tests: the settings loaded, the login dialog frmLoad
+''' answered as an operator would, and frmMain - the program's own main form, its default instance -
+''' created but never shown (showing it runs the start, whose licence check refuses here). Call
+''' everything inside Ui.Run.
+''' </summary>
+Public NotInheritable Class Session
+
+    Public Shared ReadOnly Property Main As frmMain
+        Get
+            Return VipApp.My.MyProject.Forms.frmMain
+        End Get
+    End Property
+
+    ''' <summary>
+    ''' Starts the data host, loads the settings as frmMain's start does, and answers frmLoad with
+    ''' the branch's user and the passwords in turn (each wrong one is refused by a message box),
+    ''' then closes the dialog if it is still open. Returns frmLoad's own verdict.
+    ''' </summary>
+    Public Shared Function Login(ByVal user As String, ByVal ParamArray passwords As String()) As Boolean
+        DataHost.EnsureStarted()
+        main_ParamList.LoadParamInfor()
+        Dim tries As Integer = 0
+        Ui.OnShown(Of frmLoad)(Function(f)
+                                   If f.ComboBox3.Items.Count = 0 Then Return False
+                                   If tries < passwords.Length Then
+                                       f.ComboBox1.Text = user
+                                       f.TextBox1.Text = passwords(tries)
+                                       tries += 1
+                                       f.ButtonX1.PerformClick()
+                                       Return Not f.Visible
+                                   End If
+                                   f.ButtonX2.PerformClick()
+                                   Return True
+                               End Function)
+        Dim frm As New frmLoad
+        frm.ShowDialog()
+        Dim blnOk As Boolean = frm.m_blnUpdateFlag
+        frm.Dispose()
+        If blnOk Then main_ParamList.GetVTRoomConfigDB(False)
+        Return blnOk
+    End Function
+
+    ''' <summary>Clicks one of frmMain's menu items or toolbar buttons by its name.</summary>
+    Public Shared Sub ClickMenu(ByVal itemName As String)
+        CType(CallByName(Main, itemName, CallType.Get), ToolStripItem).PerformClick()
+    End Sub
+
+    ''' <summary>The open form of type T (an MDI child or a dialog), or Nothing.</summary>
+    Public Shared Function OpenForm(Of T As Form)() As T
+        For Each f As Form In Application.OpenForms
+            If TypeOf f Is T Then Return CType(f, T)
+        Next
+        For Each f As Form In Main.MdiChildren
+            If TypeOf f Is T Then Return CType(f, T)
+        Next
+        Return Nothing
+    End Function
+
+    ''' <summary>The rows of a list as their texts (item text, then each subitem).</summary>
+    Public Shared Function Rows(ByVal lv As ListView) As List(Of String())
+        Dim result As New List(Of String())
+        For Each item As ListViewItem In lv.Items
+            result.Add(item.SubItems.Cast(Of ListViewItem.ListViewSubItem)().Select(Function(s) s.Text).ToArray())
+        Next
+        Return result
+    End Function
+
+    ''' <summary>Calls a private member of frmMain, as its own code does.</summary>
+    Public Shared Function CallMain(ByVal name As String, ParamArray args As Object()) As Object
+        Return GetType(frmMain).GetMethod(name, BindingFlags.NonPublic Or BindingFlags.Instance).Invoke(Main, args)
+    End Function
+End Class
