@@ -2,9 +2,8 @@ Imports System.Reflection
 
 ''' <summary>
 ''' The program as its start runs it, for the tests: the settings loaded, the login dialog frmLoad
-''' answered as an operator would, and frmMain - the program's own main form, its default instance -
-''' created but never shown (showing it runs the start, whose licence check refuses here). Call
-''' everything inside Ui.Run.
+''' answered as an operator would, and frmMain - the program's own main form, its default instance.
+''' Call everything inside Ui.Run.
 ''' </summary>
 Public NotInheritable Class Session
 
@@ -16,12 +15,47 @@ Public NotInheritable Class Session
 
     ''' <summary>
     ''' Starts the data host, loads the settings as frmMain's start does, and answers frmLoad with
-    ''' the branch's user and the passwords in turn (each wrong one is refused by a message box),
-    ''' then closes the dialog if it is still open. Returns frmLoad's own verdict.
+    ''' the user and the passwords in turn (each wrong one is refused by a message box), then closes
+    ''' the dialog if it is still open. Returns frmLoad's own verdict.
     ''' </summary>
     Public Shared Function Login(ByVal user As String, ByVal ParamArray passwords As String()) As Boolean
         DataHost.EnsureStarted()
         main_ParamList.LoadParamInfor()
+        AnswerLogin(user, passwords)
+        Dim frm As New frmLoad
+        frm.ShowDialog()
+        Dim blnOk As Boolean = frm.m_blnUpdateFlag
+        frm.Dispose()
+        If blnOk Then main_ParamList.GetVTRoomConfigDB(False)
+        Return blnOk
+    End Function
+
+    ''' <summary>
+    ''' The program's start, behind its licence check: the settings, frmMain's own LoginUser (frmLoad
+    ''' answered with the user and password), then what frmMain_Load does once the licence check has
+    ''' passed - StartServerChin, the log row, RefreshUserLimit (rights and menus). frmMain is shown
+    ''' without its Load handler (that is the start, whose licence check refuses here), since MDI
+    ''' children only open in a visible main window. Open forms of an earlier test are closed first.
+    ''' </summary>
+    Public Shared Sub Start(Optional ByVal user As String = "admin", Optional ByVal password As String = "admin")
+        DataHost.EnsureStarted()
+        For Each f As Form In Main.MdiChildren
+            f.Close()
+        Next
+        If Not Main.Visible Then
+            Dim load As MethodInfo = GetType(frmMain).GetMethod("frmMain_Load", BindingFlags.NonPublic Or BindingFlags.Instance)
+            If load IsNot Nothing Then GetType(Form).GetEvent("Load").RemoveEventHandler(Main, [Delegate].CreateDelegate(GetType(EventHandler), Main, load))
+            Main.Show()
+        End If
+        main_ParamList.LoadParamInfor()
+        AnswerLogin(user, {password})
+        Assert.True(CBool(CallMain("LoginUser")), "login refused")
+        CallMain("StartServerChin")
+        WriteUsedInform(False, "登录系统..")
+        CallMain("RefreshUserLimit")
+    End Sub
+
+    Private Shared Sub AnswerLogin(ByVal user As String, ByVal passwords As String())
         Dim tries As Integer = 0
         Ui.OnShown(Of frmLoad)(Function(f)
                                    If f.ComboBox3.Items.Count = 0 Then Return False
@@ -35,13 +69,7 @@ Public NotInheritable Class Session
                                    f.ButtonX2.PerformClick()
                                    Return True
                                End Function)
-        Dim frm As New frmLoad
-        frm.ShowDialog()
-        Dim blnOk As Boolean = frm.m_blnUpdateFlag
-        frm.Dispose()
-        If blnOk Then main_ParamList.GetVTRoomConfigDB(False)
-        Return blnOk
-    End Function
+    End Sub
 
     ''' <summary>Clicks one of frmMain's menu items or toolbar buttons by its name.</summary>
     Public Shared Sub ClickMenu(ByVal itemName As String)
