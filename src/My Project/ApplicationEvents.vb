@@ -3,11 +3,10 @@ Namespace My
     Partial Friend Class MyApplication
 
         ''' <summary>
-        ''' 远程数据源的服务调用(webQUAVOTIXService)在界面线程上同步等待回应。Mono下若界面线程装有
-        ''' WindowsFormsSynchronizationContext，回应的后续处理会排进这个正在等待的线程，调用时常卡死;
-        ''' 故不自动安装，界面线程用普通的SynchronizationContext。
+        ''' 程序启动时：不在界面线程上安装 WinForms 同步上下文。在 Mono 下有该上下文时，
+        ''' 界面线程上调用远程服务(ZennoLioSoapClient)偶尔会一直等到超时才返回，虽然服务早已应答。
         ''' </summary>
-        Shared Sub New()
+        Private Sub MyApplication_Startup(ByVal sender As Object, ByVal e As Microsoft.VisualBasic.ApplicationServices.StartupEventArgs) Handles Me.Startup
             System.Windows.Forms.WindowsFormsSynchronizationContext.AutoInstall = False
         End Sub
 
