@@ -970,7 +970,8 @@ language sql as $$
 $$;
 
 -- Posts a settled bill to stock: takes its stock items off Item_List.Item_Lave and writes
--- the sale lines (XS, or XT for returned goods) under a stock bill of type 销售.
+-- the sale lines (XS, or XT for returned goods) under a stock bill of type 销售. A posting the
+-- bill had before (it was settled, then reversed to 未结) is taken back first.
 create procedure Pos_StockSaleBillUpdateItem(p_bill_list_no integer)
 language plpgsql as $$
 declare
@@ -979,6 +980,18 @@ declare
 begin
     select * into b from Bill_Main where List_No = p_bill_list_no;
     if not found then return; end if;
+    update Item_List i
+       set Item_Lave = coalesce(i.Item_Lave, 0) + s.Cnt
+      from (select l.Item_No, sum(case when l.Bill_Type = 'XT' then -l.Item_Count else l.Item_Count end) as Cnt
+              from Pos_Stock_List l join Pos_Stock_Bill sb on sb.List_No = l.BListNo
+             where sb.Bill_No = b.Bill_No and sb.Chain_No = b.Chain_No and sb.BType = '销售'
+             group by l.Item_No) s
+     where i.Item_No = s.Item_No
+       and i.Type_ListNo in (select List_No from Item_Type where Chain_No = b.Chain_No);
+    delete from Pos_Stock_List where BListNo in (select List_No from Pos_Stock_Bill
+                                                  where Bill_No = b.Bill_No and Chain_No = b.Chain_No and BType = '销售');
+    delete from Pos_Stock_Bill where Bill_No = b.Bill_No and Chain_No = b.Chain_No and BType = '销售';
+    if b.Bill_State <> '已结' then return; end if;
     insert into Pos_Stock_Bill (Bill_No, Chain_No, BType, ItemValue, ItemCount, Made_Time, Made_Man,
                                 CheckTime, CheckMan, Pos_No, UserName, BillState, Remarks)
     select b.Bill_No, b.Chain_No, '销售', coalesce(sum(Item_Value), 0), coalesce(sum(Item_Count), 0),

@@ -122,9 +122,9 @@ End Function
         SaveBillReckBack = False
 
         ' The payment, discount and totals columns listed here are zeroed. Settler, print template
-        ' and member sub-number are blanked.
+        ' and member sub-number are blanked, and the bill is open (未结) again.
         sqlstr = "Update Bill_Main Set Pay_Cash=0,Pay_Credit=0,Pay_Check=0,Pay_VIP=0,Pay_Voucher=0,Pay_Exchange=0,Pay_Signing=0,Pay_Transfer=0,Item_RateVal=0"
-        sqlstr = sqlstr & ",AllBillValue=0,Item_FactPay=0,Reck_Man='',Bill_State='已结',PrintTemp='',VIP_SubNo=''"
+        sqlstr = sqlstr & ",AllBillValue=0,Item_FactPay=0,Reck_Man='',Bill_State='未结',PrintTemp='',VIP_SubNo=''"
 
         sqlstr = sqlstr & " Where List_No ='" & Replace(Trim(p_strListNo), "'", "''") & "'"
         sqlstr = sqlstr & " And Chain_No='" & Replace(Trim(main_ParamList.m_strSelChainNo), "'", "''") & "'"
