@@ -118,7 +118,7 @@ Partial Class frmBillReck
         '
         Me.Label2.AutoSize = True
         Me.Label2.BackColor = System.Drawing.Color.Transparent
-        Me.Label2.Location = New System.Drawing.Point(215, 22)
+        Me.Label2.Location = New System.Drawing.Point(190, 22)
         Me.Label2.Name = "Label2"
         Me.Label2.Size = New System.Drawing.Size(59, 12)
         Me.Label2.TabIndex = 53
@@ -128,7 +128,7 @@ Partial Class frmBillReck
         '
         Me.Label3.AutoSize = True
         Me.Label3.BackColor = System.Drawing.Color.Transparent
-        Me.Label3.Location = New System.Drawing.Point(435, 22)
+        Me.Label3.Location = New System.Drawing.Point(390, 22)
         Me.Label3.Name = "Label3"
         Me.Label3.Size = New System.Drawing.Size(47, 12)
         Me.Label3.TabIndex = 54
@@ -138,7 +138,7 @@ Partial Class frmBillReck
         '
         Me.Label4.AutoSize = True
         Me.Label4.BackColor = System.Drawing.Color.Transparent
-        Me.Label4.Location = New System.Drawing.Point(640, 22)
+        Me.Label4.Location = New System.Drawing.Point(545, 22)
         Me.Label4.Name = "Label4"
         Me.Label4.Size = New System.Drawing.Size(35, 12)
         Me.Label4.TabIndex = 55
@@ -158,7 +158,7 @@ Partial Class frmBillReck
         '
         Me.Label6.AutoSize = True
         Me.Label6.BackColor = System.Drawing.Color.Transparent
-        Me.Label6.Location = New System.Drawing.Point(215, 48)
+        Me.Label6.Location = New System.Drawing.Point(190, 48)
         Me.Label6.Name = "Label6"
         Me.Label6.Size = New System.Drawing.Size(35, 12)
         Me.Label6.TabIndex = 57
@@ -168,7 +168,7 @@ Partial Class frmBillReck
         '
         Me.Label7.AutoSize = True
         Me.Label7.BackColor = System.Drawing.Color.Transparent
-        Me.Label7.Location = New System.Drawing.Point(435, 48)
+        Me.Label7.Location = New System.Drawing.Point(390, 48)
         Me.Label7.Name = "Label7"
         Me.Label7.Size = New System.Drawing.Size(47, 12)
         Me.Label7.TabIndex = 58
