@@ -889,8 +889,9 @@ select Chain_No, TempID, HotelDay, sum(TempDayVal) as SumDayVal, sum(OtherDayVal
   from QUAVOTIX_QUAVOTIX_HotelDayReport
  group by Chain_No, TempID, HotelDay;
 
--- Stock movement lines: purchases (CG, returns CT) count in Item_Count/Item_Value,
--- sales (XS, returns XT) in Item_XSCount/Item_XSValue; returns are negative.
+-- Stock movement lines of approved bills (BillState > 0; sale postings are approved when made):
+-- purchases (CG, returns CT) count in Item_Count/Item_Value, sales (XS, returns XT) in
+-- Item_XSCount/Item_XSValue; returns are negative.
 create view TV_StockDubtList as
 select b.Chain_No, b.Made_Time as Trade_Time, coalesce(l.DepotName, b.DepotName) as DepotName,
        l.Bill_Type, l.Item_No, l.Item_Name, l.Item_Type, l.Item_Unite, l.Item_Price,
@@ -901,7 +902,8 @@ select b.Chain_No, b.Made_Time as Trade_Time, coalesce(l.DepotName, b.DepotName)
        case l.Bill_Type when 'XS' then l.Item_Value when 'XT' then -l.Item_Value else 0 end as Item_XSValue,
        b.UserName, b.Bill_No, b.PrintTemp, b.Comp_No, b.Comp_Name
   from Pos_Stock_List l
-  join Pos_Stock_Bill b on b.List_No = l.BListNo;
+  join Pos_Stock_Bill b on b.List_No = l.BListNo
+ where coalesce(b.BillState, 0) > 0;
 
 -- The same lines as stock change, purchase, sale and profit (sale value less the purchase
 -- price of the goods sold, Item_List.StockPrice).
