@@ -101,9 +101,6 @@ Module Program
     End Function
 
     Private Sub Send(ByVal p_response As HttpListenerResponse, ByVal p_intStatus As Integer, ByVal p_strType As String, ByVal p_bytBody As Byte())
-        ' One connection per call: Mono's client hangs until its timeout when it reuses a kept-alive
-        ' connection that this listener has already closed.
-        p_response.KeepAlive = False
         p_response.StatusCode = p_intStatus
         ' One request per connection: Mono's client hangs until its timeout when it reuses a kept-alive
         ' connection that the listener has meanwhile closed.
