@@ -64,8 +64,8 @@ Public Class frmGPReportDelList
         sqlstr = "Select 1 As IdTemp,'分店名称' As Basic_Type,Chain_Name As ItemText,Chain_No As ItemNo From Chain_Infor"
         ' The current branch was already added above, so it is excluded here to avoid a duplicate
         ' entry.
-        sqlstr = sqlstr & " Where Chain_No<>'" & Replace(Trim(main_ParamList.m_strSelChainNo), "'", "''") & "'"
-        mds = GetDateSet(sqlstr, True)
+        sqlstr = sqlstr & " Where Chain_No<>?"
+        mds = GetDateSet(sqlstr, New Object() {Trim(main_ParamList.m_strSelChainNo)}, True)
         If Not mds Is Nothing Then
             If mds.Tables.Count > 0 Then
                 mintRecordNum = mds.Tables(0).Rows.Count

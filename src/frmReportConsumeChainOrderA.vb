@@ -65,14 +65,14 @@ Public Class frmReportConsumeChainOrderA
             + " From Chain_Infor"
             ' The current store is already the second item, so it is left out here to avoid
             ' listing it twice.
-            sqlstr = sqlstr + " Where Chain_No<>'" & Replace(Trim(main_ParamList.m_strSelChainNo), "'", "''") & "' UNION"
+            sqlstr = sqlstr + " Where Chain_No<>? UNION"
         End If
         sqlstr = sqlstr & " Select 2 As IdTemp,'会员类型' As Basic_Type,Type_Name As ItemText,'' As ItemNo" _
             + " From VIP_Type"
         ' Sorting on IdTemp puts every store row before every member type row, because the UNION
         ' gives no order of its own.
         sqlstr = sqlstr & " Order By IdTemp"
-        mds = GetDateSet(sqlstr, True)
+        mds = GetDateSet(sqlstr, If(Me.ComboBox1.Enabled, New Object() {Trim(main_ParamList.m_strSelChainNo)}, New Object() {}), True)
 
         If Not (mds Is Nothing) Then
             If mds.Tables.Count > 0 Then

@@ -77,10 +77,10 @@ Public Class frmReportSMSRecevList
             sqlstr = "Select 1 As IdTemp,'分店名称' As Basic_Type,Chain_Name As ItemText,Chain_No As ItemNo From Chain_Infor"
             ' The current branch is already added above, so it is left out here to avoid a
             ' duplicate entry.
-            sqlstr += " Where Chain_No<>'" & Replace(Trim(main_ParamList.m_strSelChainNo), "'", "''") & "'"
+            sqlstr += " Where Chain_No<>?"
             sqlstr += " Order By IdTemp"
 
-            mds = GetDateSet(sqlstr, True)
+            mds = GetDateSet(sqlstr, New Object() {Trim(main_ParamList.m_strSelChainNo)}, True)
 
             If Not mds Is Nothing Then
                 If mds.Tables.Count > 0 Then

@@ -68,13 +68,13 @@ Public Class frmReportSaleCardSale
             ' The current branch is excluded here because it was already added above, so it is not
             ' listed twice.
             sqlstr = "Select 1 As IdTemp,'分店名称' As Basic_Type,Chain_Name As ItemText,Chain_No As ItemNo From Chain_Infor"
-            sqlstr = sqlstr & " Where Chain_No<>'" & Replace(Trim(main_ParamList.m_strSelChainNo), "'", "''") & "' union"
+            sqlstr = sqlstr & " Where Chain_No<>? union"
         End If
         ' IdTemp orders branch rows (1) before area rows (2) in the union result.
         sqlstr = sqlstr & " Select 2 As IDTemp,'区域名称' As Basic_Type,Area_Name As ItemText,Area_No As ItemNo"
         sqlstr = sqlstr & " From Area_Infor  Order By IdTemp"
         '获取所有基本信息
-        mds = GetDateSet(sqlstr, True)
+        mds = GetDateSet(sqlstr, If(Me.ComboBox2.Enabled, New Object() {Trim(main_ParamList.m_strSelChainNo)}, New Object() {}), True)
         If mds Is Nothing Then
             ComboBox1.Text = "<所有>"
             strTemp = Trim(main_ParamList.m_strSelChainNo) & "|" & Trim(main_ParamList.m_strSelChainName)

@@ -53,14 +53,14 @@ Public Class frmReportSitedCommisHZ
         If ComboBox1.Enabled Then
             sqlstr = "Select 1 As IdTemp,'分店名称' As Basic_Type,Chain_Name As ItemText,Chain_No As ItemNo From Chain_Infor"
             ' The current branch is excluded because it was already added above, which avoids a
-            ' duplicate entry. Single quotes are doubled for the SQL literal.
-            sqlstr = sqlstr & " Where Chain_No<>'" & Replace(Trim(main_ParamList.m_strSelChainNo), "'", "''") & "' UNION"
+            ' duplicate entry.
+            sqlstr = sqlstr & " Where Chain_No<>? UNION"
         End If
         sqlstr = sqlstr & " Select 2 As IdTemp,'会员类型' As Basic_Type,Type_Name As ItemText,'' As ItemNo From VIP_Type"
         ' IdTemp puts branch rows (1) before member type rows (2); the UNION part is present only
         ' while ComboBox1 is enabled.
         sqlstr = sqlstr & " Order By IdTemp"
-        mds = GetDateSet(sqlstr, True)
+        mds = GetDateSet(sqlstr, If(ComboBox1.Enabled, New Object() {Trim(main_ParamList.m_strSelChainNo)}, New Object() {}), True)
         If Not (mds Is Nothing) Then
             If mds.Tables.Count > 0 Then
                 lngCount = mds.Tables(0).Rows.Count
