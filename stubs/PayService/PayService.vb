@@ -41,22 +41,27 @@ Namespace Global.PayService
                 Catch ex As Exception
                     Exit While
                 End Try
-                Dim strBody As String
-                Using reader As New IO.StreamReader(context.Request.InputStream, Encoding.UTF8)
-                    strBody = reader.ReadToEnd()
-                End Using
-                m_objLastRequest = Web.HttpUtility.ParseQueryString(strBody, Encoding.UTF8)
-                Dim strReply As String
-                If m_blnAnswerPaid Then
-                    strReply = "1|PAY" & Now.ToString("yyyyMMddHHmmssfff")
-                Else
-                    strReply = "0|未支付"
-                End If
-                Dim bytReply As Byte() = Encoding.UTF8.GetBytes(strReply)
-                context.Response.ContentType = "text/plain; charset=utf-8"
-                context.Response.ContentLength64 = bytReply.Length
-                context.Response.OutputStream.Write(bytReply, 0, bytReply.Length)
-                context.Response.Close()
+                Try
+                    Dim strBody As String
+                    Using reader As New IO.StreamReader(context.Request.InputStream, Encoding.UTF8)
+                        strBody = reader.ReadToEnd()
+                    End Using
+                    m_objLastRequest = Web.HttpUtility.ParseQueryString(strBody, Encoding.UTF8)
+                    Dim strReply As String
+                    If m_blnAnswerPaid Then
+                        strReply = "1|PAY" & Now.ToString("yyyyMMddHHmmssfff")
+                    Else
+                        strReply = "0|未支付"
+                    End If
+                    Dim bytReply As Byte() = Encoding.UTF8.GetBytes(strReply)
+                    context.Response.KeepAlive = False
+                    context.Response.ContentType = "text/plain; charset=utf-8"
+                    context.Response.ContentLength64 = bytReply.Length
+                    context.Response.OutputStream.Write(bytReply, 0, bytReply.Length)
+                    context.Response.Close()
+                Catch ex As Exception
+                    Console.WriteLine("PayService: " & ex.Message)
+                End Try
             End While
         End Sub
     End Class
