@@ -36,6 +36,7 @@ Partial Class frmVIPInvoiceEdit
         Me.Label5 = New System.Windows.Forms.Label
         Me.Label4 = New System.Windows.Forms.Label
         Me.Label3 = New System.Windows.Forms.Label
+        Me.Label2 = New System.Windows.Forms.Label
         Me.Label1 = New System.Windows.Forms.Label
         Me.GroupBox1.SuspendLayout()
         Me.GroupBox2.SuspendLayout()
@@ -44,6 +45,7 @@ Partial Class frmVIPInvoiceEdit
         'GroupBox1
         '
         Me.GroupBox1.Controls.Add(Me.Label1)
+        Me.GroupBox1.Controls.Add(Me.Label2)
         Me.GroupBox1.Controls.Add(Me.Label3)
         Me.GroupBox1.Controls.Add(Me.Label4)
         Me.GroupBox1.Controls.Add(Me.Label5)
@@ -59,7 +61,7 @@ Partial Class frmVIPInvoiceEdit
         Me.GroupBox1.Controls.Add(Me.Button2)
         Me.GroupBox1.Location = New System.Drawing.Point(0, -6)
         Me.GroupBox1.Name = "GroupBox1"
-        Me.GroupBox1.Size = New System.Drawing.Size(444, 246)
+        Me.GroupBox1.Size = New System.Drawing.Size(444, 276)
         Me.GroupBox1.TabIndex = 0
         Me.GroupBox1.TabStop = False
         '
@@ -89,7 +91,7 @@ Partial Class frmVIPInvoiceEdit
         '
         Me.GroupBox2.Location = New System.Drawing.Point(330, 38)
         Me.GroupBox2.Name = "GroupBox2"
-        Me.GroupBox2.Size = New System.Drawing.Size(2, 160)
+        Me.GroupBox2.Size = New System.Drawing.Size(2, 190)
         Me.GroupBox2.TabIndex = 8
         Me.GroupBox2.TabStop = False
         '
@@ -97,28 +99,28 @@ Partial Class frmVIPInvoiceEdit
         '
         Me.TextBox4.Multiline = True
         Me.TextBox4.ScrollBars = System.Windows.Forms.ScrollBars.Vertical
-        Me.TextBox4.Location = New System.Drawing.Point(91, 157)
+        Me.TextBox4.Location = New System.Drawing.Point(91, 187)
         Me.TextBox4.Name = "TextBox4"
         Me.TextBox4.Size = New System.Drawing.Size(224, 56)
         Me.TextBox4.TabIndex = 5
         '
         'TextBox3
         '
-        Me.TextBox3.Location = New System.Drawing.Point(91, 125)
+        Me.TextBox3.Location = New System.Drawing.Point(91, 155)
         Me.TextBox3.Name = "TextBox3"
         Me.TextBox3.Size = New System.Drawing.Size(120, 21)
         Me.TextBox3.TabIndex = 4
         '
         'TextBox2
         '
-        Me.TextBox2.Location = New System.Drawing.Point(91, 95)
+        Me.TextBox2.Location = New System.Drawing.Point(91, 125)
         Me.TextBox2.Name = "TextBox2"
         Me.TextBox2.Size = New System.Drawing.Size(224, 21)
         Me.TextBox2.TabIndex = 3
         '
         'TextBox1
         '
-        Me.TextBox1.Location = New System.Drawing.Point(91, 65)
+        Me.TextBox1.Location = New System.Drawing.Point(91, 95)
         Me.TextBox1.Name = "TextBox1"
         Me.TextBox1.Size = New System.Drawing.Size(224, 21)
         Me.TextBox1.TabIndex = 2
@@ -127,9 +129,9 @@ Partial Class frmVIPInvoiceEdit
         '
         Me.DateTimePicker1.CustomFormat = "yyyy-MM-dd"
         Me.DateTimePicker1.Format = System.Windows.Forms.DateTimePickerFormat.Custom
-        Me.DateTimePicker1.Location = New System.Drawing.Point(211, 35)
+        Me.DateTimePicker1.Location = New System.Drawing.Point(91, 65)
         Me.DateTimePicker1.Name = "DateTimePicker1"
-        Me.DateTimePicker1.Size = New System.Drawing.Size(104, 21)
+        Me.DateTimePicker1.Size = New System.Drawing.Size(120, 21)
         Me.DateTimePicker1.TabIndex = 1
         '
         'TextBox5
@@ -137,13 +139,13 @@ Partial Class frmVIPInvoiceEdit
         Me.TextBox5.Enabled = False
         Me.TextBox5.Location = New System.Drawing.Point(91, 35)
         Me.TextBox5.Name = "TextBox5"
-        Me.TextBox5.Size = New System.Drawing.Size(112, 21)
+        Me.TextBox5.Size = New System.Drawing.Size(224, 21)
         Me.TextBox5.TabIndex = 0
         '
         'Label6
         '
         Me.Label6.AutoSize = True
-        Me.Label6.Location = New System.Drawing.Point(33, 160)
+        Me.Label6.Location = New System.Drawing.Point(33, 190)
         Me.Label6.Name = "Label6"
         Me.Label6.Size = New System.Drawing.Size(59, 12)
         Me.Label6.TabIndex = 14
@@ -152,7 +154,7 @@ Partial Class frmVIPInvoiceEdit
         'Label5
         '
         Me.Label5.AutoSize = True
-        Me.Label5.Location = New System.Drawing.Point(33, 129)
+        Me.Label5.Location = New System.Drawing.Point(33, 159)
         Me.Label5.Name = "Label5"
         Me.Label5.Size = New System.Drawing.Size(59, 12)
         Me.Label5.TabIndex = 13
@@ -161,7 +163,7 @@ Partial Class frmVIPInvoiceEdit
         'Label4
         '
         Me.Label4.AutoSize = True
-        Me.Label4.Location = New System.Drawing.Point(33, 99)
+        Me.Label4.Location = New System.Drawing.Point(33, 129)
         Me.Label4.Name = "Label4"
         Me.Label4.Size = New System.Drawing.Size(59, 12)
         Me.Label4.TabIndex = 12
@@ -170,11 +172,20 @@ Partial Class frmVIPInvoiceEdit
         'Label3
         '
         Me.Label3.AutoSize = True
-        Me.Label3.Location = New System.Drawing.Point(33, 69)
+        Me.Label3.Location = New System.Drawing.Point(33, 99)
         Me.Label3.Name = "Label3"
         Me.Label3.Size = New System.Drawing.Size(59, 12)
         Me.Label3.TabIndex = 11
         Me.Label3.Text = "单位名称:"
+        '
+        'Label2
+        '
+        Me.Label2.AutoSize = True
+        Me.Label2.Location = New System.Drawing.Point(33, 69)
+        Me.Label2.Name = "Label2"
+        Me.Label2.Size = New System.Drawing.Size(59, 12)
+        Me.Label2.TabIndex = 15
+        Me.Label2.Text = "开票日期:"
         '
         'Label1
         '
@@ -189,7 +200,7 @@ Partial Class frmVIPInvoiceEdit
         '
         Me.AutoScaleDimensions = New System.Drawing.SizeF(6.0!, 12.0!)
         Me.AutoScaleMode = System.Windows.Forms.AutoScaleMode.Font
-        Me.ClientSize = New System.Drawing.Size(444, 240)
+        Me.ClientSize = New System.Drawing.Size(444, 270)
         Me.Controls.Add(Me.GroupBox1)
         Me.FormBorderStyle = System.Windows.Forms.FormBorderStyle.FixedSingle
         Me.KeyPreview = True
@@ -219,5 +230,6 @@ Partial Class frmVIPInvoiceEdit
     Friend WithEvents Label5 As System.Windows.Forms.Label
     Friend WithEvents Label4 As System.Windows.Forms.Label
     Friend WithEvents Label3 As System.Windows.Forms.Label
+    Friend WithEvents Label2 As System.Windows.Forms.Label
     Friend WithEvents Label1 As System.Windows.Forms.Label
 End Class

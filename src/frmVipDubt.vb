@@ -76,8 +76,10 @@ Public Class frmVipDubt
                         If Not IsDBNull(.Item("Chain_No")) Then m_strVIPChainNo = Trim(.Item("Chain_No"))
                         If Not IsDBNull(.Item("VIP_Type")) Then TextBox5.Text = Trim(.Item("VIP_Type"))
                         If Not IsDBNull(.Item("VIP_State")) Then TextBox6.Text = Trim(.Item("VIP_State"))
-                        If Not IsDBNull(.Item("VIP_LiftSum")) Then dblBalance = .Item("VIP_LiftSum")
-                        TextBox8.Text = Trim(dblBalance.ToString)
+                        If Not IsDBNull(.Item("VIP_LiftSum")) Then
+                            dblBalance = .Item("VIP_LiftSum")
+                            TextBox8.Text = Trim(.Item("VIP_LiftSum").ToString)
+                        End If
                         If Not IsDBNull(.Item("VIP_IntegVal")) Then TextBox9.Text = Trim(.Item("VIP_IntegVal").ToString)
                         If Not IsDBNull(.Item("VIP_UsedSum")) Then TextBox10.Text = Trim(.Item("VIP_UsedSum").ToString)
                         If Not IsDBNull(.Item("VIP_TelNo")) Then TextBox11.Text = Trim(.Item("VIP_TelNo"))

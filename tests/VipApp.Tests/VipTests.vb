@@ -137,6 +137,29 @@ Public Class VipTests
     End Sub
 
     <Fact>
+    Public Sub EditingAnAccountUpdatesItAndItsFirstCard()
+        Ui.Run(Sub()
+                   StartVip()
+                   ' as frmVipItem's 编辑帐户 opens it
+                   Dim frm As New frmVipMainEdit With {.m_blnNewFlag = False, .m_strVipNo = "V503"}
+                   Ui.OnShown(Of frmVipMainEdit)(Sub(f)
+                                                     Assert.False(f.TextBox1.Enabled)
+                                                     Assert.False(f.TextBox8.Enabled)
+                                                     Assert.Equal("V503", f.TextBox8.Text)
+                                                     f.TextBox2.Text = "王五"
+                                                     f.TextBox9.Text = "王五"
+                                                     f.TextBox10.Text = "110101199001011234"
+                                                     f.Button1.PerformClick()
+                                                 End Sub)
+                   frm.ShowDialog()
+                   Assert.True(frm.m_blnUpdateFlag)
+                   Assert.True(frm.m_blnUpdateSubFlag)
+                   Assert.Equal("王五,WW,V5普卡", DataHost.Scalar("select concat_ws(',', VIP_Name, VIP_SpellCode, VIP_Type) from VIP_Main where VIP_No = 'V503'"))
+                   Assert.Equal("王五,WW,110101199001011234", DataHost.Scalar("select concat_ws(',', Sub_Name, SpellCode, Sub_IDNo) from VIP_Item where Sub_No = 'V503'"))
+               End Sub)
+    End Sub
+
+    <Fact>
     Public Sub TopUpBooksTheBalanceAndTheConsumptionList()
         Ui.Run(Sub()
                    StartVip()
@@ -145,7 +168,7 @@ Public Class VipTests
                                                  Assert.False(f.GroupBoxB.Enabled)
                                                  Assert.False(f.GroupBoxC.Enabled)
                                                  ReadCard(f, "V501")
-                                                 Assert.Equal("200", f.TextBox8.Text)
+                                                 Assert.Equal("200.00", f.TextBox8.Text)
                                                  AnswerTopUp("现金", "100", "10", False)
                                                  Ui.OnShown(Of frmPayForPrint)(Sub(p)
                                                                                    Assert.Equal("余额: 310.00", p.Label12.Text)
@@ -159,7 +182,7 @@ Public Class VipTests
                                                  f.Close()
                                              End Sub)
                    TempMenu("会员卡充值ToolStripMenuItem")
-                   Assert.Equal("310", balance)
+                   Assert.Equal("310.00", balance)
                    Assert.Equal("310.00", DataHost.Scalar("select VIP_LiftSum from VIP_Main where VIP_No = 'V501'"))
                    Assert.Equal("现金,100.00,10.00,310.00,admin", DataHost.Scalar(
                        "select concat_ws(',', PayMent_Type, PayFor_Val, PayFree_Val, LiftSum_Val, User_Name) from VIP_Consume_List where VIP_No = 'V501' and Score_Item = '账户充值'"))
@@ -214,7 +237,7 @@ Public Class VipTests
                                                      main_ParamList.m_strWeiXinPayUrl = "http://127.0.0.1:" & intPort & "/"
                                                      AnswerTopUp("", "123.45", Nothing, True)
                                                      f.Button4.PerformClick()
-                                                     Assert.Equal("10", f.TextBox8.Text)
+                                                     Assert.Equal("10.00", f.TextBox8.Text)
                                                      host.m_blnAnswerPaid = True
                                                      AnswerTopUp("", "123.45", Nothing, True)
                                                      Ui.OnShown(Of frmPayForPrint)(Sub(p) p.Close())
