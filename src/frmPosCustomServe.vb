@@ -56,7 +56,7 @@ Public Class frmPosCustomServe
         Timer1.Enabled = False
 
         Button2.Enabled = GetUserLimits("men_bar120")
-        Button3.Enabled = Button2.Enabled
+        Button3.Enabled = GetUserLimits("men_bar120")
 
         Call InitBasic()
         Call RefreshServiceList()
