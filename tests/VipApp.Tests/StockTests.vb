@@ -281,4 +281,67 @@ Public Class StockTests
                    frm.Close()
                End Sub)
     End Sub
+    <Fact(Skip:="through the menus: frmMain's handler pieces join the build once every form they create exists")>
+    Public Sub SalesCommissionPerBillAndPerItemOpenTheBill()
+        Ui.Run(Sub()
+                   Start()
+                   Dim frm As frmPosSalerReport = OpenChild(Of frmPosSalerReport)("销售人员销售提成表ToolStripMenuItem")
+                   frm.Button1.PerformClick()
+                   ' 90.00 after discount at the outlet's 10 %
+                   Assert.Equal({"ST提成员", "10%", "9"}, Row(frm.ListView1, "STB0001").Skip(2).Take(3).ToArray())
+                   Dim state As String = ""
+                   Ui.OnShown(Of frmBillReck)(Sub(r)
+                                                  state = r.TextBox2.ReadOnly.ToString()
+                                                  r.Close()
+                                              End Sub)
+                   SelectRow(frm.ListView1, "STB0001")
+                   frm.Button6.PerformClick()
+                   Assert.Equal("True", state)
+                   frm.Close()
+                   Dim lst As frmPosSalerReportList = OpenChild(Of frmPosSalerReportList)("销售人员项目提成表ToolStripMenuItem")
+                   lst.Button1.PerformClick()
+                   ' per item: 5.00 fixed for ST201, 20 % of 54.00 after discount for ST202
+                   Dim items As List(Of String()) = Session.Rows(lst.ListView1).Where(Function(r) r(0) = "STB0001").ToList()
+                   Assert.Equal({"ST201|40|36|5|0%|0", "ST202|60|54|0|20%|10.8"},
+                                items.Select(Function(r) String.Join("|", r(4), r(9), r(10), r(11), r(12), r(13))).ToArray())
+                   lst.Close()
+               End Sub)
+    End Sub
+
+    <Fact(Skip:="through the menus: frmMain's handler pieces join the build once every form they create exists")>
+    Public Sub StockLedgerShowsApprovedMovementsAndOpensTheirBills()
+        Ui.Run(Sub()
+                   Start()
+                   Dim frm As frmPosStockDubt = OpenChild(Of frmPosStockDubt)("库存帐报表ToolStripMenuItem")
+                   frm.Button1.PerformClick()
+                   Assert.NotNull(Row(frm.ListView1, "ST一号仓"))
+                   frm.TabControl1.SelectedIndex = 1
+                   frm.Button1.PerformClick()
+                   Assert.Contains(Session.Rows(frm.ListView2), Function(r) r(0) = "ST饮料" AndAlso r(1) = "ST一号仓")
+                   ' the detail of ST103: bought 5 into ST一号仓, sold 2; the open purchase of ST101 is not counted
+                   frm.TabControl1.SelectedIndex = 2
+                   frm.TextBox1.Text = "ST103"
+                   frm.Button1.PerformClick()
+                   Dim moves As List(Of String()) = Session.Rows(frm.ListView3).Where(Function(r) r.Length > 14).ToList()
+                   Assert.Equal({"STCG0001|采购|5.00|0|ST一号仓", "STXS0001|销售|0|2.00| "},
+                                moves.Where(Function(r) r(0) <> "合计:").Select(Function(r) String.Join("|", r(14), r(13), r(6), r(8), r(12))).ToArray())
+                   frm.TextBox1.Text = "ST101"
+                   frm.Button1.PerformClick()
+                   Assert.DoesNotContain(Session.Rows(frm.ListView3), Function(r) r.Length > 14 AndAlso r(14) = "STCG0002")
+                   frm.TextBox1.Text = "ST103"
+                   frm.Button1.PerformClick()
+                   Dim lines As Integer = -1
+                   Ui.OnShown(Of frmPosStockEditIn)(Sub(ed)
+                                                        lines = ed.ListView1.Items.Count
+                                                        Assert.False(ed.Button1.Enabled)
+                                                        ed.Button2.PerformClick()
+                                                    End Sub)
+                   For Each it As ListViewItem In frm.ListView3.Items
+                       it.Selected = (it.SubItems.Count > 14 AndAlso it.SubItems(14).Text = "STCG0001")
+                   Next
+                   frm.Button3.PerformClick()
+                   Assert.Equal(1, lines)
+                   frm.Close()
+               End Sub)
+    End Sub
 End Class

@@ -27,3 +27,13 @@ insert into Pos_Stock_Bill (Bill_No, Chain_No, Pos_No, BType, BillState, Made_Ti
 values ('STCG0002', '001', '', '采购', 0, localtimestamp, 'admin', 'ST01', 'ST饮料批发公司', 'ST张库管', 'ST一号仓', 3, 7.5);
 insert into Pos_Stock_List (BListNo, Bill_Type, Item_No, Item_Name, Item_Type, Item_Unite, Item_Price, Item_Count, Item_Value, DepotName)
 select List_No, 'CG', 'ST101', 'ST可乐', 'ST饮料', '瓶', 2.5, 3, 7.5, 'ST一号仓' from Pos_Stock_Bill where Bill_No = 'STCG0002';
+-- A settled bill of outlet ST9 (commission rate 10 %) sold by ST提成员: two items, 90.00 after
+-- discount; the first item pays 5.00 per bill line, the second 20 % of its value.
+insert into Pos_Infor (Pos_No, Pos_Name, Chain_No, Pos_RetRate) values ('ST9', 'ST柜台', '001', 10);
+insert into Bill_Main (Chain_No, Bill_No, Made_Man, Made_Time, Reck_Time, Custom_Count, Item_Count, Item_Value, Item_RateVal,
+                       AllBillValue, Item_FactPay, Bill_State, Pay_Cash, Reck_Man, Pos_No, Pos_Name, ReturnMan)
+values ('001', 'STB0001', 'admin', localtimestamp, localtimestamp, 2, 3, 100, 90, 90, 90, '已结', 90, 'admin', 'ST9', 'ST柜台', 'ST提成员');
+insert into Bill_Item (BListNo, Trade_Date, Item_No, Item_Name, Item_Unite, Item_Price, Item_Count, Item_Rate, Item_Value, Item_TypeName, ReturnVal, ReturnPer)
+select List_No, localtimestamp, 'ST201', 'ST洗车', '次', 40, 1, 90, 40, 'ST服务', 5, 0 from Bill_Main where Bill_No = 'STB0001'
+union all
+select List_No, localtimestamp, 'ST202', 'ST打蜡', '次', 30, 2, 90, 60, 'ST服务', 0, 20 from Bill_Main where Bill_No = 'STB0001';
