@@ -1011,6 +1011,18 @@ begin
 end $$;
 create trigger vip_main_delete after delete on VIP_Main for each row execute function vip_main_delete();
 
+-- Deleting a member type deletes what belongs to it (frmVipType says so): its branches, its
+-- discount modules with their price rows, and its commission rates.
+create function vip_type_delete() returns trigger language plpgsql as $$
+begin
+    delete from VIP_Type_Chain where Type_Name = old.Type_Name;
+    delete from VIP_Type_PriceCase where VIP_Type = old.Type_Name;
+    delete from VIP_Type_List where Type_Name = old.Type_Name;
+    delete from Commiss_Type where Type_Name = old.Type_Name;
+    return old;
+end $$;
+create trigger vip_type_delete after delete on VIP_Type for each row execute function vip_type_delete();
+
 -- frmLoadLimit only updates Use_Flag, so a new group gets one row per menu key, all off.
 create function user_group_insert() returns trigger language plpgsql as $$
 begin

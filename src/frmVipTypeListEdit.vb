@@ -203,7 +203,7 @@ Public Class frmVipTypeListEdit
 
         If m_blnNewFlag = True Then
             sqlstr = "Select Modul_Name From VIP_Type_List Where Type_Name='" + Trim(TextBox1.Text).Replace("'", "''") _
-                     + "' And Modul_Name='" + Trim(TextBox2.Text).Replace("'", "''") + "' And Chain_No='" + Trim(TextBox8.Text).Replace("'", "''") + "'"
+                     + "' And Modul_Name='" + Trim(TextBox2.Text).Replace("'", "''") + "' And Chain_No='" + Trim(strSubChainNo).Replace("'", "''") + "'"
             mds = GetDateSet(sqlstr, True)
             If Not (mds Is Nothing) Then
                 If mds.Tables.Count > 0 Then
@@ -227,7 +227,7 @@ Public Class frmVipTypeListEdit
             ' The insert is wrapped in a server-side existence test on the same three keys, so a
             ' row added after the check above still cannot be inserted twice.
             sqlstr = "If Not Exists(Select Modul_Name From VIP_Type_List Where Type_Name='" + Trim(TextBox1.Text).Replace("'", "''") _
-                    + "' And Modul_Name='" + Trim(TextBox2.Text).Replace("'", "''") + "' And Chain_No='" + Trim(TextBox8.Text).Replace("'", "''") + "') " + sqlstr
+                    + "' And Modul_Name='" + Trim(TextBox2.Text).Replace("'", "''") + "' And Chain_No='" + Trim(strSubChainNo).Replace("'", "''") + "') " + sqlstr
 
             SaveItem = RunCommSql(sqlstr, False, False)
 
@@ -236,7 +236,7 @@ Public Class frmVipTypeListEdit
         End If
 
         sqlstr = "Select Modul_Name From VIP_Type_List Where Type_Name='" + Trim(TextBox1.Text).Replace("'", "''") _
-                 + "' And Modul_Name='" + Trim(TextBox2.Text).Replace("'", "''") + "' And Chain_No='" + Trim(TextBox8.Text).Replace("'", "''")
+                 + "' And Modul_Name='" + Trim(TextBox2.Text).Replace("'", "''") + "' And Chain_No='" + Trim(strSubChainNo).Replace("'", "''")
         ' Excludes the row being edited, so saving a module under its own name is not treated as a
         ' duplicate. m_strListNo is joined unquoted and must be numeric.
         sqlstr = sqlstr + "' And List_No<>" + Trim(m_strListNo)
