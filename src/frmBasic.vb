@@ -166,7 +166,6 @@ Err_RefreshItemList:
     Private Sub ListView1_SelectedIndexChanged(ByVal sender As Object, ByVal e As System.EventArgs) Handles ListView1.SelectedIndexChanged
         If Me.ListView1.SelectedItems.Count > 0 Then
             m_strBasicType = Trim(Me.ListView1.SelectedItems(0).Text)
-            Me.GroupBox2.Text = m_strBasicType
             Call RefreshItemList(m_strBasicType)
         End If
     End Sub

@@ -246,9 +246,9 @@ Partial Class frmReportSMSSendDoc
         Me.GroupBox3.Controls.Add(Me.TextBox1)
         Me.GroupBox3.Controls.Add(Me.ComboBox1)
         Me.GroupBox3.Controls.Add(Me.Label1)
-        Me.GroupBox3.Location = New System.Drawing.Point(442, 43)
+        Me.GroupBox3.Location = New System.Drawing.Point(442, 50)
         Me.GroupBox3.Name = "GroupBox3"
-        Me.GroupBox3.Size = New System.Drawing.Size(558, 260)
+        Me.GroupBox3.Size = New System.Drawing.Size(558, 253)
         Me.GroupBox3.TabIndex = 18
         Me.GroupBox3.TabStop = False
         Me.GroupBox3.Text = "短信内容"
@@ -256,7 +256,7 @@ Partial Class frmReportSMSSendDoc
         'Label2
         '
         Me.Label2.AutoSize = True
-        Me.Label2.Location = New System.Drawing.Point(8, 238)
+        Me.Label2.Location = New System.Drawing.Point(8, 232)
         Me.Label2.Name = "Label2"
         Me.Label2.Size = New System.Drawing.Size(95, 12)
         Me.Label2.TabIndex = 3
@@ -269,7 +269,7 @@ Partial Class frmReportSMSSendDoc
         Me.TextBox1.Multiline = True
         Me.TextBox1.Name = "TextBox1"
         Me.TextBox1.ScrollBars = System.Windows.Forms.ScrollBars.Vertical
-        Me.TextBox1.Size = New System.Drawing.Size(542, 186)
+        Me.TextBox1.Size = New System.Drawing.Size(542, 180)
         Me.TextBox1.TabIndex = 2
         '
         'ComboBox1

@@ -222,14 +222,15 @@ Partial Class frmVoucherList
         Me.ListView1.BackColor = System.Drawing.Color.White
         Me.ListView1.Columns.AddRange(New System.Windows.Forms.ColumnHeader() {Me.ColumnHeader1, Me.ColumnHeader2, Me.ColumnHeader3, Me.ColumnHeader4, Me.ColumnHeader5})
         Me.ListView1.Cursor = System.Windows.Forms.Cursors.Hand
-        Me.ListView1.Dock = System.Windows.Forms.DockStyle.Fill
         Me.ListView1.FullRowSelect = True
         Me.ListView1.GridLines = True
         Me.ListView1.HeaderStyle = System.Windows.Forms.ColumnHeaderStyle.Nonclickable
         Me.ListView1.HideSelection = False
         Me.ListView1.LargeImageList = Me.ImageList1
+        Me.ListView1.Location = New System.Drawing.Point(0, 0)
         Me.ListView1.MultiSelect = False
         Me.ListView1.Name = "ListView1"
+        Me.ListView1.Size = New System.Drawing.Size(992, 508)
         Me.ListView1.SmallImageList = Me.ImageList1
         Me.ListView1.TabIndex = 1
         Me.ListView1.UseCompatibleStateImageBehavior = False
@@ -276,10 +277,9 @@ Partial Class frmVoucherList
         Me.GroupBox3.Controls.Add(Me.DateTimePickerA1)
         Me.GroupBox3.Controls.Add(Me.LabelA6)
         Me.GroupBox3.Controls.Add(Me.DateTimePickerA2)
-        Me.GroupBox3.Dock = System.Windows.Forms.DockStyle.Bottom
-        Me.GroupBox3.Location = New System.Drawing.Point(0, 510)
+        Me.GroupBox3.Location = New System.Drawing.Point(0, 504)
         Me.GroupBox3.Name = "GroupBox3"
-        Me.GroupBox3.Size = New System.Drawing.Size(992, 56)
+        Me.GroupBox3.Size = New System.Drawing.Size(992, 62)
         Me.GroupBox3.TabIndex = 2
         Me.GroupBox3.TabStop = False
         '
@@ -404,14 +404,15 @@ Partial Class frmVoucherList
         Me.ListView2.BackColor = System.Drawing.Color.White
         Me.ListView2.Columns.AddRange(New System.Windows.Forms.ColumnHeader() {Me.ColumnHeader6, Me.ColumnHeader7, Me.ColumnHeader8, Me.ColumnHeader9, Me.ColumnHeader10, Me.ColumnHeader11, Me.ColumnHeader12, Me.ColumnHeader13, Me.ColumnHeader14, Me.ColumnHeader15, Me.ColumnHeader16})
         Me.ListView2.Cursor = System.Windows.Forms.Cursors.Hand
-        Me.ListView2.Dock = System.Windows.Forms.DockStyle.Fill
         Me.ListView2.FullRowSelect = True
         Me.ListView2.GridLines = True
         Me.ListView2.HeaderStyle = System.Windows.Forms.ColumnHeaderStyle.Nonclickable
         Me.ListView2.HideSelection = False
         Me.ListView2.LargeImageList = Me.ImageList1
+        Me.ListView2.Location = New System.Drawing.Point(0, 0)
         Me.ListView2.MultiSelect = False
         Me.ListView2.Name = "ListView2"
+        Me.ListView2.Size = New System.Drawing.Size(992, 508)
         Me.ListView2.SmallImageList = Me.ImageList1
         Me.ListView2.TabIndex = 1
         Me.ListView2.UseCompatibleStateImageBehavior = False
@@ -488,10 +489,9 @@ Partial Class frmVoucherList
         Me.GroupBox4.Controls.Add(Me.ComboBoxB2)
         Me.GroupBox4.Controls.Add(Me.LabelB6)
         Me.GroupBox4.Controls.Add(Me.TextBoxB3)
-        Me.GroupBox4.Dock = System.Windows.Forms.DockStyle.Bottom
-        Me.GroupBox4.Location = New System.Drawing.Point(0, 510)
+        Me.GroupBox4.Location = New System.Drawing.Point(0, 504)
         Me.GroupBox4.Name = "GroupBox4"
-        Me.GroupBox4.Size = New System.Drawing.Size(992, 56)
+        Me.GroupBox4.Size = New System.Drawing.Size(992, 62)
         Me.GroupBox4.TabIndex = 2
         Me.GroupBox4.TabStop = False
         '

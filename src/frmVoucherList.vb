@@ -29,6 +29,14 @@ Public Class frmVoucherList
         GroupBox1.Width = ClientSize.Width - GroupBox1.Left
         TabControl1.Width = ClientSize.Width - TabControl1.Left
         TabControl1.Height = ClientSize.Height - TabControl1.Top
+        GroupBox3.Top = TabPage1.ClientSize.Height - GroupBox3.Height
+        GroupBox3.Width = TabPage1.ClientSize.Width
+        ListView1.Width = TabPage1.ClientSize.Width
+        ListView1.Height = GroupBox3.Top
+        GroupBox4.Top = GroupBox3.Top
+        GroupBox4.Width = GroupBox3.Width
+        ListView2.Width = ListView1.Width
+        ListView2.Height = ListView1.Height
 
         Exit Sub
 L0:
