@@ -17,12 +17,16 @@ Public Class PosTests
         main_ParamList.m_strLocalPosNo = "P901"
         main_ParamList.m_strLocalPosName = "测试前台"
         main_ParamList.m_intReckPayForAutoRound = 0
+        SetModules(True)
+    End Sub
+
+    Private Shared Sub SetModules(ByVal blnOn As Boolean)
         Dim f As New frmSystemModulSet
         f.Show()
         f.ListView1.Items.Cast(Of ListViewItem)().First(Function(i) i.Text = "001").Selected = True
         GetType(frmSystemModulSet).GetMethod("ListView1_Click", BindingFlags.NonPublic Or BindingFlags.Instance).Invoke(f, {f.ListView1, EventArgs.Empty})
-        f.CheckFlag2.Checked = True
-        f.CheckFlag3.Checked = True
+        f.CheckFlag2.Checked = blnOn
+        f.CheckFlag3.Checked = blnOn
         f.Button5.PerformClick()
         f.Close()
         Session.CallMain("RefreshUserLimit")
@@ -38,6 +42,22 @@ Public Class PosTests
     Private Shared Function Cell(ByVal lv As ListView, ByVal first As String, ByVal column As Integer) As String
         Return Session.Rows(lv).First(Function(r) r(0).Trim() = first)(column).Trim()
     End Function
+
+    <Fact(Skip:="through the menus: frmMain.3 (the start and the rights) joins the build once frmChain and frmLoadPswd exist")>
+    Public Sub BusinessMenusShowOnlyWhileTheBranchsBusinessModulesAreOn()
+        Ui.Run(Sub()
+                   Start()
+                   SetModules(False)
+                   Assert.False(Session.Main.营业系统ToolStripMenuItem.Available)
+                   Assert.False(Session.Main.ToolStripButton6.Available)
+                   Session.Main.营业账单管理ToolStripMenuItem.PerformClick()
+                   Assert.Null(Session.OpenForm(Of frmBillMain)())
+                   SetModules(True)
+                   Assert.True(Session.Main.营业系统ToolStripMenuItem.Available)
+                   Assert.True(Session.Main.ToolStripButton9.Available)
+                   Assert.NotNull(OpenChild(Of frmBillMain)(Session.Main.ToolStripButton6))
+               End Sub)
+    End Sub
 
     <Fact(Skip:="through the menus: frmMain.3 (the start and the rights) joins the build once frmChain and frmLoadPswd exist")>
     Public Sub BillDeskOpensABillAndSettlesItWithCashAndTheMemberCard()
@@ -73,9 +93,13 @@ Public Class PosTests
                                                   r.Button1.PerformClick()
                                                   r.TextBox11.Text = "30"
                                                   r.TextBox14.Text = "57"
-                                                  r.CheckBox1.Checked = False
-                                                  r.Button1.PerformClick()
+                                                  r.Button1.PerformClick()      'settled, the receipt printed
                                               End Sub)
+                   Dim receipt As List(Of String()) = Nothing
+                   Ui.OnShown(Of frmBillPrint)(Sub(p)
+                                                   receipt = Session.Rows(p.ListView1)
+                                                   p.Button1.PerformClick()
+                                               End Sub)
                    desk.Button4.PerformClick()                                     '1.开单
                    Assert.Equal("77/77/77", due)
                    Assert.Contains("付款金额不足,不能结账！" & vbCr & vbCr & "应收金额:77, 已付金额:10", Ui.Messages.Select(Function(m) m.Replace(vbLf, "")))
@@ -83,6 +107,9 @@ Public Class PosTests
                    Assert.Equal("已结/P901/77.00/20.00/57.00/PK901", DataHost.Scalar("select Bill_State || '/' || Pos_No || '/' || Item_FactPay || '/' || Pay_Cash || '/' || Pay_VIP || '/' || VIP_SubNo from Bill_Main where Bill_No = '" & billNo & "'"))
                    Assert.Equal("测试可乐 3.00 9.00 27.00/测试洗车 1.00 50.00 50.00", DataHost.Scalar("select string_agg(i.Item_Name || ' ' || i.Item_Count || ' ' || i.Item_Price || ' ' || i.Item_Value, '/' order by i.Item_No) from Bill_Item i join Bill_Main m on m.List_No = i.BListNo where m.Bill_No = '" & billNo & "'"))
                    Assert.Equal(balance - 57, CDec(DataHost.Scalar("select VIP_LiftSum from VIP_Main where VIP_No = 'PV901'")))
+                   Assert.Equal({"测试洗车", "1", "50"}, receipt(0))
+                   Assert.Equal({"测试可乐", "3", "27"}, receipt(1))
+                   Assert.Contains(receipt, Function(r) r(0) = "实收金额: 77" And r(1) = "=>现金:20 会员卡:57")
                    Assert.DoesNotContain(billNo, Session.Rows(desk.ListView1).Select(Function(r) r(0)))
                    desk.Close()
                End Sub)
