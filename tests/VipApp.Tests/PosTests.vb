@@ -162,7 +162,7 @@ Public Class PosTests
     End Sub
 
     <Fact(Skip:="through the menus: frmMain.3 (the start and the rights) joins the build once frmChain and frmLoadPswd exist")>
-    Public Sub CashierReportShowsTheTakingsPerPayment()
+    Public Sub CashierReportShowsTheTakingsPerPaymentAndPrintsInPosFormat()
         Ui.Run(Sub()
                    Start()
                    Dim frm As frmBillReckReport = OpenChild(Of frmBillReckReport)(Session.Main.ToolStripButton7)    '收银报告
@@ -172,6 +172,13 @@ Public Class PosTests
                    Assert.Equal("93", Cell(frm.ListView2, "现金", 1))
                    Assert.Equal("50", Cell(frm.ListView2, "会员卡", 1))
                    Assert.Equal("0", Cell(frm.ListView2, "信用卡", 1))
+                   Dim shown As String = ""
+                   Ui.OnShown(Of frmPrintPos)(Sub(p)
+                                                  shown = p.LabelReport1.Text & Session.Rows(p.m_objListView).Count
+                                                  p.ButtonX3.PerformClick()
+                                              End Sub)
+                   frm.Button2.PerformClick()                                      '打印: POS format
+                   Assert.Equal("[收银报告]打印选项..." & frm.ListView2.Items.Count, shown)
                    frm.Close()
                End Sub)
     End Sub
