@@ -26,8 +26,8 @@ Public Class StockTests
     End Sub
 
     ''' <summary>Clicks a menu item of 营业系统 and gives back the window it opened, loaded.</summary>
-    Private Shared Function OpenChild(Of T As Form)(ByVal item As String) As T
-        Session.ClickMenu(item)
+    Private Shared Function OpenChild(Of T As Form)(ByVal item As ToolStripItem) As T
+        item.PerformClick()
         Ui.Pump(600)
         Return Session.OpenForm(Of T)()
     End Function
@@ -99,7 +99,7 @@ Public Class StockTests
                                                   f.Button5.PerformClick()
                                                   Return True
                                               End Function)
-                   Session.ClickMenu("销售人员管理ToolStripMenuItem")
+                   Session.Main.销售人员管理ToolStripMenuItem.PerformClick()
                    Assert.Single(rows.Where(Function(r) r(1) = "ST王小二" AndAlso r(3) = "13900000001"))
                    Assert.Contains("已经存在营销员名为 ST王小二 的信息！", Ui.Messages)
                    Assert.Equal("1", DataHost.Scalar("select count(*) from Pos_Saler where Saler_Name = 'ST王小二'"))
@@ -110,7 +110,7 @@ Public Class StockTests
     Public Sub WarehousesAreAddedRenamedAndDeleted()
         Ui.Run(Sub()
                    Start()
-                   Dim frm As frmPosDepot = OpenChild(Of frmPosDepot)("仓库信息设置ToolStripMenuItem")
+                   Dim frm As frmPosDepot = OpenChild(Of frmPosDepot)(Session.Main.仓库信息设置ToolStripMenuItem)
                    frm.TextBox1.Text = "ST二号仓"
                    frm.Button2.PerformClick()
                    frm.TextBox1.Text = "ST一号仓"
@@ -133,7 +133,7 @@ Public Class StockTests
     Public Sub PurchasesAndReturnsMoveTheStockOnlyWhenApproved()
         Ui.Run(Sub()
                    Start()
-                   Dim frm As frmPosStock = OpenChild(Of frmPosStock)("采购管理ToolStripMenuItem")
+                   Dim frm As frmPosStock = OpenChild(Of frmPosStock)(Session.Main.采购管理ToolStripMenuItem)
                    Dim cola As Decimal = Lave("ST101"), sprite As Decimal = Lave("ST102")
 
                    ' 采购入库: two items, approved (the question is answered Yes)
@@ -188,7 +188,7 @@ Public Class StockTests
     Public Sub StockOnHandShowsEachItemAndEachWarehouse()
         Ui.Run(Sub()
                    Start()
-                   Dim frm As frmPosStockFind = OpenChild(Of frmPosStockFind)("库存查询表ToolStripMenuItem")
+                   Dim frm As frmPosStockFind = OpenChild(Of frmPosStockFind)(Session.Main.库存查询表ToolStripMenuItem)
                    frm.TextBox1.Text = "ST103"
                    frm.Button1.PerformClick()
                    ' 5 bought, 2 sold: 3 on hand at 1.00, below the lower limit of 5
@@ -211,7 +211,7 @@ Public Class StockTests
     Public Sub SuppliersAreAddedEditedDeletedAndShowTheirAccount()
         Ui.Run(Sub()
                    Start()
-                   Dim frm As frmPosCompany = OpenChild(Of frmPosCompany)("供应商信息管理ToolStripMenuItem")
+                   Dim frm As frmPosCompany = OpenChild(Of frmPosCompany)(Session.Main.供应商信息管理ToolStripMenuItem)
                    Ui.OnShown(Of frmPosCompanyEdit)(Sub(e)
                                                         e.TextBox3.Text = "ST02"
                                                         e.TextBox4.Text = "ST矿泉水厂"
@@ -255,7 +255,7 @@ Public Class StockTests
     Public Sub SupplierAccountListsTheBillsAndGoodsAndOpensABill()
         Ui.Run(Sub()
                    Start()
-                   Dim frm As frmPosCompanyDubt = OpenChild(Of frmPosCompanyDubt)("供应商往来帐ToolStripMenuItem")
+                   Dim frm As frmPosCompanyDubt = OpenChild(Of frmPosCompanyDubt)(Session.Main.供应商往来帐ToolStripMenuItem)
                    frm.ComboBox1.Text = "ST01|ST饮料批发公司"
                    frm.Button1.PerformClick()
                    ' payable 5.00, paid 2.00, owed 3
@@ -285,7 +285,7 @@ Public Class StockTests
     Public Sub SalesCommissionPerBillAndPerItemOpenTheBill()
         Ui.Run(Sub()
                    Start()
-                   Dim frm As frmPosSalerReport = OpenChild(Of frmPosSalerReport)("销售人员销售提成表ToolStripMenuItem")
+                   Dim frm As frmPosSalerReport = OpenChild(Of frmPosSalerReport)(Session.Main.销售人员销售提成表ToolStripMenuItem)
                    frm.Button1.PerformClick()
                    ' 90.00 after discount at the outlet's 10 %
                    Assert.Equal({"ST提成员", "10%", "9"}, Row(frm.ListView1, "STB0001").Skip(2).Take(3).ToArray())
@@ -298,7 +298,7 @@ Public Class StockTests
                    frm.Button6.PerformClick()
                    Assert.Equal("True", state)
                    frm.Close()
-                   Dim lst As frmPosSalerReportList = OpenChild(Of frmPosSalerReportList)("销售人员项目提成表ToolStripMenuItem")
+                   Dim lst As frmPosSalerReportList = OpenChild(Of frmPosSalerReportList)(Session.Main.销售人员项目提成表ToolStripMenuItem)
                    lst.Button1.PerformClick()
                    ' per item: 5.00 fixed for ST201, 20 % of 54.00 after discount for ST202
                    Dim items As List(Of String()) = Session.Rows(lst.ListView1).Where(Function(r) r(0) = "STB0001").ToList()
@@ -312,7 +312,7 @@ Public Class StockTests
     Public Sub StockLedgerShowsApprovedMovementsAndOpensTheirBills()
         Ui.Run(Sub()
                    Start()
-                   Dim frm As frmPosStockDubt = OpenChild(Of frmPosStockDubt)("库存帐报表ToolStripMenuItem")
+                   Dim frm As frmPosStockDubt = OpenChild(Of frmPosStockDubt)(Session.Main.库存帐报表ToolStripMenuItem)
                    frm.Button1.PerformClick()
                    Assert.NotNull(Row(frm.ListView1, "ST一号仓"))
                    frm.TabControl1.SelectedIndex = 1
