@@ -883,9 +883,12 @@ select t.Chain_No, c.Chain_Name, t.HotelDate,
   left join Chain_Infor c on c.Chain_No = t.Chain_No
  group by t.Chain_No, c.Chain_Name, t.HotelDate;
 
--- Night-audit figures per branch, day and row kind.
+-- Night-audit figures per branch, day and row kind. The average rates (5-7) count with their
+-- rooms (OtherDayVal), so that SumDayVal / SumOtherDayVal is the average rate of a period.
 create view TV_GPReportTJ as
-select Chain_No, TempID, HotelDay, sum(TempDayVal) as SumDayVal, sum(OtherDayVal) as SumOtherDayVal
+select Chain_No, TempID, HotelDay,
+       sum(case when TempID in (5, 6, 7) then TempDayVal * OtherDayVal else TempDayVal end) as SumDayVal,
+       sum(OtherDayVal) as SumOtherDayVal
   from QUAVOTIX_QUAVOTIX_HotelDayReport
  group by Chain_No, TempID, HotelDay;
 
@@ -999,8 +1002,9 @@ begin
        and i.Type_ListNo in (select List_No from Item_Type where Chain_No = b.Chain_No);
 end $$;
 
--- A room booking for a member card: the member's data are copied from the card, the price is
--- the member price of the card's type (VIP_Type_List), else the room type's list price.
+-- A room booking for a member card, made in the program (TradeType 1, 系统; the website's are 0):
+-- the member's data are copied from the card, the price is the member price of the card's type
+-- (VIP_Type_List), else the room type's list price.
 create procedure Web_RoomCheckIn(p_chain_no varchar, p_sub_no varchar, p_room_no varchar,
                                  p_start timestamp, p_end timestamp, p_remarks varchar)
 language sql as $$
@@ -1008,7 +1012,7 @@ language sql as $$
            Room_No, Room_Type, Room_Price, CheckIn_Time, CancelTime, Stay_Days, Remarks,
            VIP_SubNo, VIP_SubName, VIP_SubTelNo, VIP_SubIDType, VIP_SubIDNo, VIP_SubSex,
            VIP_SubArea, VIP_SubAddres, VIP_SubNation, VIP_SubBorth)
-    select localtimestamp, 0, 0, 0, 0, p_chain_no, p_room_no, r.Type_Name,
+    select localtimestamp, 1, 0, 0, 0, p_chain_no, p_room_no, r.Type_Name,
            coalesce((select l.Modul_Price from VIP_Type_List l join VIP_Main m on m.VIP_Type = l.Type_Name
                       where m.VIP_No = i.VIP_No and l.Modul_Name = r.Type_Name and l.Chain_No = p_chain_no limit 1),
                     (select t.Room_Price from QUAVOTIX_Room_Type t

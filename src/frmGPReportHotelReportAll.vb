@@ -554,9 +554,9 @@ L1:
     Private Sub Button4_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles Button4.Click
         On Error GoTo L0
         Dim stChild As Form
-        ' If a day report window is already among MdiChildren, it is brought forward and maximized
-        ' instead of opening a second one.
-        For Each stChild In MdiChildren
+        ' If a day report window is already among frmMain's MdiChildren, it is brought forward and
+        ' maximized instead of opening a second one.
+        For Each stChild In frmMain.MdiChildren
             If TypeOf stChild Is frmGPReportHotelDay Then
                 stChild.Activate()
                 stChild.WindowState = FormWindowState.Maximized
@@ -576,7 +576,7 @@ L0:
     Private Sub Button5_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles Button5.Click
         On Error GoTo L0
         Dim form As Form
-        For Each form In MdiChildren
+        For Each form In frmMain.MdiChildren
             If TypeOf form Is frmGPReportSitedList Then
                 form.Activate()
                 form.WindowState = FormWindowState.Maximized

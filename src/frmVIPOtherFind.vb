@@ -150,9 +150,9 @@ L0:
         'On Error GoTo L0
         If Me.ListView2.Items.Count > 0 Then
             If Me.ListView2.SelectedItems.Count > 0 Then
-                ' The first column holds VIP_No. Setting the flag tells the caller a member was
-                ' chosen.
-                m_strSelVIPSubNo = Trim(Me.ListView2.SelectedItems(0).Text)
+                ' The second column holds the card number Sub_No (the first is the account VIP_No).
+                ' Setting the flag tells the caller a member was chosen.
+                m_strSelVIPSubNo = Trim(Me.ListView2.SelectedItems(0).SubItems(1).Text)
                 m_blnUpdateFlag = True
                 Me.Close()
             End If
