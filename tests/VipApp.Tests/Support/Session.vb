@@ -71,9 +71,10 @@ Public NotInheritable Class Session
                                End Function)
     End Sub
 
-    ''' <summary>Clicks one of frmMain's menu items or toolbar buttons by its name.</summary>
+    ''' <summary>Clicks one of frmMain's menu items or toolbar buttons by its name (Friend, so not late-bound).</summary>
     Public Shared Sub ClickMenu(ByVal itemName As String)
-        CType(CallByName(Main, itemName, CallType.Get), ToolStripItem).PerformClick()
+        Dim item As PropertyInfo = GetType(frmMain).GetProperty(itemName, BindingFlags.NonPublic Or BindingFlags.Public Or BindingFlags.Instance)
+        CType(item.GetValue(Main), ToolStripItem).PerformClick()
     End Sub
 
     ''' <summary>The open form of type T (an MDI child or a dialog), or Nothing.</summary>
