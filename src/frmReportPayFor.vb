@@ -979,7 +979,7 @@ GSCreateErr:
             ' that moment. They show the current selections even if those were changed without
             ' querying again.
             Call RefreshPOSPrintView()
-            Dim frmTemp As New frmPOSPrinter
+            Dim frmTemp As New frmPrintPos
             frmTemp.m_objListView = ListViewT
             frmTemp.m_strReportTitle = Me.Text
             frmTemp.ShowDialog()
