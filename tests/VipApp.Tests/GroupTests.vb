@@ -6,7 +6,6 @@ Imports System.Reflection
 ''' of tests/data/group.sql.
 ''' </summary>
 Public Class GroupTests
-    Private Const Waiting As String = "through the menus: the start (frmMain.3) and frmMain.4 join the build once every form they create exists"
     Private Shared ReadOnly m_datDay As New Date(2024, 3, 15)
 
     Private Shared Function Open(Of T As Form)(ByVal item As String) As T
@@ -24,7 +23,7 @@ Public Class GroupTests
         Return Session.Rows(CType(frm.Controls.Find("ListView1", True)(0), ListView))
     End Function
 
-    <Fact(Skip:=Waiting)>
+    <Fact>
     Public Sub BranchDayReportShowsTheNightAuditAndTheTopUps()
         Ui.Run(Sub()
                    Session.Start()
@@ -38,7 +37,7 @@ Public Class GroupTests
                End Sub)
     End Sub
 
-    <Fact(Skip:=Waiting)>
+    <Fact>
     Public Sub StayAccountsListTheRoomsAndTheirTotals()
         Ui.Run(Sub()
                    Session.Start()
@@ -48,7 +47,7 @@ Public Class GroupTests
                End Sub)
     End Sub
 
-    <Fact(Skip:=Waiting)>
+    <Fact>
     Public Sub PayUpsOfTheBranch()
         Ui.Run(Sub()
                    Session.Start()
@@ -58,7 +57,7 @@ Public Class GroupTests
                End Sub)
     End Sub
 
-    <Fact(Skip:=Waiting)>
+    <Fact>
     Public Sub ReversalsOfTheBranch()
         Ui.Run(Sub()
                    Session.Start()
@@ -68,7 +67,7 @@ Public Class GroupTests
                End Sub)
     End Sub
 
-    <Fact(Skip:=Waiting)>
+    <Fact>
     Public Sub RateChangesAboveAPrice()
         Ui.Run(Sub()
                    Session.Start()
@@ -80,7 +79,7 @@ Public Class GroupTests
                End Sub)
     End Sub
 
-    <Fact(Skip:=Waiting)>
+    <Fact>
     Public Sub RoomChangesFoundByTheirRemark()
         Ui.Run(Sub()
                    Session.Start()
@@ -91,7 +90,7 @@ Public Class GroupTests
                End Sub)
     End Sub
 
-    <Fact(Skip:=Waiting)>
+    <Fact>
     Public Sub RoomStatesCountedByStateAndType()
         Ui.Run(Sub()
                    Session.Start()
@@ -104,7 +103,7 @@ Public Class GroupTests
                End Sub)
     End Sub
 
-    <Fact(Skip:=Waiting)>
+    <Fact>
     Public Sub PriceCasesOfABranchRoomType()
         Dim types As List(Of String()) = Nothing
         Dim cases As List(Of String()) = Nothing
@@ -123,7 +122,7 @@ Public Class GroupTests
         Assert.Equal({"10月01日|260|√|应用|X|国庆价", "周六|220|√|正常|√|周末价"}, cases.Select(Function(r) String.Join("|", r)))
     End Sub
 
-    <Fact(Skip:=Waiting)>
+    <Fact>
     Public Sub TransferStateOfTheBranches()
         Ui.Run(Sub()
                    DataHost.EnsureStarted()
@@ -140,7 +139,7 @@ Public Class GroupTests
                End Sub)
     End Sub
 
-    <Fact(Skip:=Waiting)>
+    <Fact>
     Public Sub GroupAnalysisPerBranchAndItsDrillDowns()
         Ui.Run(Sub()
                    Session.Start()
@@ -161,7 +160,7 @@ Public Class GroupTests
                End Sub)
     End Sub
 
-    <Fact(Skip:=Waiting)>
+    <Fact>
     Public Sub RoomBoardShowsTheRoomsAndBooksAFreeRoomForAMember()
         Dim saved As String = ""
         Dim refused As String = ""
@@ -228,7 +227,7 @@ Public Class GroupTests
             "select string_agg(Chain_No||'/'||Room_No||'/'||Room_Type||'/'||Room_Price||'/'||VIP_SubNo||'/'||VIP_SubName||'/'||TradeType||'/'||BillState, ',') from Web_Order_Inform where TradeType = 1 and CheckIn_Time = current_date"))
     End Sub
 
-    <Fact(Skip:=Waiting)>
+    <Fact>
     Public Sub CentralBookingsByFilterViewedAndCancelled()
         Dim shown As String = ""
         Ui.Run(Sub()
@@ -263,7 +262,7 @@ Public Class GroupTests
         GetType(Control).GetMethod("OnDoubleClick", BindingFlags.NonPublic Or BindingFlags.Instance).Invoke(frm.ListView1, {EventArgs.Empty})
     End Sub
 
-    <Fact(Skip:=Waiting)>
+    <Fact>
     Public Sub FundApplicationRegisteredSubmittedApprovedOnFourLevelsAndDeleted()
         Const strTitle As String = "集团测试打印纸"
         Dim groups As New List(Of String)
