@@ -16,7 +16,7 @@ Public Class StockTests
         Session.Start()
         Dim f As New frmSystemModulSet
         f.Show()
-        f.ListView1.Items.Cast(Of ListViewItem)().First(Function(i) i.Text = "001").Selected = True
+        SelectRow(f.ListView1, "001")
         GetType(frmSystemModulSet).GetMethod("ListView1_Click", BindingFlags.NonPublic Or BindingFlags.Instance).Invoke(f, {f.ListView1, EventArgs.Empty})
         f.CheckFlag3.Checked = blnStockModule
         f.Button5.PerformClick()
@@ -65,7 +65,7 @@ Public Class StockTests
         Next
     End Sub
 
-    <Fact(Skip:="through the menus: frmMain's handler pieces join the build once every form they create exists")>
+    <Fact>
     Public Sub StockMenusShowOnlyWithTheStockModule()
         Ui.Run(Sub()
                    Start(False)
@@ -77,7 +77,7 @@ Public Class StockTests
                End Sub)
     End Sub
 
-    <Fact(Skip:="through the menus: frmMain's handler pieces join the build once every form they create exists")>
+    <Fact>
     Public Sub SalesStaffAreAddedAndADuplicateNameIsRefused()
         Ui.Run(Sub()
                    Start()
@@ -106,7 +106,7 @@ Public Class StockTests
                End Sub)
     End Sub
 
-    <Fact(Skip:="through the menus: frmMain's handler pieces join the build once every form they create exists")>
+    <Fact>
     Public Sub WarehousesAreAddedRenamedAndDeleted()
         Ui.Run(Sub()
                    Start()
@@ -129,7 +129,7 @@ Public Class StockTests
                End Sub)
     End Sub
 
-    <Fact(Skip:="through the menus: frmMain's handler pieces join the build once every form they create exists")>
+    <Fact>
     Public Sub PurchasesAndReturnsMoveTheStockOnlyWhenApproved()
         Ui.Run(Sub()
                    Start()
@@ -184,7 +184,7 @@ Public Class StockTests
                End Sub)
     End Sub
 
-    <Fact(Skip:="through the menus: frmMain's handler pieces join the build once every form they create exists")>
+    <Fact>
     Public Sub StockOnHandShowsEachItemAndEachWarehouse()
         Ui.Run(Sub()
                    Start()
@@ -207,7 +207,7 @@ Public Class StockTests
                End Sub)
     End Sub
 
-    <Fact(Skip:="through the menus: frmMain's handler pieces join the build once every form they create exists")>
+    <Fact>
     Public Sub SuppliersAreAddedEditedDeletedAndShowTheirAccount()
         Ui.Run(Sub()
                    Start()
@@ -251,7 +251,7 @@ Public Class StockTests
                End Sub)
     End Sub
 
-    <Fact(Skip:="through the menus: frmMain's handler pieces join the build once every form they create exists")>
+    <Fact>
     Public Sub SupplierAccountListsTheBillsAndGoodsAndOpensABill()
         Ui.Run(Sub()
                    Start()
@@ -281,7 +281,7 @@ Public Class StockTests
                    frm.Close()
                End Sub)
     End Sub
-    <Fact(Skip:="through the menus: frmMain's handler pieces join the build once every form they create exists")>
+    <Fact>
     Public Sub SalesCommissionPerBillAndPerItemOpenTheBill()
         Ui.Run(Sub()
                    Start()
@@ -308,7 +308,7 @@ Public Class StockTests
                End Sub)
     End Sub
 
-    <Fact(Skip:="through the menus: frmMain's handler pieces join the build once every form they create exists")>
+    <Fact>
     Public Sub StockLedgerShowsApprovedMovementsAndOpensTheirBills()
         Ui.Run(Sub()
                    Start()
