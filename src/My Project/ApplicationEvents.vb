@@ -10,6 +10,18 @@ Namespace My
             System.Windows.Forms.WindowsFormsSynchronizationContext.AutoInstall = False
         End Sub
 
+        ''' <summary>
+        ''' 主窗体在载入时关闭(登录取消或没有使用权限)：Windows 下程序随之结束，Mono 下显示已释放的
+        ''' 主窗体时抛出 ObjectDisposedException，这里同样让程序正常结束。
+        ''' </summary>
+        Protected Overrides Sub OnRun()
+            Try
+                MyBase.OnRun()
+            Catch ex As ObjectDisposedException
+                If ex.ObjectName <> GetType(frmMain).FullName Then Throw
+            End Try
+        End Sub
+
     End Class
 
 End Namespace

@@ -20,7 +20,7 @@ Public NotInheritable Class Session
     ''' </summary>
     Public Shared Function Login(ByVal user As String, ByVal ParamArray passwords As String()) As Boolean
         DataHost.EnsureStarted()
-        main_ParamList.LoadParamInfor()
+        LoadSettings()
         AnswerLogin(user, passwords)
         Dim frm As New frmLoad
         frm.ShowDialog()
@@ -47,12 +47,21 @@ Public NotInheritable Class Session
             If load IsNot Nothing Then GetType(Form).GetEvent("Load").RemoveEventHandler(Main, [Delegate].CreateDelegate(GetType(EventHandler), Main, load))
             Main.Show()
         End If
-        main_ParamList.LoadParamInfor()
+        LoadSettings()
         AnswerLogin(user, {password})
         Assert.True(CBool(CallMain("LoginUser")), "login refused")
         CallMain("StartServerChin")
         WriteUsedInform(False, "登录系统..")
         CallMain("RefreshUserLimit")
+    End Sub
+
+    ''' <summary>
+    ''' The settings, as the start loads them; the program's folder (its data files beside the exe)
+    ''' is the tests' own folder, where the build puts them, not the test host's.
+    ''' </summary>
+    Private Shared Sub LoadSettings()
+        main_ParamList.LoadParamInfor()
+        main_ParamList.m_strAppPath = AppDomain.CurrentDomain.BaseDirectory
     End Sub
 
     Private Shared Sub AnswerLogin(ByVal user As String, ByVal passwords As String())
