@@ -15,7 +15,7 @@ Public Class SysTests
         Return Session.Rows(lv).FirstOrDefault(Function(r) r(0).Trim() = first)
     End Function
 
-    <Fact(Skip:="through the menus: frmMain's handler pieces join the build once every form they create exists")>
+    <Fact>
     Public Sub ChangePasswordRefusesAWrongOldOneAndAMismatchThenTheNewOneLogsIn()
         Ui.Run(Sub()
                    Session.Start("S81", "")
@@ -42,7 +42,7 @@ Public Class SysTests
                End Sub)
     End Sub
 
-    <Fact(Skip:="through the menus: frmMain's handler pieces join the build once every form they create exists")>
+    <Fact>
     Public Sub OperationLogShowsTheRowsOfTheChosenDaysBranchUserAndText()
         Ui.Run(Sub()
                    Session.Start()
@@ -68,7 +68,7 @@ Public Class SysTests
     ''' Adds SY2 with its level, type, area and stock flag, is refused the number 001, renames SY1 and
     ''' deletes SY3; 分店售卡排行表 then counts SY2's card under the level and area given here.
     ''' </summary>
-    <Fact(Skip:="through the menus: frmMain's handler pieces join the build once every form they create exists")>
+    <Fact>
     Public Sub BranchesAreAddedEditedAndDeletedAndTheReportsReadTheirLevelAndArea()
         Ui.Run(Sub()
                    Session.Start()
@@ -128,7 +128,7 @@ Public Class SysTests
     ''' changes SYA1's rate and deletes SYA3; 区域管理费用明细汇总表 then charges SY5's card commission
     ''' at SYA5's rate under SYA5's level.
     ''' </summary>
-    <Fact(Skip:="through the menus: frmMain's handler pieces join the build once every form they create exists")>
+    <Fact>
     Public Sub AreasAreAddedEditedAndDeletedAndTheFeeReportAppliesTheirRate()
         Ui.Run(Sub()
                    Session.Start()
