@@ -29,7 +29,7 @@ Public Class InfoTests
         Ui.Messages.Clear()
     End Sub
 
-    <Fact(Skip:="through the menus: frmMain's handler pieces join the build once every form they create exists")>
+    <Fact>
     Public Sub MemberTypesAreAddedEditedAndDeletedWithWhatBelongsToThem()
         Ui.Run(Sub()
                    Start()
@@ -65,7 +65,7 @@ Public Class InfoTests
                End Sub)
     End Sub
 
-    <Fact(Skip:="through the menus: frmMain's handler pieces join the build once every form they create exists")>
+    <Fact>
     Public Sub DiscountModulesTakeARoomTypeAndPriceRows()
         Ui.Run(Sub()
                    Start()
@@ -128,7 +128,7 @@ Public Class InfoTests
                End Sub)
     End Sub
 
-    <Fact(Skip:="through the menus: frmMain's handler pieces join the build once every form they create exists")>
+    <Fact>
     Public Sub CardSaleCommissionsAreSetPerBranchAndType()
         Ui.Run(Sub()
                    Start()
@@ -160,7 +160,7 @@ Public Class InfoTests
                End Sub)
     End Sub
 
-    <Fact(Skip:="through the menus: frmMain's handler pieces join the build once every form they create exists")>
+    <Fact>
     Public Sub BasicDataEntriesOfEachTypeAreKept()
         Ui.Run(Sub()
                    Start()
@@ -203,7 +203,7 @@ Public Class InfoTests
                End Sub)
     End Sub
 
-    <Fact(Skip:="through the menus: frmMain's handler pieces join the build once every form they create exists")>
+    <Fact>
     Public Sub ItemTypesOfABranchAreKeptAndOnlyEmptyOnesDeleted()
         Ui.Run(Sub()
                    Start()
@@ -232,7 +232,7 @@ Public Class InfoTests
                End Sub)
     End Sub
 
-    <Fact(Skip:="through the menus: frmMain's handler pieces join the build once every form they create exists")>
+    <Fact>
     Public Sub ItemsOfATypeGetNumbersAndSpellCodes()
         Ui.Run(Sub()
                    Start()
@@ -274,7 +274,7 @@ Public Class InfoTests
                End Sub)
     End Sub
 
-    <Fact(Skip:="through the menus: frmMain's handler pieces join the build once every form they create exists")>
+    <Fact>
     Public Sub MarketersOfABranchAreKept()
         Ui.Run(Sub()
                    Start()
@@ -301,7 +301,7 @@ Public Class InfoTests
                End Sub)
     End Sub
 
-    <Fact(Skip:="through the menus: frmMain's handler pieces join the build once every form they create exists")>
+    <Fact>
     Public Sub PointsRedemptionItemsAreKept()
         Ui.Run(Sub()
                    Start()
@@ -336,7 +336,7 @@ Public Class InfoTests
                End Sub)
     End Sub
 
-    <Fact(Skip:="through the menus: frmMain's handler pieces join the build once every form they create exists")>
+    <Fact>
     Public Sub TopUpSchemesKeepFixedTiersWithTheirGiftVouchers()
         Ui.Run(Sub()
                    Start()
@@ -396,12 +396,12 @@ Public Class InfoTests
                End Sub)
     End Sub
 
-    <Fact(Skip:="through the menus: frmMain's handler pieces join the build once every form they create exists")>
+    <Fact>
     Public Sub SmsTemplatesAreKept()
         Ui.Run(Sub()
                    Start()
                    Dim f As frmSMSModulList = OpenChild(Of frmSMSModulList)(Session.Main.C短信模板设置ToolStripMenuItem)
-                   For Each strName As String In {"信息会员通知", "信息会员通知"}
+                   For Each strName As String In {"信息会员通知", "信息会员提醒", "信息会员通知"}
                        Ui.OnShown(Of frmSMSModulEdit)(Sub(d)
                                                           d.TextBox1.Text = strName : d.ComboBox1.Text = "会员短信" : d.TextBox2.Text = "尊敬的[%会员名称%]" : d.CheckBox1.Checked = True
                                                           d.Button1.PerformClick()
@@ -415,17 +415,17 @@ Public Class InfoTests
                                                       d.Button1.PerformClick()
                                                   End Sub)
                    f.Button2.PerformClick()
-                   SelectRow(f.ListView1, "信息生日祝福")
+                   SelectRow(f.ListView1, "信息会员提醒")
                    f.Button3.PerformClick()
 
                    Assert.Contains("已经存在名称的为 信息会员通知 的模板信息！", Ui.Messages)
                    Assert.Equal({"信息会员通知", "会员短信", "√", "尊敬的[%会员名称%],欢迎光临"}, Row(f.ListView1, "信息会员通知"))
-                   Assert.Null(Row(f.ListView1, "信息生日祝福"))
+                   Assert.Null(Row(f.ListView1, "信息会员提醒"))
                    f.Close()
                End Sub)
     End Sub
 
-    <Fact(Skip:="through the menus: frmMain's handler pieces join the build once every form they create exists")>
+    <Fact>
     Public Sub SmsToChosenMembersIsQueued()
         Ui.Run(Sub()
                    Start()
@@ -454,7 +454,7 @@ Public Class InfoTests
                End Sub)
     End Sub
 
-    <Fact(Skip:="through the menus: frmMain's handler pieces join the build once every form they create exists")>
+    <Fact>
     Public Sub EVoucherTypesAndVouchersGivenToMembers()
         Ui.Run(Sub()
                    Start()
