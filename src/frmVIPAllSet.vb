@@ -305,6 +305,7 @@ L0:
         ElseIf RadioButton3.Checked Then
             Call ClearAllVIPStateSuoKa()
         End If
+        m_blnUpdateFlag = True
     End Sub
 
     ''' <summary>

@@ -194,7 +194,7 @@ L0:
     ''' <summary>
     ''' 拼音简码：汉字逐字取首字母(mdlChartSet.ReturnSM)，字母与数字照录，其余字符略去
     ''' </summary>
-    Private Function GetSpellCode(ByVal p_strText As String) As String
+    Friend Shared Function GetSpellCode(ByVal p_strText As String) As String
         Dim i As Integer
         Dim strChar As String
         Dim strSM As String
@@ -220,7 +220,7 @@ L0:
     ''' <summary>
     ''' 返回查到的第一个值，没有时返回""
     ''' </summary>
-    Private Function GetFirstValue(ByVal p_strSql As String, ByVal p_objValues() As Object) As String
+    Friend Shared Function GetFirstValue(ByVal p_strSql As String, ByVal p_objValues() As Object) As String
         GetFirstValue = ""
         mds = GetDateSet(p_strSql, p_objValues, True)
         If Not mds Is Nothing Then
