@@ -73,7 +73,8 @@ Public NotInheritable Class Session
 
     ''' <summary>Clicks one of frmMain's menu items or toolbar buttons by its name.</summary>
     Public Shared Sub ClickMenu(ByVal itemName As String)
-        CType(CallByName(Main, itemName, CallType.Get), ToolStripItem).PerformClick()
+        ' The items are Friend fields of frmMain, which late binding (CallByName) does not find.
+        CType(GetType(frmMain).GetProperty(itemName, BindingFlags.NonPublic Or BindingFlags.Instance).GetValue(Main), ToolStripItem).PerformClick()
     End Sub
 
     ''' <summary>The open form of type T (an MDI child or a dialog), or Nothing.</summary>
