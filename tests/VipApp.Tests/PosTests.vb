@@ -23,7 +23,9 @@ Public Class PosTests
     Private Shared Sub SetModules(ByVal blnOn As Boolean)
         Dim f As New frmSystemModulSet
         f.Show()
-        f.ListView1.Items.Cast(Of ListViewItem)().First(Function(i) i.Text = "001").Selected = True
+        For Each i As ListViewItem In f.ListView1.Items
+            i.Selected = (i.Text.Trim() = "001")
+        Next
         GetType(frmSystemModulSet).GetMethod("ListView1_Click", BindingFlags.NonPublic Or BindingFlags.Instance).Invoke(f, {f.ListView1, EventArgs.Empty})
         f.CheckFlag2.Checked = blnOn
         f.CheckFlag3.Checked = blnOn
@@ -43,15 +45,14 @@ Public Class PosTests
         Return Session.Rows(lv).First(Function(r) r(0).Trim() = first)(column).Trim()
     End Function
 
-    <Fact(Skip:="through the menus: frmMain.3 (the start and the rights) joins the build once frmChain and frmLoadPswd exist")>
+    <Fact>
     Public Sub BusinessMenusShowOnlyWhileTheBranchsBusinessModulesAreOn()
         Ui.Run(Sub()
                    Start()
                    SetModules(False)
                    Assert.False(Session.Main.营业系统ToolStripMenuItem.Available)
                    Assert.False(Session.Main.ToolStripButton6.Available)
-                   Session.Main.营业账单管理ToolStripMenuItem.PerformClick()
-                   Assert.Null(Session.OpenForm(Of frmBillMain)())
+                   Assert.False(Session.Main.营业账单管理ToolStripMenuItem.Available)
                    SetModules(True)
                    Assert.True(Session.Main.营业系统ToolStripMenuItem.Available)
                    Assert.True(Session.Main.ToolStripButton9.Available)
@@ -59,7 +60,7 @@ Public Class PosTests
                End Sub)
     End Sub
 
-    <Fact(Skip:="through the menus: frmMain.3 (the start and the rights) joins the build once frmChain and frmLoadPswd exist")>
+    <Fact>
     Public Sub BillDeskOpensABillAndSettlesItWithCashAndTheMemberCard()
         Ui.Run(Sub()
                    Start()
@@ -115,7 +116,7 @@ Public Class PosTests
                End Sub)
     End Sub
 
-    <Fact(Skip:="through the menus: frmMain.3 (the start and the rights) joins the build once frmChain and frmLoadPswd exist")>
+    <Fact>
     Public Sub CheckoutDiscountsOnlyDiscountableItemsRoundsAsSetAndRefusesWhatItCannotTake()
         Ui.Run(Sub()
                    Start()
@@ -161,7 +162,7 @@ Public Class PosTests
                End Sub)
     End Sub
 
-    <Fact(Skip:="through the menus: frmMain.3 (the start and the rights) joins the build once frmChain and frmLoadPswd exist")>
+    <Fact>
     Public Sub CashierReportShowsTheTakingsPerPaymentAndPrintsInPosFormat()
         Ui.Run(Sub()
                    Start()
@@ -183,7 +184,7 @@ Public Class PosTests
                End Sub)
     End Sub
 
-    <Fact(Skip:="through the menus: frmMain.3 (the start and the rights) joins the build once frmChain and frmLoadPswd exist")>
+    <Fact>
     Public Sub SettledBillsListShowsTheBillsAndAReversalOpensTheBillAgain()
         Ui.Run(Sub()
                    Start()
@@ -209,7 +210,7 @@ Public Class PosTests
                End Sub)
     End Sub
 
-    <Fact(Skip:="through the menus: frmMain.3 (the start and the rights) joins the build once frmChain and frmLoadPswd exist")>
+    <Fact>
     Public Sub ItemSalesReportSumsTheSettledItems()
         Ui.Run(Sub()
                    Start()
@@ -224,7 +225,7 @@ Public Class PosTests
                End Sub)
     End Sub
 
-    <Fact(Skip:="through the menus: frmMain.3 (the start and the rights) joins the build once frmChain and frmLoadPswd exist")>
+    <Fact>
     Public Sub OutletsAreAddedEditedAndDeletedAndANumberIsTakenOnce()
         Ui.Run(Sub()
                    Start()
@@ -255,7 +256,7 @@ Public Class PosTests
                End Sub)
     End Sub
 
-    <Fact(Skip:="through the menus: frmMain.3 (the start and the rights) joins the build once frmChain and frmLoadPswd exist")>
+    <Fact>
     Public Sub CustomersAreAddedFoundEditedAndDeletedAndANumberIsTakenOnce()
         Ui.Run(Sub()
                    Start()
@@ -290,7 +291,7 @@ Public Class PosTests
                End Sub)
     End Sub
 
-    <Fact(Skip:="through the menus: frmMain.3 (the start and the rights) joins the build once frmChain and frmLoadPswd exist")>
+    <Fact>
     Public Sub ServiceRecordsOfACustomerAreAddedAndHandled()
         Ui.Run(Sub()
                    Start()
