@@ -117,6 +117,47 @@ Public Class PosTests
     End Sub
 
     <Fact>
+    Public Sub BillDeskCustomerPanelShowsACustomersBillsAndAddsAServiceRecord()
+        Ui.Run(Sub()
+                   Start()
+                   Dim chains As frmChain = OpenChild(Of frmChain)(Session.Main.分店信息设置ToolStripMenuItem)
+                   For Each i As ListViewItem In chains.ListView1.Items
+                       i.Selected = (i.Text.Trim() = "001")
+                   Next
+                   Ui.OnShown(Of frmChainEdit)(Sub(e)
+                                                   e.CheckBox2.Checked = True           '启用客户管理
+                                                   e.Button1.PerformClick()
+                                               End Sub)
+                   chains.Button2.PerformClick()
+                   chains.Close()
+                   Dim desk As frmBillMain = OpenChild(Of frmBillMain)(Session.Main.ToolStripButton6)
+                   Assert.True(desk.GroupBox3.Visible)
+                   desk.TextBox1.Text = "PC901"
+                   desk.Button7.PerformClick()                                     '查 找
+                   Assert.Equal("客户名称: 测试客户", desk.LabelT1.Text)
+                   Assert.Equal("会员账户: PV901", desk.LabelTV1.Text)
+                   Dim bills As List(Of String()) = Nothing
+                   Ui.OnShown(Of frmPosCustomReport)(Sub(r)
+                                                         r.ListView1.Items(0).Selected = True
+                                                         bills = Session.Rows(r.ListView1).Concat(Session.Rows(r.ListView2)).ToList()
+                                                         r.Button3.PerformClick()
+                                                     End Sub)
+                   GetType(frmBillMain).GetMethod("ListView2_DoubleClick", BindingFlags.NonPublic Or BindingFlags.Instance).Invoke(desk, {desk.ListView2, EventArgs.Empty})
+                   Assert.Equal({"PT900003", "已结", "71", "现金:21 会员卡:50"}, {bills(0)(0), bills(0)(3), bills(0)(8), bills(0)(9)})
+                   Assert.Equal({"测试香烟", "包", "35.5", "2", "71"}, bills.Last().Take(5).ToArray())
+                   Ui.OnShown(Of frmPosCustomServeEdit)(Sub(e)
+                                                            e.TextBox2.Text = "测试检查轮胎"
+                                                            e.ComboBox1.Text = "保养"
+                                                            e.Button1.PerformClick()
+                                                        End Sub)
+                   desk.ComboBox4.Text = "<所有>"
+                   desk.Button8.PerformClick()                                     '1.添加维护
+                   Assert.Contains(Session.Rows(desk.ListView3), Function(r) r(2) = "PC901|测试客户" And r(3) = "测试检查轮胎" And r(6) = "未处理")
+                   desk.Close()
+               End Sub)
+    End Sub
+
+    <Fact>
     Public Sub CheckoutDiscountsOnlyDiscountableItemsRoundsAsSetAndRefusesWhatItCannotTake()
         Ui.Run(Sub()
                    Start()
@@ -310,19 +351,19 @@ Public Class PosTests
                    Assert.Contains("请输入维护项目！", Ui.Messages)
                    frm.ComboBox1.Text = "保养"
                    frm.Button1.PerformClick()
-                   Assert.Equal({"PC901|测试客户", "测试换机油", "未处理"}, {Session.Rows(frm.ListView1)(0)(2), Session.Rows(frm.ListView1)(0)(3), Session.Rows(frm.ListView1)(0)(6)})
-                   Assert.Equal(2, frm.ListView1.Items.Count)
+                   Assert.Contains(Session.Rows(frm.ListView1).Where(Function(r) r.Length > 10), Function(r) r(2) = "PC901|测试客户" AndAlso r(3) = "测试换机油" AndAlso r(6) = "未处理")
+                   Assert.DoesNotContain(Session.Rows(frm.ListView1).Where(Function(r) r.Length > 10), Function(r) r(3) = "测试续保")
                    Ui.OnShown(Of frmPosCustomServeEdit)(Sub(f)
                                                             f.ComboBox2.Text = "已处理"
                                                             f.TextBox4.Text = "已更换"
                                                             f.Button1.PerformClick()
                                                         End Sub)
-                   frm.ListView1.Items(0).Selected = True
+                   frm.ListView1.Items.Cast(Of ListViewItem)().First(Function(i) i.SubItems(3).Text = "测试换机油").Selected = True
                    frm.Button3.PerformClick()
-                   Assert.Equal({"已处理", "admin", "已更换"}, {Session.Rows(frm.ListView1)(0)(6), Session.Rows(frm.ListView1)(0)(9), Session.Rows(frm.ListView1)(0)(10)})
+                   Assert.Contains(Session.Rows(frm.ListView1).Where(Function(r) r.Length > 10), Function(r) r(3) = "测试换机油" AndAlso r(6) = "已处理" AndAlso r(9) = "admin" AndAlso r(10) = "已更换")
                    frm.ComboBox1.Text = "<所有>"
                    frm.Button1.PerformClick()
-                   Assert.Equal(3, frm.ListView1.Items.Count)
+                   Assert.Contains(Session.Rows(frm.ListView1).Where(Function(r) r.Length > 10), Function(r) r(3) = "测试续保" AndAlso r(5) = "保险")
                    frm.Close()
                End Sub)
     End Sub
