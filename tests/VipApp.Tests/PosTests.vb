@@ -41,6 +41,21 @@ Public Class PosTests
         Return Session.OpenForm(Of T)()
     End Function
 
+    ''' <summary>启用库存管理 and 启用客户管理 of branch 001, through 分店信息设置 and its 编辑分店 dialog.</summary>
+    Private Shared Sub SetChainFlags(ByVal blnStock As Boolean, ByVal blnCustom As Boolean)
+        Dim chains As frmChain = OpenChild(Of frmChain)(Session.Main.分店信息设置ToolStripMenuItem)
+        For Each i As ListViewItem In chains.ListView1.Items
+            i.Selected = (i.Text.Trim() = "001")
+        Next
+        Ui.OnShown(Of frmChainEdit)(Sub(e)
+                                        e.CheckBox1.Checked = blnStock
+                                        e.CheckBox2.Checked = blnCustom
+                                        e.Button1.PerformClick()
+                                    End Sub)
+        chains.Button2.PerformClick()
+        chains.Close()
+    End Sub
+
     Private Shared Function Cell(ByVal lv As ListView, ByVal first As String, ByVal column As Integer) As String
         Return Session.Rows(lv).First(Function(r) r(0).Trim() = first)(column).Trim()
     End Function
@@ -120,16 +135,7 @@ Public Class PosTests
     Public Sub BillDeskCustomerPanelShowsACustomersBillsAndAddsAServiceRecord()
         Ui.Run(Sub()
                    Start()
-                   Dim chains As frmChain = OpenChild(Of frmChain)(Session.Main.分店信息设置ToolStripMenuItem)
-                   For Each i As ListViewItem In chains.ListView1.Items
-                       i.Selected = (i.Text.Trim() = "001")
-                   Next
-                   Ui.OnShown(Of frmChainEdit)(Sub(e)
-                                                   e.CheckBox2.Checked = True           '启用客户管理
-                                                   e.Button1.PerformClick()
-                                               End Sub)
-                   chains.Button2.PerformClick()
-                   chains.Close()
+                   SetChainFlags(False, True)
                    Dim desk As frmBillMain = OpenChild(Of frmBillMain)(Session.Main.ToolStripButton6)
                    Assert.True(desk.GroupBox3.Visible)
                    desk.TextBox1.Text = "PC901"
@@ -154,6 +160,43 @@ Public Class PosTests
                    desk.Button8.PerformClick()                                     '1.添加维护
                    Assert.Contains(Session.Rows(desk.ListView3), Function(r) r(2) = "PC901|测试客户" And r(3) = "测试检查轮胎" And r(6) = "未处理")
                    desk.Close()
+               End Sub)
+    End Sub
+
+    <Fact>
+    Public Sub WithStockKeptASettledBillTakesItsGoodsOffStockAndAReversalPutsThemBack()
+        Ui.Run(Sub()
+                   Start()
+                   SetChainFlags(True, False)
+                   Try
+                       Dim desk As frmBillMain = OpenChild(Of frmBillMain)(Session.Main.营业账单管理ToolStripMenuItem)
+                       Dim stock As String = ""
+                       Ui.OnShown(Of frmBillEdit)(Sub(e)
+                                                      e.TextBox7.Text = "PT04"
+                                                      stock = e.ListView1.Items(0).SubItems(13).Text   '库存, less the open bill's 2
+                                                      e.Button4.PerformClick()
+                                                  End Sub)
+                       desk.Button4.PerformClick()
+                       Ui.OnShown(Of frmBillReck)(Sub(r)
+                                                      r.TextBox11.Text = "10"
+                                                      r.CheckBox1.Checked = False
+                                                      r.Button1.PerformClick()
+                                                  End Sub)
+                       desk.ListView1.Items.Cast(Of ListViewItem)().First(Function(i) i.Text = "PT900006").Selected = True
+                       desk.Button6.PerformClick()                                  '3.结账
+                       Dim settled As String = DataHost.Scalar("select Item_Lave || '/' || (select count(*) from Pos_Stock_Bill where Bill_No = 'PT900006') from Item_List where Item_No = 'PT04'")
+                       desk.Close()
+                       Dim list As frmBillReckList = OpenChild(Of frmBillReckList)(Session.Main.结账记录查询ToolStripMenuItem)
+                       Ui.OnShown(Of frmBillReck)(Sub(r) r.Button3.PerformClick())  '反结账
+                       list.ListView1.Items.Cast(Of ListViewItem)().First(Function(i) i.Text = "PT900006").Selected = True
+                       list.Button6.PerformClick()
+                       list.Close()
+                       Assert.Equal("8.00", stock)
+                       Assert.Equal("8.00/1", settled)
+                       Assert.Equal("10.00/0/未结", DataHost.Scalar("select Item_Lave || '/' || (select count(*) from Pos_Stock_Bill where Bill_No = 'PT900006') || '/' || (select Bill_State from Bill_Main where Bill_No = 'PT900006') from Item_List where Item_No = 'PT04'"))
+                   Finally
+                       SetChainFlags(False, False)
+                   End Try
                End Sub)
     End Sub
 
