@@ -4,7 +4,6 @@
 ''' matches nothing checked to give no rows.
 ''' </summary>
 Public Class RepTests
-    Private Const Menus As String = "through the menus: frmMain.3 and frmMain.4 join the build once every form they create exists"
     Private Shared ReadOnly Day As New Date(2031, 3, 10)
 
     ''' <summary>Starts the program as the administrator and opens the report of a menu item.</summary>
@@ -24,7 +23,7 @@ Public Class RepTests
         Return Session.Rows(lv).Select(Function(r) String.Join(",", r.Select(Function(c) c.Trim()))).ToList()
     End Function
 
-    <Fact(Skip:=Menus)>
+    <Fact>
     Public Sub LocalMembersRankedBySpendAtAllBranches()
         Ui.Run(Sub()
                    Dim f = Open(Of frmReportConsumeChainOrderA)("本店会员消费排名ToolStripMenuItem")
@@ -40,7 +39,7 @@ Public Class RepTests
                End Sub)
     End Sub
 
-    <Fact(Skip:=Menus)>
+    <Fact>
     Public Sub StayCommissionTotalledPerBranchAndType()
         Ui.Run(Sub()
                    Dim f = Open(Of frmReportSitedCommisHZ)("会员住店提成汇总ToolStripMenuItem")
@@ -54,7 +53,7 @@ Public Class RepTests
                End Sub)
     End Sub
 
-    <Fact(Skip:=Menus)>
+    <Fact>
     Public Sub ManagementFeePerBranchLevel()
         Ui.Run(Sub()
                    Dim f = Open(Of frmReportChainTJ)("级属管理费明细汇总表ToolStripMenuItem")
@@ -66,7 +65,7 @@ Public Class RepTests
                End Sub)
     End Sub
 
-    <Fact(Skip:=Menus)>
+    <Fact>
     Public Sub BranchesRankedByTopUp()
         Ui.Run(Sub()
                    Dim f = Open(Of frmReportChainPayFor)("分店充值排行表ToolStripMenuItem")
@@ -78,7 +77,7 @@ Public Class RepTests
                End Sub)
     End Sub
 
-    <Fact(Skip:=Menus)>
+    <Fact>
     Public Sub DeletedAccountEntriesOfTheGroup()
         Ui.Run(Sub()
                    Dim f = Open(Of frmGPReportDelList)("账目删除记录ToolStripMenuItem")
@@ -93,7 +92,7 @@ Public Class RepTests
                End Sub)
     End Sub
 
-    <Fact(Skip:=Menus)>
+    <Fact>
     Public Sub CardSaleCommissionPerSalesperson()
         Ui.Run(Sub()
                    Dim f = Open(Of frmReportSaleCardSale)("ToolStripMenuItem14")
@@ -106,7 +105,7 @@ Public Class RepTests
                End Sub)
     End Sub
 
-    <Fact(Skip:=Menus)>
+    <Fact>
     Public Sub ReceivedMessages()
         Ui.Run(Sub()
                    Dim f = Open(Of frmReportSMSRecevList)("J短信接收记录表ToolStripMenuItem")
@@ -123,7 +122,7 @@ Public Class RepTests
                End Sub)
     End Sub
 
-    <Fact(Skip:=Menus)>
+    <Fact>
     Public Sub SubHotelsOfABranch()
         Ui.Run(Sub()
                    Dim f = Open(Of frmReportChainOfList)("分店所属级别对应表ToolStripMenuItem")
@@ -138,7 +137,7 @@ Public Class RepTests
                End Sub)
     End Sub
 
-    <Fact(Skip:=Menus)>
+    <Fact>
     Public Sub CardSaleCommissionPerBranchAndItsDetail()
         Ui.Run(Sub()
                    Dim f = Open(Of frmReportSaleCard)("售卡提成汇总表ToolStripMenuItem")
@@ -158,7 +157,7 @@ Public Class RepTests
                End Sub)
     End Sub
 
-    <Fact(Skip:=Menus)>
+    <Fact>
     Public Sub StayCommissionDetail()
         Ui.Run(Sub()
                    Dim f = Open(Of frmReportSitedCommis)("会员住店提成明细表ToolStripMenuItem")
@@ -173,7 +172,7 @@ Public Class RepTests
                End Sub)
     End Sub
 
-    <Fact(Skip:=Menus)>
+    <Fact>
     Public Sub ManagementFeePerArea()
         Ui.Run(Sub()
                    Dim f = Open(Of frmReportChainTJHZ)("区域管理费用明细汇总表ToolStripMenuItem")
@@ -185,7 +184,7 @@ Public Class RepTests
                End Sub)
     End Sub
 
-    <Fact(Skip:=Menus)>
+    <Fact>
     Public Sub BranchesRankedByCardSales()
         Ui.Run(Sub()
                    Dim f = Open(Of frmReportChainSaleCard)("分店售卡排行表ToolStripMenuItem")
@@ -196,7 +195,7 @@ Public Class RepTests
                End Sub)
     End Sub
 
-    <Fact(Skip:=Menus)>
+    <Fact>
     Public Sub TopUpsPerCardSalePointAndTheirDetail()
         Ui.Run(Sub()
                    Dim f = Open(Of frmReportInput)("售卡点销售统计ToolStripMenuItem")
@@ -220,7 +219,7 @@ Public Class RepTests
                End Sub)
     End Sub
 
-    <Fact(Skip:=Menus)>
+    <Fact>
     Public Sub PointsTotalledPerMemberAndTheirDetail()
         Ui.Run(Sub()
                    Dim f = Open(Of frmReportVipIntegHZ)("GdToolStripMenuItem")
@@ -243,7 +242,7 @@ Public Class RepTests
                End Sub)
     End Sub
 
-    <Fact(Skip:=Menus)>
+    <Fact>
     Public Sub PointsRedeemedAndTheReceipt()
         Ui.Run(Sub()
                    Dim f = Open(Of frmReportVipIntegDH)("I积分兑换记录表ToolStripMenuItem")
@@ -266,7 +265,7 @@ Public Class RepTests
                End Sub)
     End Sub
 
-    <Fact(Skip:=Menus)>
+    <Fact>
     Public Sub SentMessages()
         Ui.Run(Sub()
                    Dim f = Open(Of frmReportSMSSendList)("I短信发送记录表ToolStripMenuItem")
@@ -281,7 +280,7 @@ Public Class RepTests
                End Sub)
     End Sub
 
-    <Fact(Skip:=Menus)>
+    <Fact>
     Public Sub MemberAccountsAndBalances()
         Ui.Run(Sub()
                    Dim f = Open(Of frmReportVIPDubtTJ)("N会员账目统计表ToolStripMenuItem")
@@ -305,7 +304,7 @@ Public Class RepTests
                End Sub)
     End Sub
 
-    <Fact(Skip:=Menus)>
+    <Fact>
     Public Sub InvoicesIssued()
         Ui.Run(Sub()
                    Dim f = Open(Of frmReportInvoiceList)("Q会员开票记录ToolStripMenuItem")
@@ -318,7 +317,7 @@ Public Class RepTests
                End Sub)
     End Sub
 
-    <Fact(Skip:=Menus)>
+    <Fact>
     Public Sub ReferrersTheirReferralsAndOneMembersCommission()
         Ui.Run(Sub()
                    Dim f = Open(Of frmReportVIPMarketSaleTJ)("L会员分销业绩报表ToolStripMenuItem")
@@ -343,7 +342,7 @@ Public Class RepTests
                End Sub)
     End Sub
 
-    <Fact(Skip:=Menus)>
+    <Fact>
     Public Sub CommissionSheetIsMadeShownAndPaidOut()
         Ui.Run(Sub()
                    Dim f = Open(Of frmReportVIPMarketSaleTC)("M会员分销提成表ToolStripMenuItem")
