@@ -23,7 +23,9 @@ Public Class PosTests
     Private Shared Sub SetModules(ByVal blnOn As Boolean)
         Dim f As New frmSystemModulSet
         f.Show()
-        f.ListView1.Items.Cast(Of ListViewItem)().First(Function(i) i.Text = "001").Selected = True
+        For Each i As ListViewItem In f.ListView1.Items
+            i.Selected = (i.Text.Trim() = "001")
+        Next
         GetType(frmSystemModulSet).GetMethod("ListView1_Click", BindingFlags.NonPublic Or BindingFlags.Instance).Invoke(f, {f.ListView1, EventArgs.Empty})
         f.CheckFlag2.Checked = blnOn
         f.CheckFlag3.Checked = blnOn
@@ -39,19 +41,33 @@ Public Class PosTests
         Return Session.OpenForm(Of T)()
     End Function
 
+    ''' <summary>启用库存管理 and 启用客户管理 of branch 001, through 分店信息设置 and its 编辑分店 dialog.</summary>
+    Private Shared Sub SetChainFlags(ByVal blnStock As Boolean, ByVal blnCustom As Boolean)
+        Dim chains As frmChain = OpenChild(Of frmChain)(Session.Main.分店信息设置ToolStripMenuItem)
+        For Each i As ListViewItem In chains.ListView1.Items
+            i.Selected = (i.Text.Trim() = "001")
+        Next
+        Ui.OnShown(Of frmChainEdit)(Sub(e)
+                                        e.CheckBox1.Checked = blnStock
+                                        e.CheckBox2.Checked = blnCustom
+                                        e.Button1.PerformClick()
+                                    End Sub)
+        chains.Button2.PerformClick()
+        chains.Close()
+    End Sub
+
     Private Shared Function Cell(ByVal lv As ListView, ByVal first As String, ByVal column As Integer) As String
         Return Session.Rows(lv).First(Function(r) r(0).Trim() = first)(column).Trim()
     End Function
 
-    <Fact(Skip:="through the menus: frmMain.3 (the start and the rights) joins the build once frmChain and frmLoadPswd exist")>
+    <Fact>
     Public Sub BusinessMenusShowOnlyWhileTheBranchsBusinessModulesAreOn()
         Ui.Run(Sub()
                    Start()
                    SetModules(False)
                    Assert.False(Session.Main.营业系统ToolStripMenuItem.Available)
                    Assert.False(Session.Main.ToolStripButton6.Available)
-                   Session.Main.营业账单管理ToolStripMenuItem.PerformClick()
-                   Assert.Null(Session.OpenForm(Of frmBillMain)())
+                   Assert.False(Session.Main.营业账单管理ToolStripMenuItem.Available)
                    SetModules(True)
                    Assert.True(Session.Main.营业系统ToolStripMenuItem.Available)
                    Assert.True(Session.Main.ToolStripButton9.Available)
@@ -59,7 +75,7 @@ Public Class PosTests
                End Sub)
     End Sub
 
-    <Fact(Skip:="through the menus: frmMain.3 (the start and the rights) joins the build once frmChain and frmLoadPswd exist")>
+    <Fact>
     Public Sub BillDeskOpensABillAndSettlesItWithCashAndTheMemberCard()
         Ui.Run(Sub()
                    Start()
@@ -115,7 +131,76 @@ Public Class PosTests
                End Sub)
     End Sub
 
-    <Fact(Skip:="through the menus: frmMain.3 (the start and the rights) joins the build once frmChain and frmLoadPswd exist")>
+    <Fact>
+    Public Sub BillDeskCustomerPanelShowsACustomersBillsAndAddsAServiceRecord()
+        Ui.Run(Sub()
+                   Start()
+                   SetChainFlags(False, True)
+                   Dim desk As frmBillMain = OpenChild(Of frmBillMain)(Session.Main.ToolStripButton6)
+                   Assert.True(desk.GroupBox3.Visible)
+                   desk.TextBox1.Text = "PC901"
+                   desk.Button7.PerformClick()                                     '查 找
+                   Assert.Equal("客户名称: 测试客户", desk.LabelT1.Text)
+                   Assert.Equal("会员账户: PV901", desk.LabelTV1.Text)
+                   Dim bills As List(Of String()) = Nothing
+                   Ui.OnShown(Of frmPosCustomReport)(Sub(r)
+                                                         r.ListView1.Items(0).Selected = True
+                                                         bills = Session.Rows(r.ListView1).Concat(Session.Rows(r.ListView2)).ToList()
+                                                         r.Button3.PerformClick()
+                                                     End Sub)
+                   GetType(frmBillMain).GetMethod("ListView2_DoubleClick", BindingFlags.NonPublic Or BindingFlags.Instance).Invoke(desk, {desk.ListView2, EventArgs.Empty})
+                   Assert.Equal({"PT900003", "已结", "71", "现金:21 会员卡:50"}, {bills(0)(0), bills(0)(3), bills(0)(8), bills(0)(9)})
+                   Assert.Equal({"测试香烟", "包", "35.5", "2", "71"}, bills.Last().Take(5).ToArray())
+                   Ui.OnShown(Of frmPosCustomServeEdit)(Sub(e)
+                                                            e.TextBox2.Text = "测试检查轮胎"
+                                                            e.ComboBox1.Text = "保养"
+                                                            e.Button1.PerformClick()
+                                                        End Sub)
+                   desk.ComboBox4.Text = "<所有>"
+                   desk.Button8.PerformClick()                                     '1.添加维护
+                   Assert.Contains(Session.Rows(desk.ListView3), Function(r) r(2) = "PC901|测试客户" And r(3) = "测试检查轮胎" And r(6) = "未处理")
+                   desk.Close()
+               End Sub)
+    End Sub
+
+    <Fact>
+    Public Sub WithStockKeptASettledBillTakesItsGoodsOffStockAndAReversalPutsThemBack()
+        Ui.Run(Sub()
+                   Start()
+                   SetChainFlags(True, False)
+                   Try
+                       Dim desk As frmBillMain = OpenChild(Of frmBillMain)(Session.Main.营业账单管理ToolStripMenuItem)
+                       Dim stock As String = ""
+                       Ui.OnShown(Of frmBillEdit)(Sub(e)
+                                                      e.TextBox7.Text = "PT04"
+                                                      stock = e.ListView1.Items(0).SubItems(13).Text   '库存, less the open bill's 2
+                                                      e.Button4.PerformClick()
+                                                  End Sub)
+                       desk.Button4.PerformClick()
+                       Ui.OnShown(Of frmBillReck)(Sub(r)
+                                                      r.TextBox11.Text = "10"
+                                                      r.CheckBox1.Checked = False
+                                                      r.Button1.PerformClick()
+                                                  End Sub)
+                       desk.ListView1.Items.Cast(Of ListViewItem)().First(Function(i) i.Text = "PT900006").Selected = True
+                       desk.Button6.PerformClick()                                  '3.结账
+                       Dim settled As String = DataHost.Scalar("select Item_Lave || '/' || (select count(*) from Pos_Stock_Bill where Bill_No = 'PT900006') from Item_List where Item_No = 'PT04'")
+                       desk.Close()
+                       Dim list As frmBillReckList = OpenChild(Of frmBillReckList)(Session.Main.结账记录查询ToolStripMenuItem)
+                       Ui.OnShown(Of frmBillReck)(Sub(r) r.Button3.PerformClick())  '反结账
+                       list.ListView1.Items.Cast(Of ListViewItem)().First(Function(i) i.Text = "PT900006").Selected = True
+                       list.Button6.PerformClick()
+                       list.Close()
+                       Assert.Equal("8.00", stock)
+                       Assert.Equal("8.00/1", settled)
+                       Assert.Equal("10.00/0/未结", DataHost.Scalar("select Item_Lave || '/' || (select count(*) from Pos_Stock_Bill where Bill_No = 'PT900006') || '/' || (select Bill_State from Bill_Main where Bill_No = 'PT900006') from Item_List where Item_No = 'PT04'"))
+                   Finally
+                       SetChainFlags(False, False)
+                   End Try
+               End Sub)
+    End Sub
+
+    <Fact>
     Public Sub CheckoutDiscountsOnlyDiscountableItemsRoundsAsSetAndRefusesWhatItCannotTake()
         Ui.Run(Sub()
                    Start()
@@ -161,7 +246,7 @@ Public Class PosTests
                End Sub)
     End Sub
 
-    <Fact(Skip:="through the menus: frmMain.3 (the start and the rights) joins the build once frmChain and frmLoadPswd exist")>
+    <Fact>
     Public Sub CashierReportShowsTheTakingsPerPaymentAndPrintsInPosFormat()
         Ui.Run(Sub()
                    Start()
@@ -183,7 +268,7 @@ Public Class PosTests
                End Sub)
     End Sub
 
-    <Fact(Skip:="through the menus: frmMain.3 (the start and the rights) joins the build once frmChain and frmLoadPswd exist")>
+    <Fact>
     Public Sub SettledBillsListShowsTheBillsAndAReversalOpensTheBillAgain()
         Ui.Run(Sub()
                    Start()
@@ -209,7 +294,7 @@ Public Class PosTests
                End Sub)
     End Sub
 
-    <Fact(Skip:="through the menus: frmMain.3 (the start and the rights) joins the build once frmChain and frmLoadPswd exist")>
+    <Fact>
     Public Sub ItemSalesReportSumsTheSettledItems()
         Ui.Run(Sub()
                    Start()
@@ -224,7 +309,7 @@ Public Class PosTests
                End Sub)
     End Sub
 
-    <Fact(Skip:="through the menus: frmMain.3 (the start and the rights) joins the build once frmChain and frmLoadPswd exist")>
+    <Fact>
     Public Sub OutletsAreAddedEditedAndDeletedAndANumberIsTakenOnce()
         Ui.Run(Sub()
                    Start()
@@ -255,7 +340,7 @@ Public Class PosTests
                End Sub)
     End Sub
 
-    <Fact(Skip:="through the menus: frmMain.3 (the start and the rights) joins the build once frmChain and frmLoadPswd exist")>
+    <Fact>
     Public Sub CustomersAreAddedFoundEditedAndDeletedAndANumberIsTakenOnce()
         Ui.Run(Sub()
                    Start()
@@ -290,7 +375,7 @@ Public Class PosTests
                End Sub)
     End Sub
 
-    <Fact(Skip:="through the menus: frmMain.3 (the start and the rights) joins the build once frmChain and frmLoadPswd exist")>
+    <Fact>
     Public Sub ServiceRecordsOfACustomerAreAddedAndHandled()
         Ui.Run(Sub()
                    Start()
@@ -309,19 +394,19 @@ Public Class PosTests
                    Assert.Contains("请输入维护项目！", Ui.Messages)
                    frm.ComboBox1.Text = "保养"
                    frm.Button1.PerformClick()
-                   Assert.Equal({"PC901|测试客户", "测试换机油", "未处理"}, {Session.Rows(frm.ListView1)(0)(2), Session.Rows(frm.ListView1)(0)(3), Session.Rows(frm.ListView1)(0)(6)})
-                   Assert.Equal(2, frm.ListView1.Items.Count)
+                   Assert.Contains(Session.Rows(frm.ListView1).Where(Function(r) r.Length > 10), Function(r) r(2) = "PC901|测试客户" AndAlso r(3) = "测试换机油" AndAlso r(6) = "未处理")
+                   Assert.DoesNotContain(Session.Rows(frm.ListView1).Where(Function(r) r.Length > 10), Function(r) r(3) = "测试续保")
                    Ui.OnShown(Of frmPosCustomServeEdit)(Sub(f)
                                                             f.ComboBox2.Text = "已处理"
                                                             f.TextBox4.Text = "已更换"
                                                             f.Button1.PerformClick()
                                                         End Sub)
-                   frm.ListView1.Items(0).Selected = True
+                   frm.ListView1.Items.Cast(Of ListViewItem)().First(Function(i) i.SubItems(3).Text = "测试换机油").Selected = True
                    frm.Button3.PerformClick()
-                   Assert.Equal({"已处理", "admin", "已更换"}, {Session.Rows(frm.ListView1)(0)(6), Session.Rows(frm.ListView1)(0)(9), Session.Rows(frm.ListView1)(0)(10)})
+                   Assert.Contains(Session.Rows(frm.ListView1).Where(Function(r) r.Length > 10), Function(r) r(3) = "测试换机油" AndAlso r(6) = "已处理" AndAlso r(9) = "admin" AndAlso r(10) = "已更换")
                    frm.ComboBox1.Text = "<所有>"
                    frm.Button1.PerformClick()
-                   Assert.Equal(3, frm.ListView1.Items.Count)
+                   Assert.Contains(Session.Rows(frm.ListView1).Where(Function(r) r.Length > 10), Function(r) r(3) = "测试续保" AndAlso r(5) = "保险")
                    frm.Close()
                End Sub)
     End Sub
