@@ -1169,7 +1169,7 @@ Err_:
         If Trim(l_strVipNo) = "" Then Exit Sub
         ' Only one report window of this type is kept. An open one is brought forward and
         ' maximized, and the newly selected number is not passed to it.
-        For Each l_frm In Me.MdiChildren
+        For Each l_frm In frmMain.MdiChildren
             If TypeOf l_frm Is frmReportConsume Then
                 l_frm.Activate()
                 l_frm.WindowState = FormWindowState.Maximized
@@ -1208,7 +1208,7 @@ Err_:
         '
         If Trim(l_strVipNo) = "" Then Exit Sub
         ' The same single-window rule applies to the ledger report.
-        For Each l_frm In Me.MdiChildren
+        For Each l_frm In frmMain.MdiChildren
             If TypeOf l_frm Is frmReportConsumeDubt Then
                 l_frm.Activate()
                 l_frm.WindowState = FormWindowState.Maximized
