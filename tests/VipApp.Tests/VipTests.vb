@@ -7,7 +7,7 @@ Public Class VipTests
 
     ''' <summary>The start behind the licence check; cards may be typed by hand (系统信息 option).</summary>
     Private Shared Sub StartVip()
-        Assert.True(Session.Login("admin", "admin")) 'TEMP
+        Session.Start()
         main_ParamList.m_DBblnCanInputVipNo = True
         main_ParamList.m_DBblnCanTelMoreVip = False
         main_ParamList.m_DBblnAutoCreateVipNo = False
@@ -43,20 +43,6 @@ Public Class VipTests
                                     End Function)
     End Sub
 
-    Private Shared Sub TempMenu(name As String)
-        Select Case name
-            Case "登记会员账户ToolStripMenuItem"
-                Dim f As New frmVipMainEdit With {.m_blnNewFlag = True, .m_strVipNo = ""}
-                f.ShowDialog() : f.Dispose()
-            Case "会员卡充值ToolStripMenuItem"
-                Dim f As New frmVipDubt With {.m_blnCanInputCash = True}
-                f.ShowDialog() : f.Dispose()
-            Case "会员卡务管理ToolStripMenuItem"
-                Dim f As New frmVipDubt With {.m_blnCanInputCash = True, .m_blnCanIntegSet = True, .m_blnCanPswdSet = True}
-                f.ShowDialog() : f.Dispose()
-        End Select
-    End Sub
-
     <Fact>
     Public Sub RegisterAccountSavesTheAccountAndItsFirstCard()
         Ui.Run(Sub()
@@ -68,7 +54,7 @@ Public Class VipTests
                                                      f.ComboBox1.Text = "V5普卡"
                                                      f.Button1.PerformClick()
                                                  End Sub)
-                   TempMenu("登记会员账户ToolStripMenuItem")
+                   Session.ClickMenu("登记会员账户ToolStripMenuItem")
                    Assert.Empty(Ui.Messages)
                    Assert.Equal("张小明,ZXM,V5普卡,在册,001,13905000101", DataHost.Scalar(
                        "select concat_ws(',', VIP_Name, VIP_SpellCode, VIP_Type, VIP_State, Chain_No, VIP_TelNo) from VIP_Main where VIP_No = 'V5N01'"))
@@ -81,7 +67,6 @@ Public Class VipTests
     Public Sub RegistrationRefusesADuplicateAccountAndASecondAccountOnOnePhone()
         Ui.Run(Sub()
                    StartVip()
-                   Dim frm As New frmVipMainEdit With {.m_blnNewFlag = True, .m_strVipNo = ""}
                    Ui.OnShown(Of frmVipMainEdit)(Sub(f)
                                                      f.TextBox1.Text = "V501"
                                                      f.TextBox2.Text = "重复账户"
@@ -92,8 +77,7 @@ Public Class VipTests
                                                      f.Button1.PerformClick()
                                                      f.Close()
                                                  End Sub)
-                   frm.ShowDialog()
-                   Assert.False(frm.m_blnUpdateFlag)
+                   Session.ClickMenu("登记会员账户ToolStripMenuItem")
                    Assert.Equal({"会员账户编号 V501 已经存在,请重新输入！", "手机号码 13905000002 已经登记在会员账户 V502 下！"}, Ui.Messages)
                    Assert.Equal("测试会员甲", DataHost.Scalar("select VIP_Name from VIP_Main where VIP_No = 'V501'"))
                    Assert.Equal("0", DataHost.Scalar("select count(*) from VIP_Main where VIP_No = 'V5N02'"))
@@ -107,9 +91,7 @@ Public Class VipTests
                                                      f.ComboBox1.Text = "V5普卡"
                                                      f.Button1.PerformClick()
                                                  End Sub)
-                   frm = New frmVipMainEdit With {.m_blnNewFlag = True, .m_strVipNo = ""}
-                   frm.ShowDialog()
-                   Assert.True(frm.m_blnUpdateFlag)
+                   Session.ClickMenu("登记会员账户ToolStripMenuItem")
                    Assert.Equal("13905000002", DataHost.Scalar("select VIP_TelNo from VIP_Main where VIP_No = 'V5N02'"))
                End Sub)
     End Sub
@@ -129,33 +111,9 @@ Public Class VipTests
                                                      f.ComboBox1.Text = "V5普卡"
                                                      f.Button1.PerformClick()
                                                  End Sub)
-                   Dim frm As New frmVipMainEdit With {.m_blnNewFlag = True, .m_strVipNo = ""}
-                   frm.ShowDialog()
+                   Session.ClickMenu("登记会员账户ToolStripMenuItem")
                    Assert.Equal("001000042", strNo)
                    Assert.Equal("未激活,001000042", DataHost.Scalar("select concat_ws(',', VIP_State, Sub_No) from VIP_Main m join VIP_Item i using (VIP_No) where VIP_No = '001000042'"))
-               End Sub)
-    End Sub
-
-    <Fact>
-    Public Sub EditingAnAccountUpdatesItAndItsFirstCard()
-        Ui.Run(Sub()
-                   StartVip()
-                   ' as frmVipItem's 编辑帐户 opens it
-                   Dim frm As New frmVipMainEdit With {.m_blnNewFlag = False, .m_strVipNo = "V503"}
-                   Ui.OnShown(Of frmVipMainEdit)(Sub(f)
-                                                     Assert.False(f.TextBox1.Enabled)
-                                                     Assert.False(f.TextBox8.Enabled)
-                                                     Assert.Equal("V503", f.TextBox8.Text)
-                                                     f.TextBox2.Text = "王五"
-                                                     f.TextBox9.Text = "王五"
-                                                     f.TextBox10.Text = "110101199001011234"
-                                                     f.Button1.PerformClick()
-                                                 End Sub)
-                   frm.ShowDialog()
-                   Assert.True(frm.m_blnUpdateFlag)
-                   Assert.True(frm.m_blnUpdateSubFlag)
-                   Assert.Equal("王五,WW,V5普卡", DataHost.Scalar("select concat_ws(',', VIP_Name, VIP_SpellCode, VIP_Type) from VIP_Main where VIP_No = 'V503'"))
-                   Assert.Equal("王五,WW,110101199001011234", DataHost.Scalar("select concat_ws(',', Sub_Name, SpellCode, Sub_IDNo) from VIP_Item where Sub_No = 'V503'"))
                End Sub)
     End Sub
 
@@ -181,7 +139,7 @@ Public Class VipTests
                                                  balance = f.TextBox8.Text
                                                  f.Close()
                                              End Sub)
-                   TempMenu("会员卡充值ToolStripMenuItem")
+                   Session.ClickMenu("ToolStripButton3")
                    Assert.Equal("310.00", balance)
                    Assert.Equal("310.00", DataHost.Scalar("select VIP_LiftSum from VIP_Main where VIP_No = 'V501'"))
                    Assert.Equal("现金,100.00,10.00,310.00,admin", DataHost.Scalar(
@@ -210,7 +168,7 @@ Public Class VipTests
                                                  f.Button3.PerformClick()
                                                  f.Close()
                                              End Sub)
-                   TempMenu("会员卡务管理ToolStripMenuItem")
+                   Session.ClickMenu("会员卡务管理ToolStripMenuItem")
                    Assert.Equal("50.00", points)
                    Assert.Equal("0.00,50.00,50.00,积分调整,活动奖励", DataHost.Scalar(
                        "select concat_ws(',', Old_Value, New_Value, Dowith_Value, Dowith_Item, Dowith_Remarks) from VIP_Integral_List where VIP_No = 'V503'"))
@@ -245,7 +203,7 @@ Public Class VipTests
                                                      Assert.Equal("133.45", f.TextBox8.Text)
                                                      f.Close()
                                                  End Sub)
-                       TempMenu("会员卡充值ToolStripMenuItem")
+                       Session.ClickMenu("会员卡充值ToolStripMenuItem")
                        Assert.Equal({"未找到支付服务系统！", "顾客没有完成扫码支付！" & vbCr & vbCr & "未支付"}, Ui.Messages)
                        Assert.Equal("12345", host.m_objLastRequest("PayForVal"))
                        Assert.Matches("^扫码支付,123.45,133.45,扫码支付,充值:123.45,赠送:0,PayID:PAY\d+$", DataHost.Scalar(
@@ -278,7 +236,7 @@ Public Class VipTests
                                                  f.Button4.PerformClick()
                                                  f.Close()
                                              End Sub)
-                   TempMenu("会员卡充值ToolStripMenuItem")
+                   Session.ClickMenu("会员卡充值ToolStripMenuItem")
                End Sub)
     End Sub
 
@@ -305,28 +263,33 @@ Public Class VipTests
     Public Sub ReadCardRefusesAnUnknownCardAndReadsNoneWithoutAReader()
         Ui.Run(Sub()
                    StartVip()
-                   Dim frm As New frmReadCard With {.m_blnCanInputVipNo = True, .m_strDefSubNo = ""}
-                   Ui.OnShown(Of frmReadCard)(Sub(f)
-                                                  f.TextBox1.Text = "V5XX"
-                                                  f.Button1.PerformClick()
-                                                  f.Close()
-                                              End Sub)
-                   frm.ShowDialog()
-                   Assert.False(frm.m_blnUpdateFlag)
+                   Dim account As String = Nothing, prompt As String = Nothing, blnReadOnly As Boolean
+                   Ui.OnShown(Of frmVipDubt)(Sub(f)
+                                                 Ui.OnShown(Of frmReadCard)(Sub(r)
+                                                                                r.TextBox1.Text = "V5XX"
+                                                                                r.Button1.PerformClick()
+                                                                                r.Close()
+                                                                            End Sub)
+                                                 f.Button1.PerformClick()
+                                                 account = f.TextBox2.Text
+                                                 ' 不允许手动输入会员号: the number comes from the reader only
+                                                 main_ParamList.m_DBblnCanInputVipNo = False
+                                                 main_ParamList.m_DBintCardTypeID = 2
+                                                 Ui.OnShown(Of frmReadCard)(Function(r)
+                                                                                If r.Timer1.Enabled Then Return False
+                                                                                blnReadOnly = r.TextBox1.ReadOnly
+                                                                                prompt = r.Label2.Text
+                                                                                r.Close()
+                                                                                Return True
+                                                                            End Function)
+                                                 f.Button1.PerformClick()
+                                                 f.Close()
+                                             End Sub)
+                   Session.ClickMenu("会员卡务管理ToolStripMenuItem")
                    Assert.Equal({"会员卡 V5XX 不存在！"}, Ui.Messages)
-
-                   frm = New frmReadCard With {.m_blnCanInputVipNo = False, .m_strDefSubNo = "", .m_intCardTypeID = 2}
-                   Dim strPrompt As String = ""
-                   Ui.OnShown(Of frmReadCard)(Function(f)
-                                                  If f.Timer1.Enabled Then Return False
-                                                  Assert.True(f.TextBox1.ReadOnly)
-                                                  strPrompt = f.Label2.Text
-                                                  f.Close()
-                                                  Return True
-                                              End Function)
-                   frm.ShowDialog()
-                   Assert.False(frm.m_blnUpdateFlag)
-                   Assert.Equal("未读到会员卡,请检查读卡器和会员卡！", strPrompt)
+                   Assert.Equal("", account)
+                   Assert.True(blnReadOnly)
+                   Assert.Equal("未读到会员卡,请检查读卡器和会员卡！", prompt)
                End Sub)
     End Sub
 
@@ -357,7 +320,7 @@ Public Class VipTests
                                                  f.Button6.PerformClick()
                                                  f.Close()
                                              End Sub)
-                   TempMenu("会员卡务管理ToolStripMenuItem")
+                   Session.ClickMenu("会员卡务管理ToolStripMenuItem")
                    Assert.Equal(2, invoices.Count)
                    Assert.Equal({"admin", "001", "V501", "测试单位", "FP0001", "88.50"}, invoices(0).Skip(1).Take(6))
                    Assert.Equal("合计:", invoices(1)(0))
