@@ -1125,8 +1125,9 @@ language sql as $$
      where ListNo = p_list_no and p_command = 1;
 $$;
 
--- Member top-up: the paid and the given amount go into the account balance and one journal
--- row (Score_Item 账户充值) records both with the new balance.
+-- Member top-up: the paid and the given amount go into the account balance, a fixed-tier
+-- scheme (CaseType 2) of the member's type gives the points of the tier paid (as frmInputCash
+-- shows them), and one journal row (Score_Item 账户充值) records them with the new balance.
 create procedure VIP_AddPayForVal(p_chain_no varchar, p_vip_no varchar, p_sub_no varchar,
                                   p_user_name varchar, p_pay_type varchar, p_pay_val numeric,
                                   p_give_val numeric, p_remarks varchar, p_order_no varchar,
@@ -1134,17 +1135,26 @@ create procedure VIP_AddPayForVal(p_chain_no varchar, p_vip_no varchar, p_sub_no
 language plpgsql as $$
 declare
     v_balance numeric;
+    v_points  numeric;
 begin
-    update VIP_Main set VIP_LiftSum = coalesce(VIP_LiftSum, 0) + p_pay_val + p_give_val
+    select coalesce(max(i.Send_IntegVal), 0) into v_points
+      from VIP_Main m
+      join VIP_Type t on t.Type_Name = m.VIP_Type
+      join VIP_PayForCase c on c.CaseName = t.PayForCase and c.CaseType = 2
+      join VIP_PayForCaseItem i on i.CListNo = c.ListNo and i.ItemPayVal = p_pay_val
+                               and (i.Chain_No = p_chain_no or i.Chain_No = '')
+     where m.VIP_No = p_vip_no;
+    update VIP_Main set VIP_LiftSum = coalesce(VIP_LiftSum, 0) + p_pay_val + p_give_val,
+           VIP_IntegVal = coalesce(VIP_IntegVal, 0) + v_points
      where VIP_No = p_vip_no
     returning VIP_LiftSum into v_balance;
     if not found then
         raise exception 'member account % does not exist', p_vip_no;
     end if;
     insert into VIP_Consume_List (Chain_No, VIP_No, Sub_No, User_Name, Trade_Date, Score_Item,
-           Take_Place, PayMent_Type, PayFor_Val, PayFree_Val, LiftSum_Val, Remarks, OrderNo, SalerMan)
+           Take_Place, PayMent_Type, PayFor_Val, PayFree_Val, Integ_Val, LiftSum_Val, Remarks, OrderNo, SalerMan)
     values (p_chain_no, p_vip_no, p_sub_no, p_user_name, localtimestamp, '账户充值',
-            '会员充值', p_pay_type, p_pay_val, p_give_val, v_balance, p_remarks, p_order_no, p_saler);
+            '会员充值', p_pay_type, p_pay_val, p_give_val, v_points, v_balance, p_remarks, p_order_no, p_saler);
 end $$;
 
 -- Points adjustment of an account: mode 1 sets the points to p_value (0 clears them), any

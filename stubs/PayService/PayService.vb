@@ -46,7 +46,12 @@ Namespace Global.PayService
                     Using reader As New IO.StreamReader(context.Request.InputStream, Encoding.UTF8)
                         strBody = reader.ReadToEnd()
                     End Using
-                    m_objLastRequest = Web.HttpUtility.ParseQueryString(strBody, Encoding.UTF8)
+                    Dim objRequest As New Specialized.NameValueCollection
+                    For Each strPair As String In strBody.Split("&"c)
+                        Dim strItem As String() = strPair.Split("="c)
+                        If strItem.Length = 2 Then objRequest.Add(Uri.UnescapeDataString(strItem(0).Replace("+", " ")), Uri.UnescapeDataString(strItem(1).Replace("+", " ")))
+                    Next
+                    m_objLastRequest = objRequest
                     Dim strReply As String
                     If m_blnAnswerPaid Then
                         strReply = "1|PAY" & Now.ToString("yyyyMMddHHmmssfff")

@@ -215,7 +215,7 @@ Public Class VipTests
     End Sub
 
     <Fact>
-    Public Sub FixedTierSchemeOffersItsTiersAndGivesTheTierBonus()
+    Public Sub FixedTierSchemeOffersItsTiersAndGivesTheTierBonusAndPoints()
         Ui.Run(Sub()
                    StartVip()
                    Ui.OnShown(Of frmVipDubt)(Sub(f)
@@ -230,13 +230,18 @@ Public Class VipTests
                                                                                  c.Button5.PerformClick()
                                                                                  Assert.Equal("150", c.TextBox5.Text)
                                                                                  Assert.Equal({"1.充值 1000 赠送 150 元", "2.再赠送 300 积分"}, c.ListBox1.Items.Cast(Of String)())
-                                                                                 c.Close()
+                                                                                 c.ComboBox1.Text = "现金"
+                                                                                 Ui.OnShown(Of frmPayForPrint)(Sub(p) p.Close())
+                                                                                 c.Button1.PerformClick()
                                                                                  Return True
                                                                              End Function)
                                                  f.Button4.PerformClick()
                                                  f.Close()
                                              End Sub)
                    Session.ClickMenu("会员卡充值ToolStripMenuItem")
+                   ' 充值 1000 赠送 150 元, 再赠送 300 积分
+                   Assert.Equal("1150.00,300.00", DataHost.Scalar("select concat_ws(',', VIP_LiftSum, VIP_IntegVal) from VIP_Main where VIP_No = 'V502'"))
+                   Assert.Equal("1000.00,150.00,300.00", DataHost.Scalar("select concat_ws(',', PayFor_Val, PayFree_Val, Integ_Val) from VIP_Consume_List where VIP_No = 'V502'"))
                End Sub)
     End Sub
 
