@@ -411,12 +411,13 @@ L0:
             sqlstr = sqlstr & " And a.Trade_Date>='" & DateTimePicker1.Value.ToString("yyyy-MM-dd HH:mm:ss") & "'"
             sqlstr = sqlstr & " And a.Trade_Date<='" & DateTimePicker2.Value.ToString("yyyy-MM-dd HH:mm:ss") & "'"
             If (Trim(TempStr1) <> "<所有>") Then
-                ' Here the branch filter applies to the trading branch (a.Chain_No), not the
-                ' member's home branch.
-                sqlstr = sqlstr & " And a.Chain_No='" & Replace(Trim(TempStr1), "'", "''") & "'"
+                sqlstr = sqlstr & " And b.Chain_No='" & Replace(Trim(TempStr1), "'", "''") & "'"
             End If
             If (Trim(ComboBox2.Text) <> "<所有>") Then
                 sqlstr = sqlstr & " And a.PayMent_Type='" & Replace(Trim(ComboBox2.Text), "'", "''") & "'"
+            End If
+            If (Trim(ComboBox3.Text) <> "<所有>") Then
+                sqlstr = sqlstr & " And a.SalerMan='" & Replace(Trim(ComboBox3.Text), "'", "''") & "'"
             End If
             If (TempStr2.Length > 0) Then
                 sqlstr = sqlstr & " And b.VIP_Type='" & Replace(TempStr2, "'", "''") & "'"
