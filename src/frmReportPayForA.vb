@@ -416,8 +416,10 @@ L0:
             If (Trim(ComboBox2.Text) <> "<所有>") Then
                 sqlstr = sqlstr & " And a.PayMent_Type='" & Replace(Trim(ComboBox2.Text), "'", "''") & "'"
             End If
+            Dim objSalerMan() As Object = {}
             If (Trim(ComboBox3.Text) <> "<所有>") Then
-                sqlstr = sqlstr & " And a.SalerMan='" & Replace(Trim(ComboBox3.Text), "'", "''") & "'"
+                sqlstr = sqlstr & " And a.SalerMan=?"
+                objSalerMan = New Object() {Trim(ComboBox3.Text)}
             End If
             If (TempStr2.Length > 0) Then
                 sqlstr = sqlstr & " And b.VIP_Type='" & Replace(TempStr2, "'", "''") & "'"
@@ -426,7 +428,7 @@ L0:
                 sqlstr = sqlstr & " And (a.Sub_No='" & Replace(Trim(TextBox1.Text), "'", "''") & "' Or a.VIP_No='" & Replace(Trim(TextBox1.Text), "'", "''") & "')"
             End If
             sqlstr = sqlstr & " Group By a.PayMent_Type"
-            mds = GetDateSet(sqlstr, False)
+            mds = GetDateSet(sqlstr, objSalerMan, False)
             If (mds Is Nothing = False) AndAlso (mds.Tables.Count > 0) Then
                 TempLong1 = mds.Tables(0).Rows.Count
                 If (TempLong1 > 0) Then

@@ -137,6 +137,9 @@ Public Class Rep9Tests
                                 Session.Rows(frm.ListView1).Take(4).Select(Function(r) String.Join("|", r(0), r(4), r(5), r(6), r(8))).OrderBy(Function(r) r))
                    Assert.Equal("合计:|||||1000|60", rows(4))
                    Assert.Equal({"|P9支票|300", "|P9现金|700", "|付款合计:|1000", "|赠送合计:|60"}, rows.Skip(6).OrderBy(Function(r) r.Contains("合计")).ThenBy(Function(r) r))
+                   ' The salesperson's top-ups and the totals per payment of just those.
+                   frm.ComboBox3.Text = "P9售卡员"
+                   Assert.Equal({"合计:|||||500|50", "", "|P9现金|500", "|付款合计:|500", "|赠送合计:|50"}, Report(frm, P01).Skip(1))
                    frm.TextBox1.Text = "P9V03"
                    frm.Button1.PerformClick()
                    Assert.Empty(frm.ListView1.Items)

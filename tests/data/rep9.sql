@@ -5,7 +5,8 @@ insert into Chain_Infor (Chain_No, Chain_Name) values ('P01', '报九一店'), (
 insert into User_Group_Chain (Group_No, Chain_No) values (1, 'P01'), (1, 'P02');
 insert into VIP_Type (Type_Name) values ('P9金卡'), ('P9银卡');
 insert into Pmbasic_Inform (Basic_Type, Item_Value, Item_Temp) values
-    ('付款方式', 'P9现金', ''), ('付款方式', 'P9支票', ''), ('开房机名称', 'P9开房机', 'P01');
+    ('付款方式', 'P9现金', ''), ('付款方式', 'P9支票', ''), ('开房机名称', 'P9开房机', 'P01'),
+    ('销售员', 'P9售卡员', '001');
 
 insert into VIP_Main (VIP_No, VIP_Name, VIP_Type, Chain_No) values
     ('P9V01', '报九甲', 'P9金卡', 'P01'),
@@ -18,12 +19,12 @@ insert into VIP_Item (Sub_No, Sub_Name, VIP_No, Chain_No) values
 
 -- Top-ups: three at P01 (one by another cashier), one at P02, one at P01's check-in kiosk.
 insert into VIP_Consume_List (Chain_No, VIP_No, Sub_No, Trade_Date, Score_Item, PayMent_Type, PayFor_Val,
-       PayFree_Val, LiftSum_Val, User_Name, Take_Place, Touch_Name) values
-    ('P01', 'P9V01', 'P9S01', '2033-06-15 09:00', '账户充值', 'P9现金', 500, 50, 550, 'admin', '总台', null),
-    ('P01', 'P9V02', 'P9S02', '2033-06-15 09:30', '账户充值', 'P9支票', 300, 0, 300, 'admin', '总台', null),
-    ('P01', 'P9V03', 'P9S03', '2033-06-15 09:40', '账户充值', 'P9现金', 200, 20, 220, 'p9收银', '总台', null),
-    ('P02', 'P9V01', 'P9S01', '2033-06-15 10:30', '账户充值', 'P9现金', 100, 10, 660, 'admin', '总台', null),
-    ('P01', 'P9V02', 'P9S02', '2033-06-15 16:00', '账户充值', 'P9现金', 100, 0, 400, 'admin', '开房机', 'P9开房机');
+       PayFree_Val, LiftSum_Val, User_Name, Take_Place, Touch_Name, SalerMan) values
+    ('P01', 'P9V01', 'P9S01', '2033-06-15 09:00', '账户充值', 'P9现金', 500, 50, 550, 'admin', '总台', null, 'P9售卡员'),
+    ('P01', 'P9V02', 'P9S02', '2033-06-15 09:30', '账户充值', 'P9支票', 300, 0, 300, 'admin', '总台', null, null),
+    ('P01', 'P9V03', 'P9S03', '2033-06-15 09:40', '账户充值', 'P9现金', 200, 20, 220, 'p9收银', '总台', null, null),
+    ('P02', 'P9V01', 'P9S01', '2033-06-15 10:30', '账户充值', 'P9现金', 100, 10, 660, 'admin', '总台', null, null),
+    ('P01', 'P9V02', 'P9S02', '2033-06-15 16:00', '账户充值', 'P9现金', 100, 0, 400, 'admin', '开房机', 'P9开房机', null);
 
 -- Spending: card, cash and other amounts at both branches, by members of both.
 insert into VIP_Consume_List (Chain_No, VIP_No, Sub_No, Trade_Date, Score_Item, Score_Val, Score_Cash,
