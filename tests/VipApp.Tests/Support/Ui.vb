@@ -26,6 +26,11 @@ Public NotInheritable Class Ui
                                                    action()
                                                Catch ex As Exception
                                                    failure = ExceptionDispatchInfo.Capture(ex)
+                                               Finally
+                                                   ' What the forms left undisposed (e.g. CreateGraphics) is finalized now, while
+                                                   ' this thread waits, not while it draws: libgdiplus is not thread-safe.
+                                                   GC.Collect()
+                                                   GC.WaitForPendingFinalizers()
                                                End Try
                                            End Sub))
         If failure Is Nothing Then failure = m_failure
