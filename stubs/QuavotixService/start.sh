@@ -67,7 +67,8 @@ if [ ! -f "$exe" ]; then
 fi
 run_cs=$(sed "s/Database=[^;]*/Database=$db/" <<<"$cs")
 if [ -f "$pidfile" ]; then
-    kill "$(cat "$pidfile")" 2>/dev/null || true
+    # only the stand-in itself: the pid may have passed to another process since
+    grep -qs QuavotixService.exe "/proc/$(cat "$pidfile")/cmdline" && kill "$(cat "$pidfile")" 2>/dev/null || true
     rm -f "$pidfile"
     sleep 1
 fi

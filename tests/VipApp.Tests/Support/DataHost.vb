@@ -87,7 +87,9 @@ Public NotInheritable Class DataHost
             If File.Exists(pidFile) Then
                 Dim pid As Integer = CInt(File.ReadAllText(pidFile).Trim())
                 File.Delete(pidFile)
-                If Process.GetProcesses().Any(Function(p) p.Id = pid) Then Process.GetProcessById(pid).Kill()
+                ' Only the stand-in itself: a pid left by an earlier machine may now be any other process.
+                Dim cmdline As String = "/proc/" & pid & "/cmdline"
+                If File.Exists(cmdline) AndAlso File.ReadAllText(cmdline).Contains("QuavotixService.exe") Then Process.GetProcessById(pid).Kill()
             End If
             Run("dropdb", "-h 127.0.0.1 -U quavotix --if-exists --force " & strDb,
                 New Dictionary(Of String, String) From {{"PGPASSWORD", "quavotix"}})
