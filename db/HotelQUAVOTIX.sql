@@ -384,7 +384,7 @@ create table VIP_Market_Report (
 );
 
 create table VIP_Market_ReportList (
-    BListNo    integer,
+    BListNo    integer references VIP_Market_Report on delete cascade,
     VIP_Type   varchar,
     Sub_No     varchar,
     Sub_Name   varchar,
@@ -945,7 +945,8 @@ select t.Chain_No, c.Chain_Name, t.HotelDate,
           from TR_RepHotelDayList d
           join VIP_Item i on i.Sub_No = d.Vip_SubNo
           left join VIP_Main m on m.VIP_No = i.VIP_No
-          left join Commiss_Type k on k.Chain_No = d.Chain_No and k.Type_Name = m.VIP_Type) t
+          left join Commiss_Type k on k.Chain_No = d.Chain_No and k.Type_Name = m.VIP_Type
+         where d.Room_No not in ('已退房', '临时帐')) t
   left join Chain_Infor c on c.Chain_No = t.Chain_No
  group by t.Chain_No, c.Chain_Name, t.HotelDate;
 
@@ -1323,7 +1324,7 @@ language sql as $$
               left join QUAVOTIX_HotelDaySitedReport s on s.Chain_No = d.Chain_No
                and s.Room_No = d.Room_No and s.HotelDate::date = d.HotelDate::date
              where d.Vip_SubNo = i.Sub_No and d.HotelDate between p_start and p_end
-               and (p_shop_no in ('', '<所有>') or d.Chain_No = p_shop_no)
+               and (p_shop_no in ('', '<所有>') or d.Chain_No = p_shop_no) and d.Room_No not in ('已退房', '临时帐')
                and coalesce(s.SitedType, '') not like '%钟点%'),
            (select count(*)::integer from TR_RepHotelDayList d
               join QUAVOTIX_HotelDaySitedReport s on s.Chain_No = d.Chain_No

@@ -44,11 +44,12 @@ DBErr:
         Err.Clear()
         Exit Function
     End Function
-    ''//////////审核采购/退货单据: 库存数量按单据增减(采购加,退货减),单据置为已审[********************]//////////'
+    ''//////////审核采购/退货单据: 库存数量按单据增减(采购加,退货减),采购进价记为项目进价,单据置为已审[********************]//////////'
     Public Function CheckStockBillList(ByVal p_strBillListNo As String, ByVal p_blnKey As Boolean) As Boolean
         On Error GoTo DBErr
         CheckStockBillList = False
-        sqlstr = "Update Item_List Set Item_Lave=Coalesce(Item_Lave,0)+s.Cnt From (Select a.Item_No,Sum(Case When a.Bill_Type='CT' Then -a.Item_Count Else a.Item_Count End) As Cnt"
+        sqlstr = "Update Item_List Set Item_Lave=Coalesce(Item_Lave,0)+s.Cnt,StockPrice=Coalesce(s.Prc,StockPrice) From (Select a.Item_No,Sum(Case When a.Bill_Type='CT' Then -a.Item_Count Else a.Item_Count End) As Cnt"
+        sqlstr = sqlstr & ",Max(Case When a.Bill_Type='CG' Then a.Item_Price End) As Prc"
         sqlstr = sqlstr & " From Pos_Stock_List a,Pos_Stock_Bill b Where a.BListNo=b.List_No And b.List_No=? And (b.BillState=0 Or b.BillState Is Null)"
         sqlstr = sqlstr & " And (a.Bill_Type='CG' Or a.Bill_Type='CT') Group By a.Item_No) s"
         sqlstr = sqlstr & " Where Item_List.Item_No=s.Item_No And Item_List.Type_ListNo In (Select List_No From Item_Type Where Chain_No=?)"

@@ -58,6 +58,7 @@ Public Class RepTests
         Ui.Run(Sub()
                    Dim f = Open(Of frmReportChainTJ)("级属管理费明细汇总表ToolStripMenuItem")
                    f.ComboBox2.Text = "RA1|报表区"
+                   ' R01's 临时帐 row is no stay (as in 会员住店提成汇总): 3 stays
                    Assert.Equal({"R一级,R01|报表一店,3,50.00,3,13.00,63,10,6.3", "R二级,R02|报表二店,1,30.00,2,12.00,42,20,8.4", "合计:,,4,80,5,25,105,,14.7"},
                                 Query(f.DateTimePicker1, f.DateTimePicker2, Day, f.Button1, f.ListView1))
                    Assert.Empty(Query(f.DateTimePicker1, f.DateTimePicker2, Day.AddDays(1), f.Button1, f.ListView1))
@@ -177,6 +178,7 @@ Public Class RepTests
         Ui.Run(Sub()
                    Dim f = Open(Of frmReportChainTJHZ)("区域管理费用明细汇总表ToolStripMenuItem")
                    f.ComboBox2.Text = "RA1|报表区"
+                   ' R01's 临时帐 row is no stay (as in 会员住店提成汇总): 3 stays
                    Assert.Equal({"RA1|报表区,R01|报表一店,3,50.00,3,13.00,63,6.3", "RA1|报表区,R02|报表二店,1,30.00,2,12.00,42,4.2", "合计:,,4,80,5,25,105,10.5"},
                                 Query(f.DateTimePicker1, f.DateTimePicker2, Day, f.Button1, f.ListView1))
                    Assert.Empty(Query(f.DateTimePicker1, f.DateTimePicker2, Day.AddDays(1), f.Button1, f.ListView1))
@@ -372,6 +374,19 @@ Public Class RepTests
                    f.ListView1.Items(0).Selected = True
                    f.Button5.PerformClick()
                    Assert.Contains("该提成表已返款，不能删除！", Ui.Messages)
+                   ' an unpaid sheet is deleted with its lines
+                   Ui.OnShown(Of frmReportVIPMarketNew)(Sub(n)
+                                                            n.DateTimePicker1.Value = New Date(2031, 4, 1)
+                                                            n.DateTimePicker2.Value = New Date(2031, 4, 30)
+                                                            n.Button1.PerformClick()
+                                                        End Sub)
+                   f.Button4.PerformClick()
+                   Dim strListNo As String = DataHost.Scalar("select max(ListNo) from VIP_Market_Report where Chain_No = 'R01' and SendFlag = 0")
+                   Dim count As String = "select (select count(*) from VIP_Market_Report where ListNo = {0}) || '/' || (select count(*) from VIP_Market_ReportList where BListNo = {0})"
+                   Assert.Equal("1/2", DataHost.Scalar(String.Format(count, strListNo)))
+                   f.ListView1.Items(0).Selected = True
+                   f.Button5.PerformClick()
+                   Assert.Equal("0/0", DataHost.Scalar(String.Format(count, strListNo)))
                    f.Close()
                End Sub)
     End Sub

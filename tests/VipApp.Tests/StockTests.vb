@@ -41,16 +41,17 @@ Public Class StockTests
     End Function
 
     ''' <summary>
-    ''' In frmPosItemSel (选择项目) picks the item with the count given in frmPosStockItemSel and
-    ''' confirms the choice (when the pick is refused, the choice stays empty).
+    ''' In frmPosItemSel (选择项目) picks the item with the count (and the price, if given) in
+    ''' frmPosStockItemSel and confirms the choice (when the pick is refused, the choice stays empty).
     ''' </summary>
-    Private Shared Sub Pick(ByVal ed As frmPosStockEditIn, ByVal itemNo As String, ByVal count As Decimal)
+    Private Shared Sub Pick(ByVal ed As frmPosStockEditIn, ByVal itemNo As String, ByVal count As Decimal, Optional ByVal price As String = Nothing)
         Ui.OnShown(Of frmPosItemSel)(Sub(sel)
                                          For Each it As ListViewItem In sel.ListView1.Items
                                              it.Selected = (it.Text = itemNo)
                                          Next
                                          Ui.OnShown(Of frmPosStockItemSel)(Sub(q)
                                                                                q.TextBox5.Text = count.ToString()
+                                                                               If price IsNot Nothing Then q.TextBox4.Text = price
                                                                                q.Button1.PerformClick()
                                                                            End Sub)
                                          sel.Button0.PerformClick()
@@ -136,12 +137,12 @@ Public Class StockTests
                    Dim frm As frmPosStock = OpenChild(Of frmPosStock)(Session.Main.采购管理ToolStripMenuItem)
                    Dim cola As Decimal = Lave("ST101"), sprite As Decimal = Lave("ST102")
 
-                   ' 采购入库: two items, approved (the question is answered Yes)
+                   ' 采购入库: two items, approved (the question is answered Yes); ST101 has no price yet, 2.5 is entered
                    Ui.OnShown(Of frmPosStockEditIn)(Sub(ed)
                                                         ed.ComboBox1.Text = "ST01|ST饮料批发公司"
                                                         ed.ComboBox2.Text = "ST一号仓"
                                                         ed.ComboBox3.Text = "ST张库管"
-                                                        Pick(ed, "ST101", 10)
+                                                        Pick(ed, "ST101", 10, "2.5")
                                                         Pick(ed, "ST102", 20)
                                                         ed.Button4.PerformClick()
                                                     End Sub)
@@ -150,6 +151,18 @@ Public Class StockTests
                    Assert.Equal(sprite + 20, Lave("ST102"))
                    Dim strBuy As String = DataHost.Scalar("select Bill_No from Pos_Stock_Bill where BType = '采购' and DepotName = 'ST一号仓' order by List_No desc limit 1")
                    Assert.Matches("^S1\d{6}\d{4}$", strBuy)
+                   ' the approved price is ST101's 进价: its stock is worth 2.5 each, and its sale of 2 at 4.00
+                   ' (data) makes a profit of 8 - 2 x 2.5 = 3 beside ST103's 6 - 2 x 1 = 4
+                   Dim find As frmPosStockFind = OpenChild(Of frmPosStockFind)(Session.Main.库存查询表ToolStripMenuItem)
+                   find.TextBox1.Text = "ST101"
+                   find.Button1.PerformClick()
+                   Assert.Equal({"2.5", (CDbl(cola + 10) * 2.5).ToString()}, {Row(find.ListView1, "ST101")(4), Row(find.ListView1, "ST101")(7)})
+                   find.Close()
+                   Dim dubt As frmPosStockDubt = OpenChild(Of frmPosStockDubt)(Session.Main.库存帐报表ToolStripMenuItem)
+                   dubt.TabControl1.SelectedIndex = 1
+                   dubt.Button1.PerformClick()
+                   Assert.Equal(7.0, Val(Session.Rows(dubt.ListView2).Single(Function(r) r(0) = "ST饮料" AndAlso r(1) = " ")(8)))
+                   dubt.Close()
 
                    ' 采购退货: more than is in stock is refused; a return of 4 is saved, not yet approved
                    Ui.OnShown(Of frmPosStockEditTH)(Sub(ed)

@@ -34,13 +34,14 @@ insert into VIP_Consume_List (Chain_No, VIP_No, Sub_No, Trade_Date, Score_Item, 
     ('R01', 'RV002', 'RS002', '2031-03-10 13:00', '账户充值', 0, 0, 0, 0, 700, 500, 0, '支票', 'admin'),
     ('R02', 'RV004', 'RS004', '2031-03-10 13:00', '账户充值', 0, 0, 0, 0, 2300, 2000, 300, '现金', 'admin');
 
--- Stays
+-- Stays (a 临时帐 row is no stay)
 insert into TR_RepHotelDayList (Chain_No, Room_No, Vip_SubNo, HotelDate, BListNo) values
     ('R01', '101', 'RS001', '2031-03-10 00:00', 1),
     ('R01', '102', 'RS002', '2031-03-10 00:00', 2),
     ('R01', '103', 'RS003', '2031-03-10 00:00', 3),
     ('R02', '201', 'RS001', '2031-03-10 00:00', 4),
-    ('R02', '202', 'RS004', '2031-03-10 00:00', 5);
+    ('R02', '202', 'RS004', '2031-03-10 00:00', 5),
+    ('R01', '临时帐', 'RS001', '2031-03-10 00:00', 6);
 
 -- Deleted account entries and received messages
 insert into QUAVOTIX_Delete_Balance (Chain_No, Trade_Time, Order_No, Room_No, Score_Name, Score_Value, Money_Value, Score_Date, User_Name, Del_Cause) values
@@ -69,6 +70,7 @@ insert into VIP_Invoice_List (TradeTime, TradeMan, Chain_No, VIP_No, Inv_Name, I
 insert into Pmbasic_Inform (Basic_Type, Item_Value, Item_Temp) values ('销售员', 'R张三', 'R01'), ('销售员', 'R李四', 'R01');
 
 -- Referrals (member distribution, 2031-04-15): RS005 and RS006 were referred by RS001, RS007 by RS005
+-- (an 已退房 row of RS005 is no stay)
 insert into VIP_Main (VIP_No, VIP_Name, VIP_Type, Chain_No, RegisterTime) values
     ('RV005', '报表戊', 'R银卡', 'R01', '2031-02-01'), ('RV006', '报表己', 'R银卡', 'R01', '2031-02-01'),
     ('RV007', '报表庚', 'R银卡', 'R01', '2031-02-01');
@@ -76,7 +78,8 @@ insert into VIP_Item (Sub_No, Sub_Name, VIP_No, Chain_No, ParentSubNo, RegisterT
     ('RS005', '报表戊', 'RV005', 'R01', 'RS001', '2031-02-01'), ('RS006', '报表己', 'RV006', 'R01', 'RS001', '2031-02-01'),
     ('RS007', '报表庚', 'RV007', 'R01', 'RS005', '2031-02-01');
 insert into TR_RepHotelDayList (Chain_No, Room_No, Vip_SubNo, HotelDate, BListNo) values
-    ('R01', '301', 'RS005', '2031-04-15', 11), ('R01', '302', 'RS006', '2031-04-15', 12), ('R01', '303', 'RS007', '2031-04-15', 13);
+    ('R01', '301', 'RS005', '2031-04-15', 11), ('R01', '302', 'RS006', '2031-04-15', 12), ('R01', '303', 'RS007', '2031-04-15', 13),
+    ('R01', '已退房', 'RS005', '2031-04-15', 14);
 insert into QUAVOTIX_HotelDaySitedReport (HotelDate, Chain_No, Room_No, SitedType, TJ_RoomScore) values
     ('2031-04-15', 'R01', '301', '日租', 300), ('2031-04-15', 'R01', '302', '钟点房', 200), ('2031-04-15', 'R01', '303', '日租', 100);
 insert into VIP_Consume_List (Chain_No, VIP_No, Sub_No, Trade_Date, Score_Item, Score_Val) values
