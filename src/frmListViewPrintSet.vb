@@ -784,6 +784,8 @@ err_:
         RefColToPrint()
         SetPrintLandPapeType()
         If p_blnPreview = False Then            '打印
+            ' Under Mono a preview leaves its own controller on the document.
+            PrintDocument1.PrintController = New System.Drawing.Printing.StandardPrintController
             PrintDocument1.Print()
             Me.Close()
         Else                                    '预览

@@ -38,6 +38,12 @@ Public Class frmPayForPrint
         Label11.Text = "赠送: " & Trim(m_strPayFree)
         Label12.Text = "余额: " & GetPayForBalance()
         Label13.Text = "收银: " & Trim(main_ParamList.m_strUserName)
+        sqlstr = "Select a.Chain_No,b.Chain_Name,a.User_Name From VIP_Consume_List a,Chain_Infor b Where a.Chain_No=b.Chain_No And a.List_No=?"
+        mds = GetDateSet(sqlstr, New Object() {CLng(Val(m_strListNo))}, True)
+        If Not mds Is Nothing AndAlso mds.Tables.Count > 0 AndAlso mds.Tables(0).Rows.Count > 0 Then
+            Label4.Text = "分店: " & Trim(mds.Tables(0).Rows(0).Item("Chain_No").ToString) & "|" & Trim(mds.Tables(0).Rows(0).Item("Chain_Name").ToString)
+            Label13.Text = "收银: " & Trim(mds.Tables(0).Rows(0).Item("User_Name").ToString)
+        End If
         Label18.Text = Trim(main_ParamList.m_strCustomName) & " " & Trim(main_ParamList.m_strCustomTel)
 
         TextBox1.Text = Trim(main_ParamList.m_PFintPayForPrintTop.ToString)

@@ -241,6 +241,8 @@ GetListViewConfigName_Error:
                     ' the drawing objects and ends the page there.
                     Data = m_objListView.Items(k).SubItems(1).Text
                     e.Graphics.DrawString(Data, fnt, Brushes.Black, lineNo, ynode) '//打印字符串
+                    ' A third cell, where the row has one, starts past the second list column.
+                    If m_objListView.Items(k).SubItems.Count > 2 Then e.Graphics.DrawString(m_objListView.Items(k).SubItems(2).Text, fnt, Brushes.Black, lineNo + m_objListView.Columns.Item(1).Width, ynode)
                     ynode = ynode + cp
                 End If
             Next
@@ -267,6 +269,8 @@ ehPrint:
     Private Sub ButtonX2_Click(ByVal sender As Object, ByVal e As System.EventArgs) Handles ButtonX2.Click
         m_blnStartPrint = True
         ' The form closes once Print returns.
+        ' Under Mono the preview leaves its own controller on the document.
+        PrintDocument1.PrintController = New System.Drawing.Printing.StandardPrintController
         PrintDocument1.Print()
         Me.Close()
     End Sub

@@ -38,6 +38,12 @@ Public Class frmVIPScorePrint
         Label12.Text = "账户余额: " & Trim(m_strVIPLeave)
         Label13.Text = "会员属地: " & Trim(m_strVIPChainNo)
         Label17.Text = "经办: " & Trim(main_ParamList.m_strUserName)
+        sqlstr = "Select a.Chain_No,b.Chain_Name,a.User_Name From VIP_Consume_List a,Chain_Infor b Where a.Chain_No=b.Chain_No And a.List_No=?"
+        mds = GetDateSet(sqlstr, New Object() {CLng(Val(m_strListNo))}, True)
+        If Not mds Is Nothing AndAlso mds.Tables.Count > 0 AndAlso mds.Tables(0).Rows.Count > 0 Then
+            Label4.Text = "分店: " & Trim(mds.Tables(0).Rows(0).Item("Chain_No").ToString) & "|" & Trim(mds.Tables(0).Rows(0).Item("Chain_Name").ToString)
+            Label17.Text = "经办: " & Trim(mds.Tables(0).Rows(0).Item("User_Name").ToString)
+        End If
 
         TextBox1.Text = Trim(main_ParamList.m_PFintPayForPrintTop.ToString)
         TextBox2.Text = Trim(main_ParamList.m_PFintPayForPrintLeft.ToString)

@@ -58,10 +58,32 @@ Public Class Rep9Tests
         tmr.Start()
     End Sub
 
+    ''' <summary>The pages a print preview control shows.</summary>
+    Private Shared Function Pages(ByVal c As PrintPreviewControl) As System.Drawing.Printing.PreviewPageInfo()
+        Return CType(GetType(PrintPreviewControl).GetField("page_infos", BindingFlags.NonPublic Or BindingFlags.Instance).GetValue(c), System.Drawing.Printing.PreviewPageInfo())
+    End Function
+
     ''' <summary>The pages a print preview shows and the orientation of the document it previews.</summary>
     Private Shared Function Preview(ByVal d As PrintPreviewDialog) As String
-        Dim pages = CType(GetType(PrintPreviewControl).GetField("page_infos", BindingFlags.NonPublic Or BindingFlags.Instance).GetValue(d.PrintPreviewControl), Array)
-        Return pages.Length & If(d.Document.DefaultPageSettings.Landscape, "页横向", "页纵向")
+        Return Pages(d.PrintPreviewControl).Length & If(d.Document.DefaultPageSettings.Landscape, "页横向", "页纵向")
+    End Function
+
+    ''' <summary>How many lines of text a page has between x0 and x1 (runs of pixel rows with ink there).</summary>
+    Private Shared Function InkLines(ByVal page As System.Drawing.Bitmap, ByVal x0 As Integer, ByVal x1 As Integer) As Integer
+        Dim n As Integer, inked As Boolean
+        For y As Integer = 0 To page.Height - 1
+            Dim ink As Boolean = Enumerable.Range(x0, x1 - x0).Any(Function(x) page.GetPixel(x, y).GetBrightness() < 0.5)
+            If ink And Not inked Then n += 1
+            inked = ink
+        Next
+        Return n
+    End Function
+
+    ''' <summary>The id of the newest job the CUPS queue POS was given (0 if none).</summary>
+    Private Shared Function LastJob() As Integer
+        Dim psi As New System.Diagnostics.ProcessStartInfo("lpstat", "-W all -o POS") With {.UseShellExecute = False, .RedirectStandardOutput = True}
+        Dim jobs As String = System.Diagnostics.Process.Start(psi).StandardOutput.ReadToEnd()
+        Return jobs.Split(ControlChars.Lf).Where(Function(l) l.StartsWith("POS-")).Select(Function(l) CInt(l.Split(" "c)(0).Substring(4))).DefaultIfEmpty(0).Max()
     End Function
 
     ''' <summary>Opens the report's print dialog and runs the action on it.</summary>
@@ -107,6 +129,7 @@ Public Class Rep9Tests
     <Fact>
     Public Sub BranchTopUpReportPerCashierPrintsInPosFormat()
         Dim printed As List(Of String) = Nothing
+        Dim amounts As Integer, job As Integer
         Ui.Run(Sub()
                    Session.Start()
                    Dim frm = Open(Of frmReportPayFor)("会员充值报告ToolStripMenuItem")
@@ -116,17 +139,25 @@ Public Class Rep9Tests
                    Assert.Equal({"admin|P9支票|300", "|P9现金|600", "小计:||900", "p9收银|P9现金|200", "小计:||200", "合计:||1100", "赠送金额:||70"}, rows)
                    Ui.OnShown(Of frmPrintPos)(Sub(p)
                                                   printed = Lines(p.m_objListView)
-                                                  p.ButtonX3.PerformClick()
+                                                  ' The third column (金额) of the previewed page: its heading and the 7 amounts.
+                                                  p.PrintPreview1.Refresh()
+                                                  amounts = InkLines(CType(Pages(p.PrintPreview1)(0).Image, System.Drawing.Bitmap), 200, 300)
+                                                  job = LastJob()
+                                                  p.ButtonX2.PerformClick()
+                                                  job = LastJob() - job
                                               End Sub)
                    frm.Button2.PerformClick()
                    frm.CheckBox1.Checked = False
                    Assert.Equal({"开始时间：2033-06-15 00:00:00", "结束时间：2033-06-15 23:59:59", "发生地：P01|报九一店", "会员类型：<所有类型>", "收银员：<所有>"}, printed.Take(5))
                    Assert.Equal({"收银员|付款方式|金额"}.Concat(rows), printed.Skip(8))
+                   Assert.Equal(8, amounts)
+                   Assert.True(job > 0, "printed after its preview")
                End Sub)
     End Sub
 
     <Fact>
     Public Sub LocalMembersTopUpsWhereverMadeWithTheirTotals()
+        Dim receipt As String = ""
         Ui.Run(Sub()
                    Session.Start()
                    Dim frm = Open(Of frmReportPayForA)("本店会员充值报告ToolStripMenuItem")
@@ -137,6 +168,12 @@ Public Class Rep9Tests
                                 Session.Rows(frm.ListView1).Take(4).Select(Function(r) String.Join("|", r(0), r(4), r(5), r(6), r(8))).OrderBy(Function(r) r))
                    Assert.Equal("合计:|||||1000|60", rows(4))
                    Assert.Equal({"|P9支票|300", "|P9现金|700", "|付款合计:|1000", "|赠送合计:|60"}, rows.Skip(6).OrderBy(Function(r) r.Contains("合计")).ThenBy(Function(r) r))
+                   ' The receipt of the top-up another cashier took at P02.
+                   Ui.OnShown(Of frmPayForPrint)(Sub(p)
+                                                     receipt = p.Label4.Text & "/" & p.Label13.Text
+                                                     p.Button1.PerformClick()
+                                                 End Sub)
+                   DoubleClick(frm.ListView1, Session.Rows(frm.ListView1).FindIndex(Function(r) r(8) = "P02"))
                    ' The salesperson's top-ups and the totals per payment of just those.
                    frm.ComboBox3.Text = "P9售卡员"
                    Assert.Equal({"合计:|||||500|50", "", "|P9现金|500", "|付款合计:|500", "|赠送合计:|50"}, Report(frm, P01).Skip(1))
@@ -144,6 +181,7 @@ Public Class Rep9Tests
                    frm.Button1.PerformClick()
                    Assert.Empty(frm.ListView1.Items)
                End Sub)
+        Assert.Equal("分店: P02|报九二店/收银: p9收银", receipt)
     End Sub
 
     <Fact>
@@ -162,7 +200,7 @@ Public Class Rep9Tests
                    Assert.Equal({"P01|报九一店|P9金卡|P9V01|P9S01|1|170|150.00|20.00|0.00|P01|admin",
                                  "P01|报九一店|P9金卡|P9V02|P9S02|1|40|0.00|30.00|10.00|P01|p9收银",
                                  "P01|报九一店|P9金卡|P9V02|P9S02|1|80|80.00|0.00|0.00|P01|admin",
-                                 "P01|报九一店|P9银卡|P9V03|P9S03|1|70|70.00|0.00|0.00|P02|admin"}, rows.Take(4).OrderBy(Function(r) r))
+                                 "P01|报九一店|P9银卡|P9V03|P9S03|1|70|70.00|0.00|0.00|P02|p9收银"}, rows.Take(4).OrderBy(Function(r) r))
                    Assert.Equal("合计:||||4|360|300|50|10", rows(4))
                    list.TextBox1.Text = "P9无此卡"
                    Assert.Empty(Report(list, P01))
@@ -281,10 +319,10 @@ Public Class Rep9Tests
                    frm.Button5.PerformClick()
                    found = frm.TextBox1.Text
                    rows = Report(frm, P01)
-                   Assert.Equal({"2033-06-15 15:00|P9V03|P9S03|报九丙|P9银卡|P01|报九一店|报九餐厅|午餐|70.00|0.00|0.00|7.00|90.00|admin||P02", "合计:||||||||70|0|0|7"}, rows)
+                   Assert.Equal({"2033-06-15 15:00|P9V03|P9S03|报九丙|P9银卡|P01|报九一店|报九餐厅|午餐|70.00|0.00|0.00|7.00|90.00|p9收银||P02", "合计:||||||||70|0|0|7"}, rows)
                    ' 消费凭证 of that entry.
                    Ui.OnShown(Of frmVIPScorePrint)(Sub(s)
-                                                       voucher = String.Join("/", s.Label5.Text, s.Label6.Text, s.Label8.Text, s.Label10.Text, s.Label11.Text, s.Label12.Text, s.Label13.Text)
+                                                       voucher = String.Join("/", s.Label4.Text, s.Label5.Text, s.Label6.Text, s.Label8.Text, s.Label10.Text, s.Label11.Text, s.Label12.Text, s.Label13.Text, s.Label17.Text)
                                                        s.Button1.PerformClick()
                                                    End Sub)
                    frm.ListView1.Items(0).Selected = True
@@ -295,7 +333,7 @@ Public Class Rep9Tests
                End Sub)
         Assert.Equal({"2033-06-15 10:50:00|P90615000000001||报九套餐|80|80|会员卡", "2033-06-15 10:55:00|P90615000000001||报九果汁|20|20|会员卡"}, items.Take(2).Select(Function(r) String.Join("|", r.Split("|"c).Take(7))))
         Assert.Equal("P9S03", found)
-        Assert.Equal("时间: 2033-06-15 15:00/账户: P9V03/卡号: P9S03/卡消费: 70.00/消费积分: 7.00/账户余额: 90.00/会员属地: P02", voucher)
+        Assert.Equal("分店: P01|报九一店/时间: 2033-06-15 15:00/账户: P9V03/卡号: P9S03/卡消费: 70.00/消费积分: 7.00/账户余额: 90.00/会员属地: P02/经办: p9收银", voucher)
     End Sub
 
     <Fact>
@@ -405,9 +443,13 @@ Public Class Rep9Tests
                        Dim frm = Open(Of frmReportConsumeChain)("分店消费统计ToolStripMenuItem")
                        Report(frm, P01)
                        Ui.Messages.Clear()
+                       ' Printed after a preview.
                        WithPrintSet(frm, Sub(p)
+                                             Ui.OnShown(Of PrintPreviewDialog)(Sub(d) d.Close())
+                                             p.Button6.PerformClick()
+                                             Dim job As Integer = LastJob()
                                              p.Button3.PerformClick()
-                                             printed = Not p.Visible And Ui.Messages.Count = 0
+                                             printed = Not p.Visible And Ui.Messages.Count = 0 And LastJob() > job
                                          End Sub)
                        ' The default saved for this report names a printer that is no longer there.
                        mdlIniFile.SaveReportConfig(strKey, "0,无此打印机/*/,")

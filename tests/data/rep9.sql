@@ -17,13 +17,13 @@ insert into VIP_Item (Sub_No, Sub_Name, VIP_No, Chain_No) values
     ('P9S02', '报九乙', 'P9V02', 'P01'),
     ('P9S03', '报九丙', 'P9V03', 'P02');
 
--- Top-ups: three at P01 (one by another cashier), one at P02, one at P01's check-in kiosk.
+-- Top-ups: three at P01 (one by another cashier), one at P02 by that cashier, one at P01's check-in kiosk.
 insert into VIP_Consume_List (Chain_No, VIP_No, Sub_No, Trade_Date, Score_Item, PayMent_Type, PayFor_Val,
        PayFree_Val, LiftSum_Val, User_Name, Take_Place, Touch_Name, SalerMan) values
     ('P01', 'P9V01', 'P9S01', '2033-06-15 09:00', '账户充值', 'P9现金', 500, 50, 550, 'admin', '总台', null, 'P9售卡员'),
     ('P01', 'P9V02', 'P9S02', '2033-06-15 09:30', '账户充值', 'P9支票', 300, 0, 300, 'admin', '总台', null, null),
     ('P01', 'P9V03', 'P9S03', '2033-06-15 09:40', '账户充值', 'P9现金', 200, 20, 220, 'p9收银', '总台', null, null),
-    ('P02', 'P9V01', 'P9S01', '2033-06-15 10:30', '账户充值', 'P9现金', 100, 10, 660, 'admin', '总台', null, null),
+    ('P02', 'P9V01', 'P9S01', '2033-06-15 10:30', '账户充值', 'P9现金', 100, 10, 660, 'p9收银', '总台', null, null),
     ('P01', 'P9V02', 'P9S02', '2033-06-15 16:00', '账户充值', 'P9现金', 100, 0, 400, 'admin', '开房机', 'P9开房机', null);
 
 -- Spending: card, cash and other amounts at both branches, by members of both.
@@ -34,7 +34,7 @@ insert into VIP_Consume_List (Chain_No, VIP_No, Sub_No, Trade_Date, Score_Item, 
     ('P01', 'P9V02', 'P9S02', '2033-06-15 12:00', '晚餐', 0, 30, 10, 0, 300, 'p9收银', '报九餐厅', null, null),
     ('P02', 'P9V01', 'P9S01', '2033-06-15 13:00', '午餐', 40, 0, 0, 4, 470, 'admin', '报九餐厅', null, null),
     ('P02', 'P9V03', 'P9S03', '2033-06-15 14:00', '啤酒', 60, 0, 5, 6, 160, 'admin', '报九酒吧', null, null),
-    ('P01', 'P9V03', 'P9S03', '2033-06-15 15:00', '午餐', 70, 0, 0, 7, 90, 'admin', '报九餐厅', null, null),
+    ('P01', 'P9V03', 'P9S03', '2033-06-15 15:00', '午餐', 70, 0, 0, 7, 90, 'p9收银', '报九餐厅', null, null),
     ('P01', 'P9V02', 'P9S02', '2033-06-15 16:10', '房费', 80, 0, 0, 8, 320, 'admin', '开房机', null, 'P9开房机');
 
 -- The items of the lunch bill P90615000000001.
