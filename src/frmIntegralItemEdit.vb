@@ -73,6 +73,7 @@ L0:
         On Error GoTo L0
         Dim i As Long
         Dim strChainNo As String
+        Dim mds As DataSet
 
         ComboBox2.Items.Clear()
         strChainNo = GetSelChainNo()

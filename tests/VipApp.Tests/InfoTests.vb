@@ -306,6 +306,7 @@ Public Class InfoTests
         Ui.Run(Sub()
                    Start()
                    Dim rows As List(Of String()) = Nothing
+                   Dim shown As String() = Nothing
                    Ui.OnShown(Of frmIntegralItem)(Sub(f)
                                                       Ui.Pump(200)
                                                       For Each strItem As String In {"信息免费房|1000|I01|信息大床房", "信息早餐券|200||", "信息免费房|900|I01|"}
@@ -319,10 +320,12 @@ Public Class InfoTests
                                                                                              End Sub)
                                                           f.Button1.PerformClick()
                                                       Next
-                                                      SelectRow(f.ListView1, "信息早餐券")
+                                                      SelectRow(f.ListView1, "信息免费房")
                                                       Ui.OnShown(Of frmIntegralItemEdit)(Sub(d)
-                                                                                             d.TextBox2.Text = "250"
+                                                                                             shown = {d.ComboBox1.Text, d.TextBox1.Text, d.TextBox2.Text, d.TextBox3.Text, d.ComboBox2.Text}
+                                                                                             d.TextBox2.Text = "1100" : d.TextBox4.Text = "信息含早"
                                                                                              d.Button1.PerformClick()
+                                                                                             If d.Visible Then d.Button2.PerformClick()
                                                                                          End Sub)
                                                       f.Button2.PerformClick()
                                                       rows = Session.Rows(f.ListView1)
@@ -331,8 +334,9 @@ Public Class InfoTests
                    Session.Main.A积分兑换项目ToolStripMenuItem.PerformClick()
 
                    Assert.Contains("已经存在兑换项目 信息免费房 的信息！", Ui.Messages)
-                   Assert.Equal({"信息免费房", "1000.00", "信息大床房", "1", "", "I01"}, rows.First(Function(r) r(0) = "信息免费房"))
-                   Assert.Equal({"信息早餐券", "250.00"}, rows.First(Function(r) r(0) = "信息早餐券").Take(2).ToArray())
+                   Assert.Equal({"I01|信息一店", "信息免费房", "1000.00", "1", "信息大床房"}, shown)
+                   Assert.Equal({"信息免费房", "1100.00", "信息大床房", "1", "信息含早", "I01"}, rows.First(Function(r) r(0) = "信息免费房"))
+                   Assert.Equal({"信息早餐券", "200.00"}, rows.First(Function(r) r(0) = "信息早餐券").Take(2).ToArray())
                End Sub)
     End Sub
 
