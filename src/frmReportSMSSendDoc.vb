@@ -244,10 +244,10 @@ ErrorHandle:
                 '每70字计一条
                 intCount = (intLen + 69) \ 70
                 sqlstr = "Insert Into Web_SMS_Item(TradeTime,Chain_No,SMS_TelNo,SMS_Text,SMS_TextLen,SMS_Count,SMS_State,VIP_SubNo,VIP_SubName,SMS_AcconutNo,Remarks)"
-                sqlstr = sqlstr & " Values(GetDate(),?,?,?,?,?,0,?,?,?,?)"
+                sqlstr = sqlstr & " Values(GetDate(),?,?,?,?,?,0,?,?,(Select VIP_No From VIP_Item Where Sub_No=?),?)"
                 If RunCommSql(sqlstr, New Object() {Trim(main_ParamList.m_strSelChainNo), strTelNo, strSMS, intLen, intCount, _
                                                     Trim(ListView1.Items(i).SubItems(2).Text), Trim(ListView1.Items(i).SubItems(1).Text), _
-                                                    Trim(main_ParamList.m_strSMS_KeyNo), "短信发送管理"}, False, False) Then
+                                                    Trim(ListView1.Items(i).SubItems(2).Text), "短信发送管理"}, False, False) Then
                     intSend = intSend + 1
                     ListView1.Items.RemoveAt(i)
                 End If

@@ -453,7 +453,7 @@ Public Class InfoTests
                    Dim queued As String() = Session.Rows(f.ListView2).Where(Function(r) r(6).StartsWith("IS")).Select(Function(r) r(1) & "|" & r(2) & "|" & r(5) & "|" & r(6)).OrderBy(Function(x) x).ToArray()
                    Assert.Equal({"未发|13900000001|信息张三您好,祝生日快乐!会员号IS001【信息】|IS001|信息张三",
                                  "未发|13900000002|信息李四您好,祝生日快乐!会员号IS002【信息】|IS002|信息李四"}, queued)
-                   Assert.Equal("2", DataHost.Scalar("select count(*) from Web_SMS_Item where SMS_State = 0 and VIP_SubNo in ('IS001', 'IS002') and SMS_Count = 1"))
+                   Assert.Equal("IS001/IA001,IS002/IA002", DataHost.Scalar("select string_agg(VIP_SubNo || '/' || SMS_AcconutNo, ',' order by VIP_SubNo) from Web_SMS_Item where SMS_State = 0 and VIP_SubNo in ('IS001', 'IS002') and SMS_Count = 1"))
                    f.Close()
                End Sub)
     End Sub
