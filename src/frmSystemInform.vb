@@ -445,7 +445,10 @@ L0:
     Private Sub Button6_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles Button6.Click
         On Error GoTo L0
 
-        Call VipCardLibShowPart()
+        If Not VipCardLibShowPart() Then Exit Sub
+        Me.ComboRD1.Items.Clear()
+        Call InitVIPLockConfig()
+        CType(Choose(main_ParamList.m_DBintCardTypeID + 1, RButton1, RButton2, RButton3, RButton4, RButton5, RButton6), RadioButton).Checked = True
         Exit Sub
 L0:
         Err.Clear()

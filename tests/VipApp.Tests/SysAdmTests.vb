@@ -97,7 +97,7 @@ Public Class SysAdmTests
                                                                                                    End Sub)
                                                           f.TabControl1.SelectedTab = f.TabPage3
                                                           f.Button6.PerformClick()
-                                                          f.Button2.PerformClick()
+                                                          f.Button5.PerformClick()
                                                       End Sub)
                        Session.ClickMenu("系统信息ToolStripMenuItem")
                        Assert.Equal("10090 http://127.0.0.1/update/", DataHost.Scalar("select VIPAppVerNo || ' ' || AutoUpdateWebUrl from VIP_Config"))
