@@ -236,9 +236,11 @@ L0:
                         TempID = 0
                     End If
                     TempIDPre = TempID
-                    For lngRow = 0 To lngR Step 1
+                    For lngRow = 0 To lngR + 1 Step 1
                         listItem = New ListViewItem()
-                        If (IsDBNull(mds.Tables(0).Rows(lngRow).Item("TempID")) = False) Then
+                        If (lngRow > lngR) Then
+                            TempID = TempIDPre + 1 '多走一遍,给末组加合计
+                        ElseIf (IsDBNull(mds.Tables(0).Rows(lngRow).Item("TempID")) = False) Then
                             TempID = CInt(mds.Tables(0).Rows(lngRow).Item("TempID"))
                         Else
                             TempID = 0
@@ -342,6 +344,7 @@ L0:
                             End If
                             listItem.SubItems.Add(Trim(dblTongqi.ToString) + "%")
                             ListView1.Items.Add(listItem)
+                            If (lngRow > lngR) Then Exit For
 
                             listItem = New ListViewItem()
                             listItem.Text = " "

@@ -108,9 +108,6 @@ L0:
 
         UcWaiterFor1.ShowWaitFor("正在连接远程服务,请稍后...", 0)
 
-        '可订总房数
-        lngTotalRoomNum = 72
-
         ' Remember the selected row before the list is cleared, so the same position can be
         ' selected again after the rebuild.
         intSelValue = 0
@@ -146,6 +143,7 @@ L0:
         If Not mds Is Nothing Then
             If mds.Tables.Count > 0 Then
                 lngRecordNum = mds.Tables(0).Rows.Count
+                lngTotalRoomNum = lngRecordNum    '可订总房数
                 If lngRecordNum > 0 Then
                     lngRecordNum = lngRecordNum - 1
                     ' Row 0 seeds the first state header and type header. Their texts are
@@ -239,9 +237,9 @@ L0:
                             If lngTotalRoomNum = 0 Then
                                 dblRoomNum = 0
                             Else
-                                ' Share of the 72 countable rooms, rounded to 2 places. For
-                                ' example, 18 rooms give 25 and 5 rooms give 6.94. Str puts a
-                                ' leading space before positive numbers, hence the Trim.
+                                ' Share of the rooms read, rounded to 2 places. For example, 3
+                                ' of 12 rooms give 25. Str puts a leading space before positive
+                                ' numbers, hence the Trim.
                                 dblRoomNum = Math.Round((intRoomNum * 100) / lngTotalRoomNum, 2)
                             End If
                             ListView1.Items(intLastIndex).Text = strLastValue & ": " & Trim(Str(intRoomNum)) & " 间,总房数的 " & Trim(Str(dblRoomNum)) & "%"

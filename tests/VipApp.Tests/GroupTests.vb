@@ -33,6 +33,8 @@ Public Class GroupTests
                    Assert.Contains(rows, Function(r) r(0) = "合计:" AndAlso r(1) = "175 [  4]")
                    Assert.Contains(rows, Function(r) r(0) = "现金" AndAlso r(1) = "500.00" AndAlso r(2) = "50.00")
                    Assert.Equal({"合计:", "800.00", "50.00"}, rows.Last().Take(3))
+                   ' The last group (51) gets its 合计 row too.
+                   Assert.Equal({"合计:", "1"}, rows(rows.FindIndex(Function(r) r(0) = "钟点房") + 1).Take(2))
                    Assert.DoesNotContain(rows, Function(r) r(0) = "房费" AndAlso r(1) = "160.00")
                End Sub)
     End Sub
@@ -95,7 +97,8 @@ Public Class GroupTests
         Ui.Run(Sub()
                    Session.Start()
                    Dim texts = Report(Open(Of frmGPReportRoomState)("实时房态统计表ToolStripMenuItem")).Select(Function(r) r(0)).ToList()
-                   Dim i As Integer = texts.FindIndex(Function(t) t.StartsWith("空净房: 2 间"))
+                   ' Each state's share is of the branch's own rooms: 2 of G01's 5.
+                   Dim i As Integer = texts.IndexOf("空净房: 2 间,总房数的 40%")
                    Assert.True(i >= 0, String.Join(" / ", texts))
                    Assert.Equal({"    标准间: 2 间", "        8101, 8104, "}, texts.Skip(i + 1).Take(2))
                    Assert.Contains(texts, Function(t) t.StartsWith("预订房: 1 间"))
