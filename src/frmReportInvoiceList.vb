@@ -228,8 +228,10 @@ L0:
             ListView1.Items(intReStoreSelectItem).Selected = True
         End If
 
+        UcWaiterFor1.CloseWaitFor()
         Exit Sub
 L0:
+        UcWaiterFor1.CloseWaitFor()
         Err.Clear()
     End Sub
 

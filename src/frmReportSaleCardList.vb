@@ -162,6 +162,7 @@ InitBasic_Err:
         End If
         ComboBox3.Items.Clear()
         ComboBox3.Items.Add("<所有>")
+        ComboBox3.Text = "<所有>"
         If strTemp = "" Then
             UcWaiterFor1.CloseWaitFor()
             Exit Sub
@@ -184,7 +185,6 @@ InitBasic_Err:
             End If
             mds.Clear()
         End If
-        ComboBox3.Text = "<所有>"
         UcWaiterFor1.CloseWaitFor()
         Exit Sub
 InitSale_Err:

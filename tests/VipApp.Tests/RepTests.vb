@@ -153,6 +153,9 @@ Public Class RepTests
                    Assert.Equal(3, rows.Count)
                    Assert.Equal("合计=> 记录数:2,,,,,,,,40,", rows.Last())
                    Assert.Empty(Query(g.DateTimePicker1, g.DateTimePicker2, Day.AddDays(1), g.Button1, g.ListView1))
+                   ' 归属地 <所有> sets 销售员 back to <所有>: every card sold in the range.
+                   g.ComboBox2.Text = "<所有>"
+                   Assert.Equal("合计=> 记录数:4,,,,,,,,80,", Query(g.DateTimePicker1, g.DateTimePicker2, Day, g.Button1, g.ListView1).Last())
                    g.Close()
                End Sub)
     End Sub
@@ -311,6 +314,7 @@ Public Class RepTests
                    f.ComboBox1.Text = "R01|报表一店"
                    Assert.Equal({"2031-03-10 20:00,admin,R01,RV001,R甲公司,RI001,300.00,", "2031-03-10 20:10,admin,R01,RV002,R乙公司,RI002,200.00,", "合计:,,,,,,500,"},
                                 Query(f.DateTimePicker1, f.DateTimePicker2, Day, f.Button1, f.ListView1))
+                   Assert.False(f.UcWaiterFor1.Visible, "the wait notice stays over the list")
                    f.TextBox1.Text = "R无此公司"
                    Assert.Empty(Query(f.DateTimePicker1, f.DateTimePicker2, Day, f.Button1, f.ListView1))
                    f.Close()
