@@ -115,7 +115,7 @@ Public Class frmVipTypeListEdit
             ' Snapshot of the three keys the scheme rows are filtered on. It must be taken after
             ' the text boxes are filled, and it must use the same trimmed text that SaveItem
             ' compares against.
-            m_strOldChainNo = Trim(TextBox8.Text)
+            m_strOldChainNo = Trim(TextBox8.Tag)
             m_strOldVIPType = Trim(TextBox1.Text)
             m_strOldModulType = Trim(TextBox2.Text)
         End If
@@ -159,7 +159,7 @@ Public Class frmVipTypeListEdit
 
         SaveItem = False
 
-        strChainNo = Trim(TextBox8.Text)
+        strChainNo = Trim(TextBox8.Tag)
         strVipType = Trim(TextBox1.Text)
         strModulType = Trim(TextBox2.Text)
 
@@ -263,7 +263,7 @@ Public Class frmVipTypeListEdit
         If RunCommSql(sqlstr, False, False) = True Then
             SaveItem = True
 
-            ' Price scheme rows are found by branch text, member type and module name (see
+            ' Price scheme rows are found by branch number, member type and module name (see
             ' RefreshVIPCaseItem), so a rename here must be copied to every scheme row of this
             ' module, or those rows would no longer appear under it.
             If (m_strOldChainNo <> strChainNo) Or (m_strOldVIPType <> strVipType) Or (m_strOldModulType <> strModulType) Then
@@ -331,9 +331,8 @@ L0:
     Private Sub ButtonM1_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles ButtonM1.Click
         Dim frmT As New frmVipTypeModulItem
 
-        ' The item form receives the same branch text the scheme rows are filtered on, not the
-        ' branch number.
-        frmT.m_strDefChainNo = Trim(TextBox8.Text)
+        ' The item form receives the same branch number the scheme rows are filtered on.
+        frmT.m_strDefChainNo = Trim(TextBox8.Tag)
         frmT.m_strDefVIPType = Trim(TextBox1.Text)
         frmT.m_strDefRoomType = Trim(TextBox2.Text)
 
@@ -369,7 +368,7 @@ L0:
         Dim lngMaxItem, lngI As Long
         Dim strColumn As String
 
-        sqlstr = "SELECT * FROM VIP_Type_PriceCase Where Chain_No='" + Trim(TextBox8.Text).Replace("'", "''") + "' And VIP_Type='" + Trim(TextBox1.Text).Replace("'", "''") + "' And Room_Type='" + Trim(TextBox2.Text).Replace("'", "''") + "'"
+        sqlstr = "SELECT * FROM VIP_Type_PriceCase Where Chain_No='" + Trim(TextBox8.Tag).Replace("'", "''") + "' And VIP_Type='" + Trim(TextBox1.Text).Replace("'", "''") + "' And Room_Type='" + Trim(TextBox2.Text).Replace("'", "''") + "'"
         ' Rows are sorted by WeekDay ascending, so date rows with WeekDay 0 come before weekday
         ' rows 1 to 7.
         sqlstr = sqlstr + " Order By WeekDay,Case_Day Asc"
@@ -497,7 +496,7 @@ L1:
             If ListView1.SelectedItems.Count > 0 Then
                 Dim frmT As New frmVipTypeModulItem
 
-                frmT.m_strDefChainNo = Trim(TextBox8.Text)
+                frmT.m_strDefChainNo = Trim(TextBox8.Tag)
                 frmT.m_strDefVIPType = Trim(TextBox1.Text)
                 frmT.m_strDefRoomType = Trim(TextBox2.Text)
 

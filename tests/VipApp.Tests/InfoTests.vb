@@ -71,6 +71,11 @@ Public Class InfoTests
                    Start()
                    Dim moduls As List(Of String()) = Nothing
                    Dim cases As List(Of String()) = Nothing
+                   Dim moved As List(Of String()) = Nothing
+                   Dim toI01 As Action(Of frmChainListSel) = Sub(c)
+                                                                 SelectRow(c.ListView1, "I01")
+                                                                 c.Button2.PerformClick()
+                                                             End Sub
                    Ui.OnShown(Of frmVipTypeModle)(Function(f)
                                                       If f.ComboBox1.Items.Count < 2 Then Return False
                                                       f.ComboBox1.Text = "信息金卡"
@@ -111,6 +116,17 @@ Public Class InfoTests
                                                                                                                                End Sub)
                                                                                             d.ButtonM1.PerformClick()
                                                                                             cases = Session.Rows(d.ListView1)
+                                                                                            ' Moved to I01 with 选择..: the price rows go along.
+                                                                                            Ui.OnShown(Of frmChainListSel)(toI01)
+                                                                                            d.Button3.PerformClick()
+                                                                                            d.MButton1.PerformClick()
+                                                                                        End Sub)
+                                                      f.Button2.PerformClick()
+                                                      Ui.OnShown(Of frmChainListSel)(toI01)
+                                                      f.Button6.PerformClick()
+                                                      SelectRow(f.ListView2, "信息大床房")
+                                                      Ui.OnShown(Of frmVipTypeListEdit)(Sub(d)
+                                                                                            moved = Session.Rows(d.ListView1)
                                                                                             d.MButton2.PerformClick()
                                                                                         End Sub)
                                                       f.Button2.PerformClick()
@@ -125,6 +141,8 @@ Public Class InfoTests
                    Assert.Equal({"信息大床房", "√", "0.00", "300.00", "200.00"}, moduls(0).Take(5).ToArray())
                    Assert.Equal("001", moduls(0)(8))
                    Assert.Equal({"10月01日|260", "周六|180"}, cases.Select(Function(r) r(0) & "|" & r(1)).ToArray())
+                   Assert.Equal("I01,I01", DataHost.Scalar("select string_agg(Chain_No, ',') from VIP_Type_PriceCase where VIP_Type = '信息金卡'"))
+                   Assert.Equal(cases.Select(Function(r) r(0) & "|" & r(1)), moved.Select(Function(r) r(0) & "|" & r(1)))
                End Sub)
     End Sub
 

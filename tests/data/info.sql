@@ -3,6 +3,8 @@
 -- with and without a mobile number, a member SMS template, room types, an item type with an item
 -- and an e-voucher type.
 insert into Chain_Infor (Chain_No, Chain_Name) values ('I01', '信息一店'), ('I02', '信息二店');
+-- The administrator may choose I01 (a discount module is moved there).
+insert into User_Group_Chain (Group_No, Chain_No) values (1, 'I01');
 insert into VIP_Type (Type_Name, Type_All) values ('信息金卡', 1), ('信息删卡', 0);
 insert into VIP_Type_Chain (Type_Name, Chain_No) values ('信息删卡', 'I01');
 insert into VIP_Type_List (List_No, Type_Name, Modul_Name, Chain_No) values (9101, '信息删卡', '信息大床房', 'I01');
