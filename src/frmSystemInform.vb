@@ -78,24 +78,6 @@ L0:
         TextLF8.Text = main_ParamList.m_strLocalPosNo
         TextLF9.Text = main_ParamList.m_strLocalPosName
 
-        ' Card type IDs 0 to 5 map to RButton1 to RButton6. Any other ID shows RButton1.
-        Select Case main_ParamList.m_DBintCardTypeID
-            Case 0
-                RButton1.Checked = True
-            Case 1
-                RButton2.Checked = True
-            Case 2
-                RButton3.Checked = True
-            Case 3
-                RButton4.Checked = True
-            Case 4
-                RButton5.Checked = True
-            Case 5
-                RButton6.Checked = True
-            Case Else
-                RButton1.Checked = True
-        End Select
-
         CheckDB1.Checked = main_ParamList.m_DBblnCanInputVipNo
         CheckDB2.Checked = main_ParamList.m_DBblnScoreAutoReader
         CheckDB3.Checked = main_ParamList.m_DBblnBalanceMsgFlg
@@ -354,6 +336,24 @@ L0:
     Private Sub InitVIPLockConfig()
         On Error GoTo L0
 
+        ' Card type IDs 0 to 5 map to RButton1 to RButton6. Any other ID shows RButton1.
+        Select Case main_ParamList.m_DBintCardTypeID
+            Case 0
+                RButton1.Checked = True
+            Case 1
+                RButton2.Checked = True
+            Case 2
+                RButton3.Checked = True
+            Case 3
+                RButton4.Checked = True
+            Case 4
+                RButton5.Checked = True
+            Case 5
+                RButton6.Checked = True
+            Case Else
+                RButton1.Checked = True
+        End Select
+
         Me.ComboRD1.Items.Add("COM1")
         Me.ComboRD1.Items.Add("COM2")
         Me.ComboRD1.Items.Add("COM3")
@@ -448,7 +448,6 @@ L0:
         If Not VipCardLibShowPart() Then Exit Sub
         Me.ComboRD1.Items.Clear()
         Call InitVIPLockConfig()
-        CType(Choose(main_ParamList.m_DBintCardTypeID + 1, RButton1, RButton2, RButton3, RButton4, RButton5, RButton6), RadioButton).Checked = True
         Exit Sub
 L0:
         Err.Clear()

@@ -356,12 +356,16 @@ Public Class RepTests
                    f.ComboBox1.Text = "R02|报表二店"
                    Assert.Empty(Query(f.DateTimePicker1, f.DateTimePicker2, Today, f.Button1, f.ListView1))
                    f.ComboBox1.Text = "R01|报表一店"
-                   Ui.OnShown(Of frmReportVIPMarketNew)(Sub(n)
-                                                            n.DateTimePicker1.Value = New Date(2031, 4, 1)
-                                                            n.DateTimePicker2.Value = New Date(2031, 4, 30)
-                                                            n.Button1.PerformClick()
-                                                        End Sub)
-                   f.Button4.PerformClick()
+                   ' 新建提成表 for April.
+                   Dim newSheet As Action = Sub()
+                                                Ui.OnShown(Of frmReportVIPMarketNew)(Sub(n)
+                                                                                         n.DateTimePicker1.Value = New Date(2031, 4, 1)
+                                                                                         n.DateTimePicker2.Value = New Date(2031, 4, 30)
+                                                                                         n.Button1.PerformClick()
+                                                                                     End Sub)
+                                                f.Button4.PerformClick()
+                                            End Sub
+                   newSheet()
                    Dim rows = Session.Rows(f.ListView1).Select(Function(r) String.Join(",", r.Select(Function(c) c.Trim()))).ToList()
                    Assert.Equal("合计:,,,,,,,,69,8,0,77", rows.Last())
                    Dim lines As List(Of String) = Nothing
@@ -379,12 +383,7 @@ Public Class RepTests
                    f.Button5.PerformClick()
                    Assert.Contains("该提成表已返款，不能删除！", Ui.Messages)
                    ' an unpaid sheet is deleted with its lines
-                   Ui.OnShown(Of frmReportVIPMarketNew)(Sub(n)
-                                                            n.DateTimePicker1.Value = New Date(2031, 4, 1)
-                                                            n.DateTimePicker2.Value = New Date(2031, 4, 30)
-                                                            n.Button1.PerformClick()
-                                                        End Sub)
-                   f.Button4.PerformClick()
+                   newSheet()
                    Dim strListNo As String = DataHost.Scalar("select max(ListNo) from VIP_Market_Report where Chain_No = 'R01' and SendFlag = 0")
                    Dim count As String = "select (select count(*) from VIP_Market_Report where ListNo = {0}) || '/' || (select count(*) from VIP_Market_ReportList where BListNo = {0})"
                    Assert.Equal("1/2", DataHost.Scalar(String.Format(count, strListNo)))
