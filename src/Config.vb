@@ -145,11 +145,12 @@ Public Class Config
                 Try
                     ' A Nothing encoding makes the writer use UTF-8. The file at cfgDocPath is
                     ' recreated, so its whole content becomes the indented document.
-                    Dim w As XmlTextWriter = New XmlTextWriter(cfgDocPath, Nothing)
+                    Using w As XmlTextWriter = New XmlTextWriter(cfgDocPath, Nothing)
                     w.Formatting = Formatting.Indented
                     cfgDoc.WriteTo(w)
                     w.Flush()
                     w.Close()
+                    End Using
                 Catch
                     ' Rethrows so the caller's Catch turns any write failure into a False result.
                     Throw
