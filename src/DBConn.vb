@@ -115,7 +115,10 @@ hErr:
 
         Return True
 hErr:
+        On Error GoTo -1
+        On Error Resume Next
         If Not sw Is Nothing Then
+            sw.Close()
             sw = Nothing
         End If
 
