@@ -351,6 +351,8 @@ errdeal:
         Exit Sub
 errdeal:
         UcWaiterFor1.CloseWaitFor()
+        ListView1.Items.Clear()
+        MsgBox("查询报表失败:" & Err.Description, MsgBoxStyle.Exclamation)
         Err.Clear()
     End Sub
 
@@ -380,7 +382,7 @@ errdeal:
         ' Ignored while Load fills the boxes.
         If m_blnIsFristRef = True Then Exit Sub
 
-        If ComboBox1.Enabled = True Then
+        If ComboBox2.Enabled = True Then
             Call InitBasic()
         End If
     End Sub
