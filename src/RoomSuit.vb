@@ -173,6 +173,7 @@ Public Class RoomSuit
         s.Dispose()
         fnt.Dispose()
         fntTitle.Dispose()
+        g.Dispose()
         p = Nothing
         s = Nothing
         fnt = Nothing
@@ -180,6 +181,7 @@ Public Class RoomSuit
         Exit Sub
 L0:
         Err.Clear()
+        If Not g Is Nothing Then g.Dispose()
     End Sub
 
     Private Sub RoomSuit_LostFocus(ByVal sender As Object, ByVal e As System.EventArgs) Handles Me.LostFocus
