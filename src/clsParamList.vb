@@ -690,9 +690,9 @@ halaDT:
         Else
             sqlstr = sqlstr & " BalanceMsgFlg=0,"
         End If
-        ' Double.ToString uses the current culture, so the number is written in that culture's
-        ' format.
-        sqlstr = sqlstr & " BalanceValue=" & Trim(Me.m_DBfltBalanceValue.ToString()) & ","
+        ' The number is written with the invariant culture, so the decimal separator is always a
+        ' period.
+        sqlstr = sqlstr & " BalanceValue=" & Trim(Me.m_DBfltBalanceValue.ToString(System.Globalization.CultureInfo.InvariantCulture)) & ","
 
         ' Text values are trimmed and their single quotes doubled, so a'b is written as the
         ' literal 'a''b'.
@@ -727,9 +727,9 @@ halaDT:
             sqlstr = sqlstr & ",NewVIPAutoSendPswdSMS=0"
         End If
         If Me.m_DBblnNewVIPStateDefNoOK Then
-            sqlstr = sqlstr & ",NewVIPStateNoOk=1,IntegralCashRate=" & Trim(Me.m_fltIntegralCashRate.ToString()) & " Where ListNo=1"
+            sqlstr = sqlstr & ",NewVIPStateNoOk=1,IntegralCashRate=" & Trim(Me.m_fltIntegralCashRate.ToString(System.Globalization.CultureInfo.InvariantCulture)) & " Where ListNo=1"
         Else
-            sqlstr = sqlstr & ",NewVIPStateNoOk=0,IntegralCashRate=" & Trim(Me.m_fltIntegralCashRate.ToString()) & " Where ListNo=1"
+            sqlstr = sqlstr & ",NewVIPStateNoOk=0,IntegralCashRate=" & Trim(Me.m_fltIntegralCashRate.ToString(System.Globalization.CultureInfo.InvariantCulture)) & " Where ListNo=1"
         End If
         SaveVTRoomConfigDB = RunCommSql(sqlstr, p_blnKeyFlg, False)
         Exit Function
