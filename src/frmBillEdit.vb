@@ -16,7 +16,10 @@ Public Class frmBillEdit
 #Region "窗体全局事件"
     Private Sub frmBillEdit_FormClosing(ByVal sender As Object, ByVal e As System.Windows.Forms.FormClosingEventArgs) Handles Me.FormClosing
         '判断当前点单是否已经修改,如果已修改在窗体关闭前自动保存该单据
-        If (m_blnModifyFlg) Then Button3_Click(sender, e)
+        If (m_blnModifyFlg) Then
+            Button3_Click(sender, e)
+            If (m_blnModifyFlg) Then e.Cancel = (MsgBox("点单未能保存,确实要放弃修改并关闭吗？", MsgBoxStyle.Question Or MsgBoxStyle.YesNo, "提示") = MsgBoxResult.No)
+        End If
     End Sub
 
     Private Sub frmBillEdit_KeyDown(ByVal sender As Object, ByVal e As System.Windows.Forms.KeyEventArgs) Handles Me.KeyDown
@@ -474,7 +477,7 @@ L0:
                     mdlDataBase.sqlstr = mdlDataBase.sqlstr & Trim(ListView2.Items(lngRow).SubItems(12).Text)
                     mdlDataBase.sqlstr = mdlDataBase.sqlstr & "," & Trim(ListView2.Items(lngRow).SubItems(13).Text)
                     mdlDataBase.sqlstr = mdlDataBase.sqlstr & ")"
-                    mdlDataBase.RunCommSql(mdlDataBase.sqlstr, False, False)
+                    If mdlDataBase.RunCommSql(mdlDataBase.sqlstr, False, False) = False Then Exit Function
                 Next
             End If
         End If
@@ -603,13 +606,16 @@ L0:
 
                             ListView2.Items.Add(objListItem)
                             RefreshSumTotle()
+                            '重新加载已点商品以取得记录编号
+                            ListView2.Items.Clear()
+                            RefreshBillItemList()
                         End If
                         m_blnModifyFlg = True
                     Else   '如果是属于新添加的商品
                         objListItem = New ListViewItem
                         objListItem.Text = Trim(ListView1.SelectedItems(0).SubItems(1).Text)
                         objListItem.SubItems.Add(Trim(ListView1.SelectedItems(0).SubItems(2).Text))
-                        objListItem.SubItems.Add(Trim(fltItemPrice.ToString("F1")))
+                        objListItem.SubItems.Add(Trim(fltItemPrice.ToString("F2")))
                         objListItem.SubItems.Add(Trim(fltItemCount.ToString))
                         objListItem.SubItems.Add(Trim(fltSubTotle.ToString("F2")))
 
@@ -896,12 +902,12 @@ L0:
             intSelIndex = ListView2.SelectedItems.Item(0).Index
             strListNo = Trim(ListView2.SelectedItems(0).Tag)
 
-            If (Trim(ListView2.SelectedItems(0).SubItems(7).Text) = "1") Then
+            If (Trim(ListView2.SelectedItems(0).SubItems(6).Text) = "1") Then
                 blnItemPriceFlag = True
             Else
                 blnItemPriceFlag = False
             End If
-            If (Trim(ListView2.SelectedItems(0).SubItems(8).Text) = "1") Then
+            If (Trim(ListView2.SelectedItems(0).SubItems(7).Text) = "1") Then
                 blnItemRateFlag = True
             Else
                 blnItemRateFlag = False
