@@ -135,7 +135,7 @@ L0:
 
     '运行报表
     Private Sub RefreshReport()
-        ' On error, the list keeps the rows added before the failure, and nothing is reported.
+        ' On error, the list is emptied and the error is shown to the user.
         On Error GoTo L0
 
         Dim douSumCount As Double = 0, douSumValue As Double = 0, douSumRateValue As Double = 0
@@ -403,6 +403,8 @@ L0:
         Exit Sub
 L0:
         UcWaiterFor1.CloseWaitFor()
+        ListView1.Items.Clear()
+        MsgBox(Err.Description, MsgBoxStyle.Exclamation)
         Err.Clear()
     End Sub
 
