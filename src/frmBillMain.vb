@@ -25,7 +25,7 @@ Public Class frmBillMain
 
         ElseIf e.KeyCode = Keys.Add Then
 
-            If Button4.Enabled = True Then
+            If Button4.Enabled = True AndAlso ListView1.Focused = False Then
 
                 Call Button4_Click(sender, e)
                 Return
@@ -34,7 +34,7 @@ Public Class frmBillMain
 
         ElseIf e.KeyCode = Keys.Enter Then
 
-            If Button5.Enabled = True Then
+            If Button5.Enabled = True AndAlso ListView1.Focused = False AndAlso TextBox1.Focused = False Then
 
                 Call Button5_Click(sender, e)
                 Return
@@ -552,9 +552,9 @@ L0:
     End Sub
 
     ''' <summary>
-    ''' Because the form has KeyPreview on and neither handler sets e.Handled, a key pressed in
-    ''' ListView1 first reaches frmBillMain_KeyDown and then this handler. One press of Enter or
-    ''' keypad plus can therefore run two actions.
+    ''' Because the form has KeyPreview on, a key pressed in ListView1 first reaches
+    ''' frmBillMain_KeyDown and then this handler. While ListView1 has focus, frmBillMain_KeyDown
+    ''' leaves Enter and keypad plus to this handler, so one press runs one action.
     ''' </summary>
     Private Sub ListView1_KeyDown(ByVal sender As System.Object, ByVal e As System.Windows.Forms.KeyEventArgs) Handles ListView1.KeyDown
         If e.KeyCode = Keys.Enter Then
@@ -1080,23 +1080,23 @@ L0:
 
             Dim l_frmEdit = New frmPosCustomServeEdit
 
-            frmPosCustomServeEdit.m_blnNewFlag = False
-            frmPosCustomServeEdit.m_strDefCustomNo = ""
-            frmPosCustomServeEdit.m_strListNo = Trim$(ListView3.SelectedItems(0).Tag)
+            l_frmEdit.m_blnNewFlag = False
+            l_frmEdit.m_strDefCustomNo = ""
+            l_frmEdit.m_strListNo = Trim$(ListView3.SelectedItems(0).Tag)
 
-            frmPosCustomServeEdit.ShowDialog()
+            l_frmEdit.ShowDialog()
 
             ' The record list is reloaded only when the dialog reports a change and a customer is
             ' still selected in ListView2.
-            If frmPosCustomServeEdit.m_blnUpdateFlag = True Then
+            If l_frmEdit.m_blnUpdateFlag = True Then
                 If ListView2.SelectedItems.Count > 0 Then
                     Call RefreshCustomServiceList(Trim$(ListView2.SelectedItems(0).Text))
                 End If
             End If
 
             '释放资源
-            frmPosCustomServeEdit.Dispose()
-            frmPosCustomServeEdit = Nothing
+            l_frmEdit.Dispose()
+            l_frmEdit = Nothing
 
         End If
         Exit Sub
@@ -1113,20 +1113,20 @@ L0:
 
             Dim l_frmEdit = New frmPosCustomServeEdit
 
-            frmPosCustomServeEdit.m_blnNewFlag = True
-            frmPosCustomServeEdit.m_strDefCustomNo = Trim$(ListView2.SelectedItems(0).Text)
+            l_frmEdit.m_blnNewFlag = True
+            l_frmEdit.m_strDefCustomNo = Trim$(ListView2.SelectedItems(0).Text)
             ' With m_blnNewFlag True, "0" marks a new record, and m_strDefCustomNo presets the
             ' selected customer.
-            frmPosCustomServeEdit.m_strListNo = "0"
+            l_frmEdit.m_strListNo = "0"
 
-            frmPosCustomServeEdit.ShowDialog()
-            If frmPosCustomServeEdit.m_blnUpdateFlag = True Then
+            l_frmEdit.ShowDialog()
+            If l_frmEdit.m_blnUpdateFlag = True Then
                 Call RefreshCustomServiceList(Trim$(ListView2.SelectedItems(0).Text))
             End If
 
 
-            frmPosCustomServeEdit.Dispose()
-            frmPosCustomServeEdit = Nothing
+            l_frmEdit.Dispose()
+            l_frmEdit = Nothing
 
 
         Else
