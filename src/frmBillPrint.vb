@@ -138,14 +138,16 @@ Public Class frmBillPrint
                 End If
             Next
         End If
+        l_Graph.Dispose()
         Exit Sub
 PathErr:
+        If Not l_Graph Is Nothing Then l_Graph.Dispose()
         Err.Clear()
     End Sub
 
     ''' <summary>
     ''' Each Top gets the TextBox1 value and each Left gets the TextBox2 value. Non-numeric text
-    ''' throws in Convert.ToInt32, and the handler then ends the page with nothing drawn. Only one
+    ''' throws in Convert.ToInt32, and the handler then shows the error and ends the page. Only one
     ''' page is printed.
     ''' </summary>
     Private Sub PrintDocument1_PrintPage(ByVal sender As Object, ByVal e As System.Drawing.Printing.PrintPageEventArgs) Handles PrintDocument1.PrintPage
@@ -165,6 +167,7 @@ PathErr:
         e.Graphics.DrawString(Label6.Text, Label6.Font, Brushes.Black, Label6.Left + p_intMarsY, Label6.Top + p_intMarsX)
         e.Graphics.DrawString(Label7.Text, Label7.Font, Brushes.Black, Label7.Left + p_intMarsY, Label7.Top + p_intMarsX)
         e.Graphics.DrawString(Label8.Text, Label8.Font, Brushes.Black, Label8.Left + p_intMarsY, Label8.Top + p_intMarsX)
+        e.Graphics.DrawString(Label9.Text, Label9.Font, Brushes.Black, Label9.Left + p_intMarsY, Label9.Top + p_intMarsX)
 
         '打印明细
         Call PrintPrview(ListView1.Top + p_intMarsX, ListView1.Left + p_intMarsY, e)
@@ -172,6 +175,7 @@ PathErr:
         e.HasMorePages = False
         Exit Sub
 PathErr:
+        MsgBox(Err.Description, MsgBoxStyle.Exclamation, "提示")
         Err.Clear()
     End Sub
 
@@ -243,8 +247,10 @@ PathErr:
                 End If
             Next
         End If
+        l_Graph.Dispose()
         Exit Sub
 PathErr:
+        If Not l_Graph Is Nothing Then l_Graph.Dispose()
         Err.Clear()
     End Sub
 
@@ -479,6 +485,12 @@ PathErr:
 
     Private Sub Button3_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles Button3.Click
         '保存配置
+        Dim p_intTop As Integer, p_intLeft As Integer, p_intPages As Integer, p_intBC As Integer
+        If Not (Integer.TryParse(TextBox1.Text, p_intTop) And Integer.TryParse(TextBox2.Text, p_intLeft) And _
+                Integer.TryParse(TextBox3.Text, p_intPages) And Integer.TryParse(TextBox4.Text, p_intBC)) Then
+            MsgBox("请输入有效的数字!", MsgBoxStyle.Exclamation, "提示")
+            Exit Sub
+        End If
         main_ParamList.m_PFintBillPrintTop = Convert.ToInt32(TextBox1.Text)
         main_ParamList.m_PFintBillPrintLeft = Convert.ToInt32(TextBox2.Text)
         main_ParamList.m_PFintBillPrintPages = Convert.ToInt32(TextBox3.Text)
