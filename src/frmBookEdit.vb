@@ -285,9 +285,9 @@ L0:
         On Error GoTo L0
         If m_blnIsFristRef = True Then Exit Sub
         m_blnIsFristRef = True
-        ' Here check-out is check-in date + (days-1)*24 + 13 h. For example, 3 days gives 13:00
-        ' two days later.
-        DateTimePicker5.Value = CDate((DateTimePicker4.Value.Date).AddHours((NumericUpDown1.Value - 1) * 24 + 13))
+        ' Here check-out is check-in date + days*24 + 13 h. For example, 3 days gives 13:00
+        ' three days later.
+        DateTimePicker5.Value = CDate((DateTimePicker4.Value.Date).AddHours(NumericUpDown1.Value * 24 + 13))
         m_blnIsFristRef = False
         Exit Sub
 L0:
