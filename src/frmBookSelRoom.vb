@@ -327,8 +327,8 @@ L0:
         On Error GoTo L0
         If m_blnIsFristRef = True Then Exit Sub
         m_blnIsFristRef = True
-        ' Here one day is subtracted first, so 2 days gives 13:00 on the day after arrival.
-        DateTimePicker2.Value = DateTimePicker1.Value.Date.AddHours((NumericUpDown1.Value - 1) * 24 + 13)
+        ' As above, 2 days gives 13:00 two days after arrival.
+        DateTimePicker2.Value = DateTimePicker1.Value.Date.AddHours(NumericUpDown1.Value * 24 + 13)
         m_blnIsFristRef = False
         Exit Sub
 L0:
