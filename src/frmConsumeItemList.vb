@@ -220,8 +220,9 @@ errProc:
         End If
 
         Exit Sub
-' An error in the loop leaves the rows added so far and no totals row, and it is not reported.
+' An error in the loop leaves the rows added so far and no totals row, and it is reported.
 errProc:
+        MsgBox(Err.Description)
         Err.Clear()
 
     End Sub
