@@ -85,7 +85,7 @@ L0:
         Err.Clear()
     End Sub
     Private Sub RefreshReport()
-        ' Any error closes the wait panel and is cleared silently, leaving whatever rows were
+        ' Any error closes the wait panel and is reported to the user, leaving whatever rows were
         ' already added.
         On Error GoTo L0
         UcWaiterFor1.ShowWaitFor("正在连接远程服务,请稍后...", 0)
@@ -209,6 +209,7 @@ L0:
         Exit Sub
 L0:
         UcWaiterFor1.CloseWaitFor()
+        MsgBox("获取分店状态失败:" & Err.Description, MsgBoxStyle.Exclamation)
         Err.Clear()
     End Sub
 
