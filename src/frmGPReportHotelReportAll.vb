@@ -79,7 +79,7 @@ L0:
         frm.m_objListView = ListView1
         frm.m_strReportTitle = "分店住房账目统计表"
         frm.m_strReportSubTitle = "营业日期:" & _
-            DateTimePicker1.Value.ToString("yyyy-MM-dd HH:mm:ss") _
+            DateTimePicker1.Value.ToString("yyyy-MM-dd") & " 至 " & DateTimePicker2.Value.ToString("yyyy-MM-dd") _
             & ", 消费点:" & _
             Trim(ComboBox1.Text)
         frm.ShowDialog()
@@ -538,16 +538,20 @@ L0:
             ListView1.Items(m).Selected = True
         End If
         ' The DataSet is released on both the normal path and the error path.
-        Chain.Clear()
-        Chain.Dispose()
-        Chain = Nothing
+        If Not Chain Is Nothing Then
+            Chain.Clear()
+            Chain.Dispose()
+            Chain = Nothing
+        End If
         UcWaiterFor1.CloseWaitFor()
         Exit Sub
 L1:
         UcWaiterFor1.CloseWaitFor()
-        Chain.Clear()
-        Chain.Dispose()
-        Chain = Nothing
+        If Not Chain Is Nothing Then
+            Chain.Clear()
+            Chain.Dispose()
+            Chain = Nothing
+        End If
         Err.Clear()
     End Sub
 
