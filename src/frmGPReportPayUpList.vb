@@ -321,6 +321,7 @@ L0:
 ' totals row.
 L0:
         Call UcWaiterFor1.CloseWaitFor()
+        MsgBox(Err.Description, MsgBoxStyle.Exclamation)
         Err.Clear()
     End Sub
 
