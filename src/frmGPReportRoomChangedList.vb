@@ -138,7 +138,7 @@ L0:
 
         sqlstr = "Select * From QUAVOTIX_Replaced_Room_Record Where Trade_Time>='" & l_dtpBeginDate & "' And Trade_Time<='" & l_dtpEndDate & "'"
         If (Trim(l_strSltChainNo) <> "" And (Trim(l_strSltChainNo) <> "<所有>")) Then
-            sqlstr = sqlstr & " And Chain_No='" & Trim(l_strSltChainNo) & "'"
+            sqlstr = sqlstr & " And Chain_No='" & Replace(Trim(l_strSltChainNo), "'", "''") & "'"
         End If
         If (Trim(TextBox1.Text).Length > 0) Then
             ' Single quotes in the search text are doubled so the text stays inside the SQL
