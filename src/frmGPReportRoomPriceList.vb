@@ -53,7 +53,7 @@ Public Class frmGPReportRoomPriceList
     End Sub
 
     Private Sub InitBasic()
-        ' Any failure closes the wait panel and is discarded, so the branch list may be
+        ' Any failure closes the wait panel and is shown to the user, since the branch list may be
         ' incomplete.
         On Error GoTo L0
 
@@ -110,12 +110,13 @@ Public Class frmGPReportRoomPriceList
         Exit Sub
 L0:
         UcWaiterFor1.CloseWaitFor()
+        MsgBox("获取分店信息失败:" & Err.Description, MsgBoxStyle.Exclamation)
         Err.Clear()
 
     End Sub
 
     Private Sub RefreshReport()
-        ' Any error jumps to L0, which closes the wait panel and discards the error. The list may
+        ' Any error jumps to L0, which closes the wait panel and shows the error. The list may
         ' then be empty or partly filled.
         On Error GoTo L0
 
@@ -268,6 +269,7 @@ L0:
         Exit Sub
 L0:
         UcWaiterFor1.CloseWaitFor()
+        MsgBox("查询房价更改记录失败:" & Err.Description, MsgBoxStyle.Exclamation)
         Err.Clear()
     End Sub
 
