@@ -86,7 +86,7 @@ L0:
     End Sub
 
     Private Sub RefreshReport()
-        ' Any failure just closes the wait display. The list keeps whatever rows were built before
+        ' Any failure closes the wait display and shows the error. The list keeps whatever rows were built before
         ' the error.
         On Error GoTo L0
         Dim lngTotalRoomNum As Integer    '当前时间控制的总房数
@@ -294,6 +294,7 @@ L0:
         Exit Sub
 L0:
         UcWaiterFor1.CloseWaitFor()
+        MsgBox(Err.Description, MsgBoxStyle.Exclamation)
         Err.Clear()
     End Sub
 
