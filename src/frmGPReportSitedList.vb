@@ -686,7 +686,7 @@ L0:
                     intValues = intValues + 2
                     lngS = lngS - 1
                     For lngI = 0 To lngS
-                        If intValues > ListView1.Items.Count Then
+                        If intValues >= ListView1.Items.Count Then
                             objItem = New ListViewItem
                             objItem.Text = " "
                             objItem.SubItems.Add(" ")
