@@ -97,10 +97,11 @@ Public Class frmGPReportStrikeList
         ComboBox1.Text = strInputData
         UcWaiterFor1.CloseWaitFor()
         Exit Sub
-' On any error the wait panel is still closed and the error discarded, so the branch list may be
+' On any error the wait panel is still closed and the error is shown, since the branch list may be
 ' partly filled.
 L0:
         UcWaiterFor1.CloseWaitFor()
+        MsgBox(Err.Description, MsgBoxStyle.Exclamation)
         Err.Clear()
     End Sub
 
@@ -263,10 +264,11 @@ L0:
         End If
         UcWaiterFor1.CloseWaitFor()
         Exit Sub
-' On any error the wait panel is closed and the error discarded, so the list may hold only the
+' On any error the wait panel is closed and the error is shown, since the list may hold only the
 ' rows added before the failure.
 L0:
         UcWaiterFor1.CloseWaitFor()
+        MsgBox(Err.Description, MsgBoxStyle.Exclamation)
         Err.Clear()
     End Sub
     Private Sub Button2_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles Button2.Click
