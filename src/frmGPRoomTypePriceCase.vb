@@ -158,7 +158,9 @@ L0:
         Exit Sub
 L0:
         Call Me.UcWaiterFor1.CloseWaitFor()
+        MsgBox(Err.Description, MsgBoxStyle.Exclamation)
         Err.Clear()
+        Call RefreshRoomPriceCaseItem(False)
     End Sub
 
     Private Sub ComboBox1_SelectedIndexChanged(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles ComboBox1.SelectedIndexChanged
@@ -381,8 +383,9 @@ L0:
             Me.ListView2.Items(curIndex).Selected = True
         End If
         Exit Sub
-' Errors are dropped silently. Rows already added stay in the list.
+' Errors are reported to the user. Rows already added stay in the list.
 L1:
+        MsgBox(Err.Description, MsgBoxStyle.Exclamation)
         Err.Clear()
     End Sub
 
