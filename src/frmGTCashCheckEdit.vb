@@ -394,6 +394,7 @@ L0:
                 ' The review groups stay closed until the form is reopened, because Timer1 has
                 ' already run.
                 TextBox3.Text = "已提交"
+                Button2.Enabled = False
                 Button3.Enabled = False
                 m_blnUpdateFlag = True
             End If
@@ -437,6 +438,12 @@ L0:
             GroupCheck3.Enabled = False
         End If
         If Trim(TextCheck42.Text) = "已审核" Or Trim(TextCheck42.Text) = "未通过" Then
+            GroupCheck4.Enabled = False
+        End If
+        If Trim(TextBox3.Text) = "已完成" Or Trim(TextBox3.Text) = "未通过" Or Trim(TextBox3.Text) = "已取消" Then
+            GroupCheck1.Enabled = False
+            GroupCheck2.Enabled = False
+            GroupCheck3.Enabled = False
             GroupCheck4.Enabled = False
         End If
         Exit Sub
@@ -574,8 +581,13 @@ L0:
                 Exit Sub
             End If
             '
+            If Trim(TextCheck12.Text) <> "已审核" Or Trim(TextCheck22.Text) <> "已审核" Or Trim(TextCheck32.Text) <> "已审核" Then
+                MsgBox("前面的审核尚未全部通过！", MsgBoxStyle.Exclamation, "提示")
+                Exit Sub
+            End If
             sqlstr = "Update GT_CashCheckList Set Check0_Flag=2,Check4_Flag=1,Check4_Time=GetDate(),Check4_User='" & Replace(Trim(main_ParamList.m_strUserName), "'", "''")
             sqlstr += "',Check4_Text='" & Replace(Trim(TextCheck43.Text), "'", "''") & "' Where List_No=" & Val(Trim(m_strListNo))
+            sqlstr += " And Check0_Flag=1 And Check1_Flag=1 And Check2_Flag=1 And Check3_Flag=1"
             If RunCommSql(sqlstr, True, False) = True Then
                 TextCheck41.Text = Trim(main_ParamList.m_strUserName)
                 TextCheck42.Text = "已审核"
