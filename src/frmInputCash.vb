@@ -607,7 +607,7 @@ ErrHand:
                                                     If IsDBNull(m_CMds2.Tables(0).Rows(intJ).Item("Chain_No")) = False Then
                                                         strChainNo = m_CMds2.Tables(0).Rows(intJ).Item("Chain_No")
                                                     Else
-                                                        strChainNo = 0
+                                                        strChainNo = ""
                                                     End If
 
                                                     If intIntTemp > 0 And fltVoucherVal > 0 Then
