@@ -178,6 +178,8 @@ L0:
             '对列表进行刷新
             RefreshChain()
         End If
+        wfrmOneItemEdit.Dispose()
+        wfrmOneItemEdit = Nothing
 
     End Sub
 
