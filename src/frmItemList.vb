@@ -484,6 +484,7 @@ ERR_PROC:
         Else
             ' m_strSelItemTypeNo is set only by GetSelChainNo(True). If it is empty,
             ' RefreshItemList just clears the list.
+            Call GetSelChainNo(True)
             Call RefreshItemList(Me.m_strSelItemTypeNo)
             Call WriteUsedInform(False, "删除项目信息=>编号:" & strLName & ",名称:" & strItemNo)
         End If
