@@ -158,12 +158,12 @@ Public Class frmListViewPrintSet
         If InBox = True Then                                             '竖线
             e.Graphics.DrawLine(PrintPen, X1, intTemp + 5, X1, intTemp + sngColWidth + 15)
             If intColCount < 2 Then
-                e.Graphics.DrawLine(PrintPen, e.MarginBounds.Width - (2 * X1), intTemp + 5, e.MarginBounds.Width, intTemp + sngColWidth + 15)
+                e.Graphics.DrawLine(PrintPen, e.MarginBounds.Width, intTemp + 5, e.MarginBounds.Width, intTemp + sngColWidth + 15)
             End If
         End If
 
         strContent = m_objListView.Columns(0).Text
-        e.Graphics.DrawString(strContent, SaveFont, Brushes.Black, X, intTemp + 10)
+        If m_objListView.Columns(0).Width > 3 Then e.Graphics.DrawString(strContent, SaveFont, Brushes.Black, X, intTemp + 10)
         If intColCount > 1 Then
             X = X + m_objListView.Columns(0).Width
             For i = 2 To intColCount
@@ -212,7 +212,7 @@ Public Class frmListViewPrintSet
 
             ' Print the name and value of the result field.
             strContent = m_objListView.Items(SaveNum).Text
-            e.Graphics.DrawString(strContent, SaveFont, Brushes.Black, X1, intTemp)
+            If m_objListView.Columns(0).Width > 3 Then e.Graphics.DrawString(strContent, SaveFont, Brushes.Black, X1, intTemp)
             If intColCount > 1 Then
                 X = X1
                 X = X + m_objListView.Columns(0).Width
@@ -262,9 +262,18 @@ Public Class frmListViewPrintSet
             PageNum = 0
             LastY = 0
         End If
+        DisposePrintObjects(PageFont, TitleFont, SubTitleFont, GroupFong, PrintPen)
         Exit Sub
 err_:
+        MsgBox(Err.Description, MsgBoxStyle.Exclamation, "错误")
+        DisposePrintObjects(PageFont, TitleFont, SubTitleFont, GroupFong, PrintPen)
         Err.Clear()
+    End Sub
+
+    Private Sub DisposePrintObjects(ByVal ParamArray p_objItems() As IDisposable)
+        For Each objItem As IDisposable In p_objItems
+            If objItem IsNot Nothing Then objItem.Dispose()
+        Next
     End Sub
 
     Private Sub Button1_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles Button1.Click
@@ -739,11 +748,22 @@ err_:
 err_:
         ProgressBar1.Visible = False
         MsgBox("导出数据到Excle文件失败!请确认是否安装Excle!" + vbCrLf + Err.Description, MsgBoxStyle.Information, "提示")
+        QuitExcelApp(objApp)
         objApp = Nothing
         BOOK = Nothing
         SHEET = Nothing
         Err.Clear()
     End Function
+
+    Private Sub QuitExcelApp(ByVal p_objApp As EXCEL.Application)
+        If p_objApp Is Nothing Then Exit Sub
+        Try
+            p_objApp.DisplayAlerts = False
+            p_objApp.Quit()
+            System.Runtime.InteropServices.Marshal.ReleaseComObject(p_objApp)
+        Catch
+        End Try
+    End Sub
 
     Private Sub frmListViewPrintSet_KeyPress(ByVal sender As Object, ByVal e As System.Windows.Forms.KeyPressEventArgs) Handles MyBase.KeyPress
         On Error GoTo err_

@@ -42,6 +42,11 @@ Namespace Global.Microsoft.Office.Interop.Excel
                 End If
             End Set
         End Property
+
+        ''' <summary>Closes the workbooks unsaved, as Excel does with DisplayAlerts off.</summary>
+        Public Sub Quit()
+            Workbooks.m_Books.Clear()
+        End Sub
     End Class
 
     Public Class Workbooks
