@@ -94,10 +94,10 @@ Err_Exit:
                 strChainNo = ""
             End If
             sqlstr = "Select a.*,b.Chain_No,b.RoomRate1,b.RoomRate2,b.ReportDays,b.CashCheckMax,b.ReSitedDays From User_QuanXian a,User_Group b"
-            sqlstr &= " WHERE a.Group_No=b.Group_No And (b.Chain_No='" & Trim(strChainNo) & "')"
+            sqlstr &= " WHERE a.Group_No=b.Group_No And (b.Chain_No='" & Replace(Trim(strChainNo), "'", "''") & "')"
             sqlstr &= " And (a.LockTime<GetDate() Or a.LockTime Is Null)"
             sqlstr &= " UNION Select a.*,b.Chain_No,b.RoomRate1,b.RoomRate2,b.ReportDays,b.CashCheckMax,b.ReSitedDays From User_QuanXian a,User_Group b,User_Group_Chain c"
-            sqlstr &= " WHERE a.Group_No=b.Group_No AND a.Group_No=c.Group_No And b.Chain_No<>'" & strChainNo & "' AND c.Chain_No='" & strChainNo & "'"
+            sqlstr &= " WHERE a.Group_No=b.Group_No AND a.Group_No=c.Group_No And b.Chain_No<>'" & Replace(strChainNo, "'", "''") & "' AND c.Chain_No='" & Replace(strChainNo, "'", "''") & "'"
             sqlstr &= " And (a.LockTime<GetDate() Or a.LockTime Is Null) ORDER BY Use_Name ASC"
         Else
             sqlstr = "Select a.*,b.Chain_No,b.RoomRate1,b.RoomRate2,b.ReportDays,b.CashCheckMax,b.ReSitedDays From User_QuanXian a,User_Group b"
@@ -397,7 +397,7 @@ Err_Exit:
             blnHadUser = False
             sqlstr = "Select a.Use_No,a.Use_Name,a.Group_No,a.User_Password,b.Chain_No,a.LockTime,GetDate()As SerDate"
             sqlstr = sqlstr & " From User_QuanXian a,User_Group b Where(a.Group_No = b.Group_No)"
-            sqlstr = sqlstr & " And (b.Chain_No='" & Trim(strChainNoTemp) & "' Or b.Chain_No='<所有>')"
+            sqlstr = sqlstr & " And (b.Chain_No='" & Replace(Trim(strChainNoTemp), "'", "''") & "' Or b.Chain_No='<所有>')"
             sqlstr = sqlstr & " And (a.Use_No='" & Replace(Trim(strUserNo), "'", "''") & "' Or a.Use_Name='" & Replace(Trim(strUserNo), "'", "''") & "')"
             If mds IsNot Nothing Then
                 mds.Clear()
@@ -514,6 +514,7 @@ Err_Exit:
         If Not (mds Is Nothing) Then
             mds.Clear()
         End If
+        MsgBox("对不起,登录失败！" & vbNewLine & vbNewLine & Err.Description, MsgBoxStyle.Exclamation, "登录失败")
         Err.Clear()
 
 
@@ -531,6 +532,7 @@ Err_Exit:
 
                 ComboBox1.Enabled = True
                 TextBox1.Enabled = True
+                m_strDefLogUserNo = ""
             End If
         End If
 
