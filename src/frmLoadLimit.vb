@@ -273,6 +273,7 @@ L0:
 
         ' After an error the tree still shows whatever rows were loaded before it.
         TreeView1.ExpandAll()
+        MsgBox(Err.Description, MsgBoxStyle.Exclamation + MsgBoxStyle.OkOnly, "错误")
         Err.Clear()
     End Sub
     '保存权限
