@@ -706,9 +706,9 @@ LnLoad:
             分店所属级别对应表ToolStripMenuItem.Visible = False
         End If
 
-        ' ToolStripSeparator8 is set visible before the checks and is never hidden, so it shows
-        ' whatever the rights are.
-        ToolStripSeparator8.Visible = True
+        ' ToolStripSeparator8 starts hidden and is shown if either men_bar61 or men_bar62 is
+        ' granted.
+        ToolStripSeparator8.Visible = False
         If GetUserLimits("men_bar61") = True Then
             售卡提成汇总表ToolStripMenuItem.Visible = True
             ' ToolStripMenuItem14 follows men_bar61 only.
