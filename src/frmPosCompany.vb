@@ -89,7 +89,7 @@ Public Class frmPosCompany
         '初始化营业点信息
         sqlstr = "Select 1 As IdTemp,'营业点' As Basic_Type,Pos_Name As ItemText,Pos_No As ItemNo From Pos_Infor"
         sqlstr = sqlstr + " Where Chain_No='" & Replace(Trim(main_ParamList.m_strSelChainNo), "'", "''") & "'"
-        sqlstr = sqlstr + " And Pos_No='" & Replace(Trim(main_ParamList.m_strLocalPosNo), "'", "''") & "'"
+        sqlstr = sqlstr + " And Pos_No<>'" & Replace(Trim(main_ParamList.m_strLocalPosNo), "'", "''") & "'"
         sqlstr = sqlstr + " Order By IdTemp"
         mds = GetDateSet(sqlstr, True)
         If Not mds Is Nothing Then
