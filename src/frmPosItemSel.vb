@@ -230,7 +230,7 @@ L0:
                 p_sngCurrCount = p_frmPosStockItemSel.m_fltItemCount
                 p_sngCurrPrice = p_frmPosStockItemSel.m_strItemPrice
                 ' The amount uses the full price and is rounded to 2 places. The price column
-                ' keeps only one decimal. Count 3 at 2.5 gives 7.50.
+                ' keeps the full price. Count 3 at 2.5 gives 7.50.
                 p_sngCurrLine = System.Math.Round(p_sngCurrCount * p_sngCurrPrice, 2)
 
                 p_blnOKFlag = True
@@ -254,7 +254,7 @@ L0:
                     itmX.Text = Trim(Me.ListView1.SelectedItems(0).Text)
                     itmX.SubItems.Add(Trim(Me.ListView1.SelectedItems(0).SubItems(1).Text))
                     itmX.SubItems.Add(Trim(Me.ListView1.SelectedItems(0).SubItems(2).Text()))
-                    itmX.SubItems.Add(Trim(p_sngCurrPrice.ToString("F1")))
+                    itmX.SubItems.Add(Trim(p_sngCurrPrice.ToString))
                     itmX.SubItems.Add(Trim(p_sngCurrCount.ToString))
                     itmX.SubItems.Add(Trim(p_sngCurrLine.ToString("F2")))
                     itmX.SubItems.Add(Me.ListView1.SelectedItems(0).SubItems(5).Text)
@@ -340,7 +340,7 @@ L0:
     End Sub
     ''' <summary>
     ''' Edits the selected pick in place. The dialog starts from the displayed text, so the price it
-    ''' sees is the one-decimal value from column 3.
+    ''' sees is the value from column 3.
     ''' </summary>
     Private Sub Button4_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles Button4.Click
         On Error GoTo L0
@@ -369,10 +369,26 @@ L0:
                     p_sngCurrPrice = p_frmPosStockItemSel.m_strItemPrice
                     p_sngCurrLine = System.Math.Round(p_sngCurrCount * p_sngCurrPrice, 2)
 
-                    Me.ListView2.Items(p_intSelIndex).SubItems(3).Text = Trim(p_sngCurrPrice.ToString("F1"))
-                    Me.ListView2.Items(p_intSelIndex).SubItems(4).Text = Trim(p_sngCurrCount.ToString)
-                    Me.ListView2.Items(p_intSelIndex).SubItems(5).Text = Trim(p_sngCurrLine.ToString("F2"))
-                    Call RefreshSumTotle()
+                    Dim p_blnOKFlag As Boolean = True
+                    If Me.m_blnIsCTFlag Then
+                        Dim p_strEditNo As String = Trim(Me.ListView2.Items(p_intSelIndex).Text)
+                        Dim p_sngOldCount As Double = Val(Me.ListView2.Items(p_intSelIndex).SubItems(4).Text)
+                        If p_sngCurrCount > p_sngOldCount Then
+                            Dim p_sngOtherCount As Double = GetHaveSelItemCount(p_strEditNo) - p_sngOldCount
+                            If p_sngCurrCount + p_sngOtherCount > GetItemLaveCount(p_strEditNo) Then
+                                MsgBox("对不起,库存数不足,不能退货！" & vbCrLf & "已选数量:" & Trim(p_sngOtherCount.ToString) & vbCrLf & _
+                                "本次数量:" & Trim(p_sngCurrCount.ToString), MsgBoxStyle.Exclamation, "提示")
+                                p_blnOKFlag = False
+                            End If
+                        End If
+                    End If
+
+                    If p_blnOKFlag Then
+                        Me.ListView2.Items(p_intSelIndex).SubItems(3).Text = Trim(p_sngCurrPrice.ToString)
+                        Me.ListView2.Items(p_intSelIndex).SubItems(4).Text = Trim(p_sngCurrCount.ToString)
+                        Me.ListView2.Items(p_intSelIndex).SubItems(5).Text = Trim(p_sngCurrLine.ToString("F2"))
+                        Call RefreshSumTotle()
+                    End If
                 End If
                 p_frmPosStockItemSel.Dispose()
                 p_frmPosStockItemSel = Nothing
@@ -409,6 +425,26 @@ L0:
             Next
         End If
         Return p_sngTotle
+L0:
+        Err.Clear()
+    End Function
+    Private Function GetItemLaveCount(ByVal p_strItemNo As String) As Double
+        On Error GoTo L0
+
+        Dim p_sngLave As Double = 0
+        sqlstr = "SELECT a.Item_Lave From Item_List a,Item_Type b Where a.Type_ListNo=b.List_No And b.Chain_No=? And a.Item_No=?"
+        mds = GetDateSet(sqlstr, New Object() {Trim(main_ParamList.m_strSelChainNo), p_strItemNo}, True)
+        If Not mds Is Nothing Then
+            If mds.Tables.Count > 0 Then
+                If mds.Tables(0).Rows.Count > 0 Then
+                    If Not IsDBNull(mds.Tables(0).Rows(0).Item("Item_Lave")) Then
+                        p_sngLave = Val(mds.Tables(0).Rows(0).Item("Item_Lave").ToString)
+                    End If
+                End If
+            End If
+            mds.Clear()
+        End If
+        Return p_sngLave
 L0:
         Err.Clear()
     End Function
