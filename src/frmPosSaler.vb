@@ -151,11 +151,11 @@ Public Class frmPosSaler
         m_strTmp = Trim(main_ParamList.m_strLocalPosNo) & "|" & Trim(main_ParamList.m_strLocalPosName)
         ComboBox2.Items.Add(m_strTmp)
         ' IdTemp and Basic_Type are constants, so every returned row matches the "营业点" case below.
-        ' The query only returns the local sales point's row.
+        ' The query returns the chain's other sales points, since the local one is added above.
         sqlstr = "Select 1 As IdTemp,'营业点' As Basic_Type,Pos_Name As ItemText,Pos_No As ItemNo From Pos_Infor"
         ' Doubling single quotes keeps the value inside the SQL string literal.
         sqlstr = sqlstr & " Where Chain_No='" & Replace(Trim(main_ParamList.m_strSelChainNo), "'", "''") & "'"
-        sqlstr = sqlstr & " And Pos_No='" & Replace(Trim(main_ParamList.m_strLocalPosNo), "'", "''") & "'"
+        sqlstr = sqlstr & " And Pos_No<>'" & Replace(Trim(main_ParamList.m_strLocalPosNo), "'", "''") & "'"
         sqlstr = sqlstr & " Order By IdTemp"
 
         mds = GetDateSet(sqlstr, True)
