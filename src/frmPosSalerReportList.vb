@@ -322,10 +322,9 @@ L0:
                                 ListViewItem_Temp.SubItems.Add(Trim(dblItemCount.ToString) & "%")
                                 ' The ratio amount is the rounded rate value times ReturnPer
                                 ' percent, rounded again. For example, 6.17 at 50% gives 3.085
-                                ' before rounding. Math.Round rounds midpoints to even by default,
-                                ' which need not match the database Round used for the same figure
-                                ' in the summary query.
-                                dblRateVal = Math.Round(dblRateVal * dblItemCount * 0.01, 2)
+                                ' before rounding. Midpoints round away from zero, as the database
+                                ' Round does for the same figure in the summary query.
+                                dblRateVal = Math.Round(dblRateVal * dblItemCount * 0.01, 2, MidpointRounding.AwayFromZero)
                                 dblSumPerValue = dblSumPerValue + dblRateVal
                             Else
                                 ' A null ReturnPer gives a ratio amount of 0, even when the rate
