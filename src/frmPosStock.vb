@@ -98,7 +98,7 @@ Public Class frmPosStock
         ' 装入基础资料
         sqlstr = "Select 1 As IdTemp,'营业点' As Basic_Type,Pos_Name As ItemText,Pos_No As ItemNo From Pos_Infor"
         sqlstr = sqlstr & " Where Chain_No='" & Replace(Trim(main_ParamList.m_strSelChainNo), "'", "''") & "'"
-        sqlstr = sqlstr & " And Pos_No='" & Replace(Trim(main_ParamList.m_strLocalPosNo), "'", "''") & "'"
+        sqlstr = sqlstr & " And Pos_No<>'" & Replace(Trim(main_ParamList.m_strLocalPosNo), "'", "''") & "'"
         sqlstr = sqlstr & " UNION Select 2 As IdTemp,'供应商' As Basic_Type,Comp_Name As ItemText,Comp_No As ItemNo"
         sqlstr = sqlstr & " From Pos_Company Where Chain_No='" & Replace(Trim(main_ParamList.m_strSelChainNo), "'", "''") & "'"
         sqlstr = sqlstr & " Order By IdTemp ASC,ItemNo ASC"
