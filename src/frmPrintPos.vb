@@ -26,6 +26,7 @@ Public Class frmPrintPos
     End Sub
 
     Private Sub frmPOSPrinter_Load(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles MyBase.Load
+        Me.KeyPreview = True
         Me.GetListViewConfigName() '//获取ListView控件所属父窗体名称
         ' The config key is the owning form's name followed by the list's name.
         ' GetListViewConfigName must run first, or the key is only the list name.
