@@ -324,6 +324,7 @@ errProc:
         Exit Sub
 errProc:
         Call UcWaiterFor1.CloseWaitFor()
+        MsgBox("读取报表数据失败:" & Err.Description, MsgBoxStyle.Exclamation)
         Err.Clear()
     End Sub
     '--------------------------------------------------------------------
