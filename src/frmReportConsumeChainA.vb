@@ -96,9 +96,10 @@ Public Class frmReportConsumeChainA
         ComboBox2.Text = "<所有>"
         UcWaiterFor1.CloseWaitFor()
         Exit Sub
-' Any error only closes the wait panel, so the combos may be partly filled.
+' Any error closes the wait panel and shows the error message; the combos may be partly filled.
 L0:
         UcWaiterFor1.CloseWaitFor()
+        MsgBox("获取信息失败:" + Err.Description, MsgBoxStyle.Exclamation)
         Err.Clear()
     End Sub
     Private Sub RefreshReport()
@@ -241,10 +242,11 @@ L0:
         If ListView1.Items.Count > selIndex Then ListView1.Items.Item(selIndex).Selected = True
         UcWaiterFor1.CloseWaitFor()
         Exit Sub
-' Any error only closes the wait panel, so the list may hold only the rows added so far, without a
-' totals row.
+' Any error closes the wait panel and shows the error message; the list may hold only the rows added
+' so far, without a totals row.
 L0:
         UcWaiterFor1.CloseWaitFor()
+        MsgBox("查询报表失败:" + Err.Description, MsgBoxStyle.Exclamation)
         Err.Clear()
     End Sub
 
