@@ -7,7 +7,6 @@ Public Class frmReportConsumeChainListA
         ' The query strips the fraction, so it sends 23:59:59.
         DateTimePicker2.Value = DateTimePicker1.Value.AddHours(23.9999)
 
-        Call InitBasic()
         '为兼容老版本
         If main_ParamList.m_blnIsAllChain = True Then
             If main_ParamList.m_blnReportCanSelChain = True Then
@@ -18,6 +17,7 @@ Public Class frmReportConsumeChainListA
         Else
             ComboBox1.Enabled = False
         End If
+        Call InitBasic()
         ' The report loads on open only when the data source type is 0. Otherwise it waits for the
         ' query button.
         If main_ParamList.m_intDataSourceType = 0 Then
@@ -112,10 +112,14 @@ Public Class frmReportConsumeChainListA
         ComboBox2.Text = "<所有>"
         UcWaiterFor1.CloseWaitFor()
         Exit Sub
-' Any failure closes the wait box and is discarded. The combo boxes keep whatever items were added
-' before the error.
+' Any failure closes the wait box and is reported. The combo boxes keep whatever items were added
+' before the error, and the default texts are still set.
 L0:
+        Dim strInitErr As String = Err.Description
         UcWaiterFor1.CloseWaitFor()
+        ComboBox1.Text = Trim(main_ParamList.m_strSelChainNo) & "|" & Trim(main_ParamList.m_strSelChainName)
+        ComboBox2.Text = "<所有>"
+        MsgBox(strInitErr)
         Err.Clear()
     End Sub
     Private Sub RefreshReport()
@@ -320,7 +324,10 @@ L0:
         UcWaiterFor1.CloseWaitFor()
         Exit Sub
 L0:
+        Dim strReportErr As String = Err.Description
+        ListView1.Items.Clear()
         UcWaiterFor1.CloseWaitFor()
+        MsgBox(strReportErr)
         Err.Clear()
 
     End Sub
