@@ -139,8 +139,9 @@ L0:
         Dim strFieldsHead As String
         Dim strChain As String
         Dim strOrderBy As String
-        ' Any error jumps to L0, which only closes the wait screen; the list may then stay empty
-        ' with no message.
+        Dim strErr As String
+        ' Any error jumps to L0, which closes the wait screen, empties the list and shows the
+        ' error message.
         On Error GoTo L0
 
         m_lngLastRow = 0
@@ -352,8 +353,11 @@ L0:
 
         Exit Sub
 L0:
+        strErr = Err.Description
         '关闭等待画面
         UcWaiterFor1.CloseWaitFor()
+        Me.ListView1.Items.Clear()
+        MsgBox(strErr, MsgBoxStyle.Exclamation)
         Err.Clear()
     End Sub
 
