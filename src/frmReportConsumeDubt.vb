@@ -409,10 +409,12 @@ L0:
 
         Call UcWaiterFor1.CloseWaitFor()
         Exit Sub
-' On any error the wait panel is closed and the error is discarded. The list can be left partly
-' filled and without a totals row.
+' On any error the wait panel is closed and the error is shown. The list is cleared so that no
+' partly filled list without a totals row is left.
 L0:
         Call UcWaiterFor1.CloseWaitFor()
+        ListView1.Items.Clear()
+        MsgBox(Err.Description, MsgBoxStyle.Exclamation)
         Err.Clear()
     End Sub
 
