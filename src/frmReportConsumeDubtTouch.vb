@@ -351,7 +351,7 @@ L0:     Call UcWaiterFor1.CloseWaitFor() : Err.Clear()
         VipNum = 0 : mdblScore = 0
         ' This query runs whether or not CheckBox1 is checked. It uses the same filters as the
         ' detail query, plus Score_Val <> 0, and leaves out the Chain_Infor join.
-        sqlstr = "Select Count(a.Sub_No)As VIPCount,Sum(a.Score_Val)As SumScore_Val"
+        sqlstr = "Select Count(Distinct a.VIP_No)As VIPCount,Sum(a.Score_Val)As SumScore_Val"
         sqlstr &= " From VIP_Consume_List a,VIP_Main b Where a.VIP_No=b.VIP_No And a.Score_Val <> 0"
         sqlstr &= " And a.Trade_Date>='" & DateTimePicker1.Value.ToString("yyyy-MM-dd HH:mm:ss") & "'"
         sqlstr &= " And a.Trade_Date<='" & DateTimePicker2.Value.ToString("yyyy-MM-dd HH:mm:ss") & "'"
