@@ -148,7 +148,7 @@ L0:
         ListView1.Items.Clear()
         ' The list is already cleared here, so an empty account box leaves an empty report and no
         ' query is sent.
-        If Trim(TextBox1.Text) = "" Then Exit Sub
+        If Trim(TextBox1.Text) = "" Then UcWaiterFor1.CloseWaitFor() : Exit Sub
         Dim mLisVIPItem As ListViewItem
         Dim mIntRowCnt As Long, mIntLoop As Long
         Dim mStrChainNo As String, mIntPos As Integer
