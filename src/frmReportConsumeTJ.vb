@@ -128,7 +128,9 @@ Public Class frmReportConsumeTJ
         Exit Sub        '退出
 
 L0:
+        Dim strErrMsg As String = Err.Description
         UcWaiterFor1.CloseWaitFor()
+        MsgBox("获取信息失败:" & strErrMsg, MsgBoxStyle.Exclamation)
         Err.Clear()
 
 
@@ -136,8 +138,8 @@ L0:
 
     Private Sub RefreshReport()
 
-        ' Any failure closes the wait panel and is dropped silently, so the list may be left empty
-        ' or partly filled.
+        ' Any failure closes the wait panel and shows the error message, and the list may be left
+        ' empty or partly filled.
         On Error GoTo L0
 
         Dim lngRow As Long, lngCount As Long
@@ -305,7 +307,9 @@ L0:
         Call UcWaiterFor1.CloseWaitFor()
         Exit Sub
 L0:
+        Dim strErrMsg As String = Err.Description
         Call UcWaiterFor1.CloseWaitFor()
+        MsgBox("查询报表失败:" & strErrMsg, MsgBoxStyle.Exclamation)
         Err.Clear()
 
     End Sub
