@@ -40,8 +40,8 @@ Public Class frmReportConsumeTypeList
     End Sub
 
     Private Sub InitBasic()
-        ' Any error closes the waiting control and is cleared without a message. The combo lists
-        ' stay as far as they got.
+        ' Any error closes the waiting control and shows its message before it is cleared. The
+        ' combo lists stay as far as they got.
         On Error GoTo L0
         UcWaiterFor1.ShowWaitFor("正在连接远程服务,获取信息,请稍后...", 0)
         Dim lngMax As Long, lngCount As Long
@@ -109,6 +109,7 @@ Public Class frmReportConsumeTypeList
 
 L0:
         UcWaiterFor1.CloseWaitFor()
+        MsgBox(Err.Description, MsgBoxStyle.Exclamation)
         Err.Clear()
     End Sub
 
@@ -276,6 +277,7 @@ L0:
 
 L0:
         UcWaiterFor1.CloseWaitFor()
+        MsgBox(Err.Description, MsgBoxStyle.Exclamation)
         Err.Clear()
     End Sub
 
