@@ -47,8 +47,8 @@ Public Class frmReportInput
 
     Private Sub InitBasic()
 
-        ' Any error closes the wait panel and leaves the lists as far as they were filled, with no
-        ' message.
+        ' Any error closes the wait panel and leaves the lists as far as they were filled, and
+        ' shows the error message.
         On Error GoTo L0
 
         Dim lngCount As Long
@@ -162,6 +162,7 @@ Public Class frmReportInput
         Exit Sub
 L0:
         UcWaiterFor1.CloseWaitFor()
+        MsgBox(Err.Description, MsgBoxStyle.Exclamation)
         Err.Clear()
     End Sub
 
@@ -421,6 +422,7 @@ L0:
         Exit Sub
 L0:
         UcWaiterFor1.CloseWaitFor()
+        MsgBox(Err.Description, MsgBoxStyle.Exclamation)
         Err.Clear()
     End Sub
 
