@@ -524,7 +524,7 @@ GSCreateErr:
             End If
 
             If Trim(TextBox1.Text) <> "" Then
-                mstrCell = mstrCell & " And (a.Sub_No='" & SqlText(Trim(TextBox1.Text)) & "' Or a.VIP_No='" & SqlText(Trim(TextBox1.Text)) & "' Or b.VIP_Name LIKE '%" & SqlText(Trim(TextBox1.Text)) & "%')"
+                mstrCell = mstrCell & " And (a.Sub_No='" & SqlText(Trim(TextBox1.Text)) & "' Or a.VIP_No='" & SqlText(Trim(TextBox1.Text)) & "' Or b.VIP_Name LIKE '%" & SqlText(Trim(TextBox1.Text)) & "%' Or a.List_No=" & Trim(mlngTempVal.ToString) & ")"
             End If
 
             mstrCell = mstrCell & " Group By a.PayMent_Type"
@@ -1050,12 +1050,13 @@ GSCreateErr:
     End Sub
 
     ''' <summary>
-    ''' Any key, not only Enter, runs the query. KeyDown fires before the key changes the text, so
-    ''' the search uses the text as it was before that key.
+    ''' Only Enter runs the query, so the search uses the text as typed so far.
     ''' </summary>
     Private Sub TextBox1_KeyDown(ByVal sender As Object, ByVal e As System.Windows.Forms.KeyEventArgs) Handles TextBox1.KeyDown
         On Error GoTo GSCreateErr
-        Call Button1_Click(sender, e)
+        If (e.KeyCode = System.Windows.Forms.Keys.Enter) Then
+            Call Button1_Click(sender, e)
+        End If
         Exit Sub
 GSCreateErr:
         Err.Clear()
