@@ -390,6 +390,7 @@ ErrorHandle:
         Exit Sub
 ErrorHandle:
         Call UcWaiterFor1.CloseWaitFor()
+        MsgBox("查询失败:" & Err.Description, MsgBoxStyle.Exclamation)
         Err.Clear()
     End Sub
 
