@@ -356,6 +356,7 @@ InitSale_Err:
         Exit Sub
 RefRep_Err:
         UcWaiterFor1.CloseWaitFor()
+        MsgBox("获取报表数据失败: " & Err.Description, MsgBoxStyle.Exclamation)
         Err.Clear()
     End Sub
 
