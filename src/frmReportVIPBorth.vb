@@ -6,7 +6,6 @@ Public Class frmReportVIPBorth
     ' Only month and day are read from this picker, and adding 23.9999 hours keeps the same date,
     ' so the default range is today to today.
     DateTimePicker2.Value = DateTimePicker1.Value.AddHours(23.9999)
-    InitBasic()
 
     ' The branch list is only left open when the data covers all branches and reports are allowed
     ' to choose a branch.
@@ -19,6 +18,7 @@ Public Class frmReportVIPBorth
     Else
       ComboBox1.Enabled = False
     End If
+    InitBasic()
 
     If (main_ParamList.m_intDataSourceType = 0) Then RefreshReport() '数据来源于远程数据库
   End Sub
