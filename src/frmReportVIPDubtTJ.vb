@@ -53,7 +53,7 @@ Public Class frmReportVIPDubtTJ
     End Function
 
     Private Sub InitBasic()
-        ' On any error the wait box is closed and the error is cleared. The combo boxes keep
+        ' On any error the wait box is closed, the error is shown and then cleared. The combo boxes keep
         ' whatever was added before the failure.
         On Error GoTo L0
         Dim lngItemIndex As Long
@@ -142,13 +142,15 @@ Public Class frmReportVIPDubtTJ
 
         Exit Sub
 L0:
+        Dim strInitErr As String = Err.Description
         UcWaiterFor1.CloseWaitFor()
+        MsgBox(strInitErr, MsgBoxStyle.Exclamation)
         Err.Clear()
     End Sub
 
     Private Sub RefreshReport()
         ' Any error stops filling the list where it is, closes the wait box and clears the error.
-        ' The list may be left partly filled with no message.
+        ' The list may be left partly filled, and the error is shown in a message.
         On Error GoTo L0
 
         Dim lngRowIndex As Long
@@ -386,7 +388,9 @@ L0:
         UcWaiterFor1.CloseWaitFor()
         Exit Sub
 L0:
+        Dim strReportErr As String = Err.Description
         UcWaiterFor1.CloseWaitFor()
+        MsgBox(strReportErr, MsgBoxStyle.Exclamation)
         Err.Clear()
     End Sub
 
