@@ -8,7 +8,6 @@ Public Class frmReportVIPMarketSaleTC
         DateTimePicker1.Value = CDate(Mid(Today.ToString("yyyy-MM-dd"), 1, 7) & "-01")
         ' The end date is the last second of the month. Only its date part is used when querying.
         DateTimePicker2.Value = DateTimePicker1.Value.AddMonths(1).AddSeconds(-1)
-        Call InitBasic()
         If main_ParamList.m_blnIsAllChain Then
             If main_ParamList.m_blnReportCanSelChain Then
                 ComboBox1.Enabled = True
@@ -18,6 +17,7 @@ Public Class frmReportVIPMarketSaleTC
         Else
             ComboBox1.Enabled = False
         End If
+        Call InitBasic()
         ' The list loads automatically only when m_intDataSourceType is 0. Otherwise it stays
         ' empty until Query is clicked.
         If main_ParamList.m_intDataSourceType = 0 Then Call RefreshReport()
@@ -46,7 +46,11 @@ Public Class frmReportVIPMarketSaleTC
         strTemp = Trim(main_ParamList.m_strSelChainNo) & "|" & Trim(main_ParamList.m_strSelChainName)
         ComboBox1.Items.Add(strTemp)
         ' When the combo is disabled, the other chains are not fetched.
-        If Not ComboBox1.Enabled Then Exit Sub
+        If Not ComboBox1.Enabled Then
+            ComboBox1.Text = strTemp
+            UcWaiterFor1.CloseWaitFor()
+            Exit Sub
+        End If
         ' The current chain is excluded because it was already added above.
         sqlstr = "Select Chain_Name,Chain_No From Chain_Infor Where Chain_No<>'" & _
             Trim(main_ParamList.m_strSelChainNo).Replace("'", "''") & "'"
@@ -268,8 +272,9 @@ L0:     UcWaiterFor1.CloseWaitFor()
         If ListView1.Items.Count > intSelCount Then ListView1.Items(intSelCount).Selected = True
         UcWaiterFor1.CloseWaitFor()
         Exit Sub
-' Errors are swallowed, leaving whatever rows were added before the failure.
+' Errors are reported, and whatever rows were added before the failure stay in the list.
 L0:     UcWaiterFor1.CloseWaitFor()
+        MsgBox(Err.Description, MsgBoxStyle.Exclamation, "提示")
         Err.Clear()
     End Sub
 
