@@ -5,8 +5,8 @@ Partial Public Class frmReportVIPMarketSaleTJ
     Private Sub RefreshMarketOneVIPReturn()
         Dim sXYOpera, sSubNo, sSubType As String
         Dim iErr As Long
-        ' Any runtime error jumps to Err_, which closes the wait dialog and drops the error
-        ' without a message. Labels and list rows filled before the error stay on screen.
+        ' Any runtime error jumps to Err_, which closes the wait dialog and shows the error
+        ' in a message. Labels and list rows filled before the error stay on screen.
         On Error GoTo Err_
         Dim sSubNoA As String
         Dim SubVal(), SubDays(), SubTimes(), SubRateV(), SubVIPVal(), SubLevel() As Double
@@ -442,6 +442,7 @@ Err_:
         ' The wait dialog is closed on the error path as well, so it never stays open after a
         ' failure.
         UcWaiterFor1.CloseWaitFor()
+        MsgBox("查询数据出错：" + Err.Description, MsgBoxStyle.Exclamation, "提示")
         Err.Clear()
     End Sub
 
