@@ -4,8 +4,7 @@ Partial Public Class frmReportVIPMarketSaleTJ
     Inherits System.Windows.Forms.Form
 
     Private Sub Button2_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles Button2.Click
-        ' Any error jumps to errProc, which clears it and returns without a message, so a failed
-        ' print simply does nothing.
+        ' Any error jumps to errProc, which shows the error message, clears it and returns.
         On Error GoTo errProc
         Dim objFrm As New frmListViewPrintSet
 
@@ -29,6 +28,7 @@ Partial Public Class frmReportVIPMarketSaleTJ
         objFrm = Nothing
         Exit Sub
 errProc:
+        MsgBox(Err.Description, MsgBoxStyle.Exclamation)
         Err.Clear()
         Return
     End Sub
