@@ -275,10 +275,11 @@ L0:
         End If
         Call UcWaiterFor1.CloseWaitFor()
         Exit Sub
-' Any error closes the wait overlay and is discarded. The list may be left partly filled with no
-' message.
+' Any error closes the wait overlay and its description is shown. The list may be left partly
+' filled.
 labError:
         Call UcWaiterFor1.CloseWaitFor()
+        MsgBox(Err.Description, MsgBoxStyle.Exclamation, "提示")
         Err.Clear()
     End Sub
 
@@ -476,10 +477,10 @@ labError:
         End If
         Call UcWaiterFor1.CloseWaitFor()
         Exit Sub
-' Errors close the overlay and are discarded. The list may be left partly filled with no message
-' shown.
+' Errors close the overlay and their description is shown. The list may be left partly filled.
 labError:
         Call UcWaiterFor1.CloseWaitFor()
+        MsgBox(Err.Description, MsgBoxStyle.Exclamation, "提示")
         Err.Clear()
     End Sub
 
