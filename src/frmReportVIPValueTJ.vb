@@ -377,10 +377,11 @@ L0:
         If ListView1.Items.Count > lngIdLast Then ListView1.Items(lngIdLast).Selected = True
         Call UcWaiterFor1.CloseWaitFor()
         Exit Sub
-' A failure part way through keeps the rows added so far, with no totals row, and the error is
-' discarded.
+' A failure part way through keeps the rows added so far, with no totals row, and the error
+' message is shown to the user.
 L0:
         Call UcWaiterFor1.CloseWaitFor()
+        MsgBox(Err.Description, MsgBoxStyle.Exclamation)
         Call Err.Clear()
     End Sub
 
