@@ -47,7 +47,7 @@ Public Class frmRoomBookDoc
     End Sub
     Private Sub InitBasic()
 
-        ' Any error leaves the lists as far as they were filled and is dropped without a message.
+        ' Any error leaves the lists as far as they were filled and is shown in a message.
         On Error GoTo L0
         UcWaiterFor1.ShowWaitFor("正在连接远程服务,获取信息,请稍后...", 0)
         '将数据输入到下拉列表框中
@@ -124,11 +124,12 @@ L0:
         ' The wait panel is closed on the error path too, so a failed load does not leave it on
         ' screen.
         UcWaiterFor1.CloseWaitFor()
+        MsgBox(Err.Description, MsgBoxStyle.Exclamation)
         Err.Clear()
 
     End Sub
     Private Sub RefreshReport()
-        ' On error the list may be partly filled or empty, and no message is shown.
+        ' On error the list may be partly filled or empty, and the error is shown in a message.
         On Error GoTo L0
 
         UcWaiterFor1.ShowWaitFor("正在连接远程服务,请稍后...", 0)
@@ -430,6 +431,7 @@ L0:
         Exit Sub
 L0:
         UcWaiterFor1.CloseWaitFor()
+        MsgBox(Err.Description, MsgBoxStyle.Exclamation)
         Err.Clear()
 
     End Sub
