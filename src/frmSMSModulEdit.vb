@@ -50,8 +50,8 @@ Public Class frmSMSModulEdit
         If m_blnNewFlag = False Then
             Call RefreshSMSModulList()
         Else
-            ' New templates default to room messages.
-            ComboBox1.Text = "客房短信"
+            ' New templates default to room messages unless the caller preset a type.
+            If Trim(m_strItemType).Length = 0 Then ComboBox1.Text = "客房短信"
         End If
 
         GBA.Visible = False
