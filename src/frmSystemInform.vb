@@ -23,6 +23,7 @@ Public Class frmSystemInform
         End If
         Exit Sub
 L0:
+        MsgBox(Err.Description, MsgBoxStyle.Exclamation)
         Err.Clear()
         Exit Sub
     End Sub
@@ -193,7 +194,7 @@ L0:
     End Sub
 
     ''' <summary>
-    ''' There is no error handler here. CInt and CDbl throw on empty or non-numeric text. By then
+    ''' There is no error handler here. CDbl throws on empty or non-numeric text. By then
     ''' the earlier fields are already copied into main_ParamList, but nothing has been persisted.
     ''' </summary>
     Private Function SaveMyConfitg() As Boolean
@@ -218,7 +219,7 @@ L0:
         main_ParamList.m_strCustomTel = Trim(TextLF4.Text)
         main_ParamList.m_strCustomFax = Trim(TextLF5.Text)
         main_ParamList.m_strCustomAddres = Trim(TextLF6.Text)
-        main_ParamList.m_lngManIDPortNo = CInt(TextLF7.Text)
+        main_ParamList.m_lngManIDPortNo = CInt(Val(Trim(TextLF7.Text)))
         main_ParamList.m_strLocalPosNo = Trim(TextLF8.Text)
         main_ParamList.m_strLocalPosName = Trim(TextLF9.Text)
 
@@ -395,8 +396,8 @@ L0:
 
         ' Items run COM1 to COM9, so index 2 (COM3) becomes port 3.
         main_ParamList.m_lngLockComPortNo = Me.ComboRD1.SelectedIndex + 1
-        ' A non-numeric baud rate jumps to L0. The server, room-header and lock-type fields below
-        ' are then left unchanged.
+        ' A non-numeric baud rate jumps to L0, which keeps the previous rate and resumes with the
+        ' server, room-header and lock-type fields below.
         main_ParamList.m_lngComBaudRate = CInt(Me.TextRD2.Text)
 
         main_ParamList.m_strServerName = Trim(Me.TextRD3.Text)
@@ -407,8 +408,7 @@ L0:
         main_ParamList.m_strLockType = Trim(Me.TextRD7.Text)
         Exit Sub
 L0:
-        Err.Clear()
-        Exit Sub
+        Resume Next
     End Sub
 
     '//系统版本号
