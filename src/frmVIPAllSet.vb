@@ -334,6 +334,8 @@ L0:
         iPos = InStr(strChainNo, "|")
         If iPos > 0 Then
             strChainNo = Mid(strChainNo, 1, iPos - 1)
+        Else
+            strChainNo = ""
         End If
 
         If Trim(strChainNo) = "" Then
