@@ -195,6 +195,7 @@ L0:
 ' still closed.
 L0:
         UcWaiterFor1.CloseWaitFor()
+        MsgBox(Err.Description, MsgBoxStyle.Exclamation, "错误")
         Err.Clear()
 
     End Sub
