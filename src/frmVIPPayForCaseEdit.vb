@@ -220,9 +220,10 @@ err:
             sqlstr = sqlstr & "," & Trim(p_dblCAPayVal.ToString) & "," & Trim(p_dblCAFreeRate.ToString)
             sqlstr = sqlstr & "," & Trim(p_dblCBPayVal.ToString) & "," & Trim(p_dblCBSubVal.ToString) & "," & Trim(p_dblCBFreeVal.ToString) & ")"
 
-            ' The insert is wrapped in "If Not Exists" so it does not run if a row with this name
-            ' appeared after the SELECT above. The SELECT only gives the user a message.
-            sqlstr = "If Not Exists(Select ListNo From VIP_PayForCase Where CaseName='" & Replace(p_strCaseName, "'", "''") & "') " & sqlstr
+            ' The insert is wrapped in "If Not Exists" so it does not run, and the command fails,
+            ' if a row with this name appeared after the SELECT above. The SELECT only gives the
+            ' user a message.
+            sqlstr = "If Not Exists(Select ListNo From VIP_PayForCase Where CaseName='" & Replace(p_strCaseName, "'", "''") & "') " & sqlstr & " Else RAISERROR('CaseName already exists',16,1)"
 
             p_blnFlag = RunCommSql(sqlstr, False, False)
             If p_blnFlag = True Then

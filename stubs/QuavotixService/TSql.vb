@@ -4,6 +4,8 @@
 '   CONVERT(varchar(n), d, 120)           -> left(to_char(d, 'YYYY-MM-DD HH24:MI:SS'), n)
 '   DATEDIFF(day, a, b), DATEADD(hour, ..) -> the unit quoted, for the functions of tsql_compat.sql
 '   IF [NOT] EXISTS (SELECT ...) stmt     -> DO block running stmt if the test holds
+'     [ELSE stmt]                         -> and the other stmt if it does not
+'   RAISERROR(msg, ...) in such a branch  -> RAISE EXCEPTION with msg
 '   EXECUTE proc args                     -> CALL proc(args)
 '   DELETE table WHERE ...                -> DELETE FROM table WHERE ...
 '   ... UNION ... ORDER BY a.x, y         -> ORDER BY the output names of the first SELECT
@@ -128,6 +130,17 @@ Public Module TSql
         Return t.Count
     End Function
 
+    ' Index of the first ELSE from i on outside parentheses and CASE ... END, or t.Count.
+    Private Function TopLevelElse(ByVal t As List(Of Tok), ByVal i As Integer) As Integer
+        Dim depth As Integer = 0
+        For j As Integer = i To t.Count - 1
+            If t(j).Text = "(" OrElse t(j).IsWord("CASE") Then depth += 1
+            If t(j).Text = ")" OrElse t(j).IsWord("END") Then depth -= 1
+            If depth = 0 AndAlso t(j).IsWord("ELSE") Then Return j
+        Next
+        Return t.Count
+    End Function
+
     Private Function Part(ByVal t As List(Of Tok), ByVal a As Integer, ByVal b As Integer) As List(Of Tok)
         If b < a Then Return New List(Of Tok)
         Return t.GetRange(a, b - a + 1)
@@ -164,9 +177,14 @@ Public Module TSql
             If j >= 0 AndAlso t(j).IsWord("EXISTS") Then
                 Dim p As Integer = NextSig(t, j)
                 Dim q As Integer = CloseParen(t, p)
+                Dim e As Integer = TopLevelElse(t, q + 1)
                 Return "DO $tsql$BEGIN IF " & strNot & "EXISTS (" & RenderExpr(Part(t, p + 1, q - 1)) & ") THEN " _
-                    & RenderStatement(Part(t, q + 1, t.Count - 1)) & "; END IF; END$tsql$"
+                    & RenderStatement(Part(t, q + 1, e - 1)) _
+                    & If(e < t.Count, "; ELSE " & RenderStatement(Part(t, e + 1, t.Count - 1)), "") & "; END IF; END$tsql$"
             End If
+        ElseIf t(i).IsWord("RAISERROR") Then
+            Dim p As Integer = NextSig(t, i)
+            Return "RAISE EXCEPTION '%', " & RenderExpr(SplitCommas(Part(t, p + 1, CloseParen(t, p) - 1))(0))
         ElseIf t(i).IsWord("EXEC") OrElse t(i).IsWord("EXECUTE") Then
             Dim j As Integer = NextSig(t, i)
             Dim k As Integer = j
