@@ -38,6 +38,10 @@ ErrorHand:
         ' The list number is pasted into the SQL text, so only numeric values reach the query;
         ' anything else leaves the fields unchanged.
         If Not IsNumeric(p_strVTListNo) Then Exit Sub
+        Me.TextBoxS1.Text = ""
+        Me.TextBoxS2.Text = ""
+        Me.TextBoxS4.Text = ""
+        Me.TextBoxS5.Text = ""
         sSql = "Select * From TR_Vouchers_Type Where ListNo=" & p_strVTListNo
         mds = mdlDataBase.GetDateSet(sSql, True)
 
