@@ -73,8 +73,8 @@ L0:
         Err.Clear()
     End Sub
     Private Sub RefreshVipInform(ByVal p_blnKey As Boolean)
-        ' Any error jumps to L0, which closes the wait panel and discards the error. The list can
-        ' then be left partly filled with no message.
+        ' Any error jumps to L0, which closes the wait panel and shows the error. The list can
+        ' then be left partly filled.
         On Error GoTo L0
 
 
@@ -227,6 +227,7 @@ L0:
         Exit Sub
 L0:
         UcWaiterFor1.CloseWaitFor()
+        MsgBox("获取会员信息失败：" & Err.Description, MsgBoxStyle.Exclamation + MsgBoxStyle.OkOnly, "提示")
         Err.Clear()
     End Sub
     Private Sub ButChain_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles ButChain.Click
