@@ -197,6 +197,7 @@ errHand:
         ' Closes the wait overlay even on failure; the list may then hold only the rows added
         ' before the error.
         Call UcWaiterFor1.CloseWaitFor()
+        MsgBox(Err.Description, MsgBoxStyle.Exclamation, "错误")
         Err.Clear()
     End Sub
 
