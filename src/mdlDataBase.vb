@@ -181,7 +181,7 @@ L0:
         On Error GoTo L0
         Dim blnRtn As Boolean = False
         If p_blnHaveWhere = True Then
-            If InStr(p_strSql, "WHERE") = 0 Then 'SQl语句不完整 
+            If InStr(p_strSql, "WHERE", CompareMethod.Text) = 0 Then 'SQl语句不完整 
                 MsgBox("保存数据失败！" & vbCr & vbCr & "信息内容中指令不完整！" & vbCr & vbCr & p_strSql, MsgBoxStyle.Exclamation, "提示-远程服务器")
                 Return blnRtn
             End If
