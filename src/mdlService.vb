@@ -32,6 +32,11 @@ errInit:
     ''//////////释放WebService服务功能[********************]//////////'
     Public Sub DisposeWebService()
         If webQUAVOTIXService IsNot Nothing Then
+            Try
+                webQUAVOTIXService.Close()
+            Catch
+                webQUAVOTIXService.Abort()
+            End Try
             webQUAVOTIXService = Nothing
         End If
     End Sub
