@@ -301,7 +301,7 @@ Err_Exit:
 
             If strChainNo <> "<所有>" And strChainNo <> strChainNoTemp Then
                 blnRet = False
-                sqlstr = "SELECT ListNo FROM User_Group_Chain a,User_QuanXian b WHERE a.Group_No=b.Group_No AND b.Use_No='" & Replace(strUserNo, "'", "''") & "' AND Chain_No='" & strChainNoTemp & "'"
+                sqlstr = "SELECT ListNo FROM User_Group_Chain a,User_QuanXian b WHERE a.Group_No=b.Group_No AND b.Use_No='" & Replace(strUserNo, "'", "''") & "' AND Chain_No='" & Replace(strChainNoTemp, "'", "''") & "'"
                 If mds IsNot Nothing Then
                     mds.Clear()
                 End If
