@@ -36,6 +36,27 @@ Public Class LoginTests
     End Sub
 
     <Fact>
+    Public Sub FailedDefaultUserLoginStillAsksTheNextUsersPassword()
+        Ui.Run(Sub()
+                   Session.Login("admin", "admin")
+                   Ui.Messages.Clear()
+                   Ui.OnShown(Of frmLoad)(Function(f)
+                                              If Not f.TextBox1.Enabled Then Return False
+                                              f.ComboBox1.Text = "admin"
+                                              f.TextBox1.Text = "nimda"
+                                              f.ButtonX1.PerformClick()
+                                              If f.Visible Then f.ButtonX2.PerformClick()
+                                              Return True
+                                          End Function)
+                   Dim frm As New frmLoad With {.m_strDefLogUserNo = "无此用户"}
+                   frm.ShowDialog()
+                   Assert.False(frm.m_blnUpdateFlag)
+                   Assert.Contains("密码错误,请确认输入信息是否正确！", Ui.Messages)
+                   frm.Dispose()
+               End Sub)
+    End Sub
+
+    <Fact>
     Public Sub GroupWithoutRightsGetsNone()
         Ui.Run(Sub()
                    Assert.True(Session.Login("测试无权", ""))

@@ -196,6 +196,30 @@ Public Class MemberTests
     End Sub
 
     <Fact>
+    Public Sub BulkClearPointsAsksForOneBranchWhenAllAreListed()
+        Ui.Run(Sub()
+                   Dim f As frmVipItem = OpenItems()
+                   main_ParamList.m_blnIsAllChain = True
+                   Try
+                       Ui.OnShown(Of frmVIPAllSet)(Sub(d)
+                                                       d.ComboBox1.Text = "<所有>" : d.ComboBox2.Text = "M铜卡"
+                                                       d.RadioButton1.Checked = True
+                                                       d.DateTimePicker1.Value = New Date(2023, 1, 1)
+                                                       d.Button2.PerformClick()
+                                                       d.Button3.PerformClick()
+                                                       d.Button1.PerformClick()
+                                                   End Sub)
+                       f.Button9.PerformClick()
+                   Finally
+                       main_ParamList.m_blnIsAllChain = False
+                   End Try
+
+                   Assert.Contains("请选择要操作积分调整的分店！", Ui.Messages)
+                   Assert.Equal("0", DataHost.Scalar("select count(*) from VIP_Integral_List where Chain_No = '<所有>'"))
+               End Sub)
+    End Sub
+
+    <Fact>
     Public Sub ContextMenuOpensTheAccountReportsOfTheSelectedMember()
         Ui.Run(Sub()
                    Dim f As frmVipItem = OpenItems()
