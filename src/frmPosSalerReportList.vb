@@ -75,7 +75,7 @@ L0:
 
     ''' <summary>
     ''' Fills the outlet filter with "&lt;所有&gt;", the local outlet from the parameters, and the
-    ''' rows Pos_Infor returns for that outlet, each as "No|Name".
+    ''' chain's other outlets from Pos_Infor, each as "No|Name".
     ''' </summary>
     Private Sub InitBasic()
         On Error GoTo L0
@@ -88,7 +88,7 @@ L0:
         ComboBox2.Items.Add(strStyleInfor)
         sqlstr = "Select 1 As IdTemp,'营业点' As Basic_Type,Pos_Name As ItemText,Pos_No As ItemNo From Pos_Infor"
         sqlstr = sqlstr + " Where Chain_No='" & Replace(Trim(main_ParamList.m_strSelChainNo), "'", "''") & "'"
-        sqlstr = sqlstr + " And Pos_No='" & Replace(Trim(main_ParamList.m_strLocalPosNo), "'", "''") & "'"
+        sqlstr = sqlstr + " And Pos_No<>'" & Replace(Trim(main_ParamList.m_strLocalPosNo), "'", "''") & "'"
         sqlstr = sqlstr + " Order By IdTemp"
         mds = GetDateSet(sqlstr, True)
         If Not mds Is Nothing Then
