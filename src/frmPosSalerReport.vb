@@ -83,12 +83,11 @@ L0:
         strText = Trim$(main_ParamList.m_strLocalPosNo) & "|" & Trim$(main_ParamList.m_strLocalPosName)
         ComboBox2.Items.Add(strText)
 
-        ' IdTemp and Basic_Type are constants, so every row takes the "营业点" branch below. The row
-        ' is filtered to the local outlet, so that outlet can appear twice: once from parameters
-        ' and once from the database.
+        ' IdTemp and Basic_Type are constants, so every row takes the "营业点" branch below. The local
+        ' outlet is added above, so the query returns the chain's other outlets.
         sqlstr = "Select 1 As IdTemp,'营业点' As Basic_Type,Pos_Name As ItemText,Pos_No As ItemNo From Pos_Infor"
         sqlstr = sqlstr & " Where Chain_No='" & Replace(Trim$(main_ParamList.m_strSelChainNo), "'", "''") & "'"
-        sqlstr = sqlstr & " And Pos_No='" & Replace(Trim$(main_ParamList.m_strLocalPosNo), "'", "''") & "'"
+        sqlstr = sqlstr & " And Pos_No<>'" & Replace(Trim$(main_ParamList.m_strLocalPosNo), "'", "''") & "'"
         sqlstr = sqlstr & " Order By IdTemp"
         mds = GetDateSet(sqlstr, True)
         If mds Is Nothing = False Then
