@@ -80,8 +80,7 @@ L0:
         NumericUpDown1.Value = main_ParamList.m_lngBilMainDefTopCount
 
         ' RefreshReport runs before InitBasic, so the first load filters on the local outlet
-        ' alone. InitBasic then appends the chain's outlets to ComboBox2, where the local one can
-        ' appear a second time.
+        ' alone. InitBasic then appends the chain's other outlets to ComboBox2.
         RefreshReport()
 
         Call InitBasic()
@@ -251,7 +250,7 @@ L0:
                                 If IsDBNull(mds.Tables(0).Rows(l_lngN).Item("ItemText")) = False Then
                                     l_strItemText = l_strItemText & "|" & Trim$(mds.Tables(0).Rows(l_lngN).Item("ItemText").ToString)
                                 End If
-                                ComboBox2.Items.Add(l_strItemText)
+                                If Not ComboBox2.Items.Contains(l_strItemText) Then ComboBox2.Items.Add(l_strItemText)
 
                         End Select
 
