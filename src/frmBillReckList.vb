@@ -10,8 +10,8 @@ Public Class frmBillReckList
         ComboBox1.Items.Add(Trim(main_ParamList.m_strSelChainNo) & "|" & Trim(main_ParamList.m_strSelChainName))
         ComboBox1.Text = Trim(main_ParamList.m_strSelChainNo) & "|" & Trim(main_ParamList.m_strSelChainName)
         ComboBox1.Enabled = False
-        ' The local outlet is added and selected first. InitBasic then appends every outlet of the
-        ' chain, so the local one can appear twice.
+        ' The local outlet is added and selected first. InitBasic then appends the other outlets of
+        ' the chain.
         ComboBox2.Items.Add(Trim(main_ParamList.m_strLocalPosNo) & "|" & Trim(main_ParamList.m_strLocalPosName))
         ComboBox2.Text = Trim(main_ParamList.m_strLocalPosNo) & "|" & Trim(main_ParamList.m_strLocalPosName)
         Call InitBasic()
@@ -52,7 +52,7 @@ Public Class frmBillReckList
                                 If Not IsDBNull(mds.Tables(0).Rows(i)("ItemText")) Then
                                     strTemp = strTemp & "|" & Trim(mds.Tables(0).Rows(i)("ItemText").ToString)
                                 End If
-                                ComboBox2.Items.Add(strTemp)
+                                If Not ComboBox2.Items.Contains(strTemp) Then ComboBox2.Items.Add(strTemp)
                         End Select
                     Next
                 End If
