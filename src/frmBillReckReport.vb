@@ -118,7 +118,7 @@ Public Class frmBillReckReport
                 End If
                 ' A point with a null name is added without "|". Choosing it later makes the
                 ' report filter on an empty point number.
-                ComboBox3.Items.Add(strTemp)
+                If Not ComboBox3.Items.Contains(strTemp) Then ComboBox3.Items.Add(strTemp)
 
             End Select
           Next lngTarget
