@@ -113,7 +113,7 @@ Public Class frmBillItemRjport
                                     strItem = strItem & "|" & Trim(mds.Tables(0).Rows(Index).Item("ItemText").ToString)
                                 End If
 
-                                ComboBox3.Items.Add(strItem)
+                                If Not ComboBox3.Items.Contains(strItem) Then ComboBox3.Items.Add(strItem)
                         End Select
                     Next
                 End If
