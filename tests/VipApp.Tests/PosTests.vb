@@ -201,6 +201,40 @@ Public Class PosTests
     End Sub
 
     <Fact>
+    Public Sub ABillKeepsATwoDecimalPriceAndAnItemAddedWhileEditingIsDeletedAgain()
+        Ui.Run(Sub()
+                   Start()
+                   Dim desk As frmBillMain = OpenChild(Of frmBillMain)(Session.Main.营业账单管理ToolStripMenuItem)
+                   Ui.OnShown(Of frmBillItemSel)(Sub(s)
+                                                     s.TextBox2.Text = "8.75"
+                                                     s.Button1.PerformClick()
+                                                 End Sub)
+                   Ui.OnShown(Of frmBillEdit)(Sub(e)
+                                                  e.TextBox7.Text = "PT01"
+                                                  e.ListView1.Items(0).Selected = True
+                                                  e.Button2.PerformClick()
+                                                  e.TextBox4.Text = "测试客人丙"
+                                                  e.Button3.PerformClick()      '保存
+                                              End Sub)
+                   desk.Button4.PerformClick()                                     '1.开单
+                   Dim billNo As String = DataHost.Scalar("select Bill_No from Bill_Main where Custom_Name = '测试客人丙'")
+                   Ui.OnShown(Of frmBillItemSel)(Sub(s) s.Button1.PerformClick())
+                   Ui.OnShown(Of frmBillEdit)(Sub(e)
+                                                  e.TextBox7.Text = "PT03"
+                                                  e.ListView1.Items(0).Selected = True
+                                                  e.Button2.PerformClick()
+                                                  e.ListView2.Items.Cast(Of ListViewItem)().First(Function(i) i.Text = "测试洗车").Selected = True
+                                                  e.Button6.PerformClick()      '删除, answered Yes
+                                                  e.Button4.PerformClick()
+                                              End Sub)
+                   desk.ListView1.Items.Cast(Of ListViewItem)().First(Function(i) i.Text = billNo).Selected = True
+                   desk.Button5.PerformClick()                                     '2.修改
+                   Assert.Equal("测试可乐 8.75 8.75", DataHost.Scalar("select string_agg(i.Item_Name || ' ' || i.Item_Price || ' ' || i.Item_Value, '/') from Bill_Item i join Bill_Main m on m.List_No = i.BListNo where m.Bill_No = '" & billNo & "'"))
+                   desk.Close()
+               End Sub)
+    End Sub
+
+    <Fact>
     Public Sub CheckoutDiscountsOnlyDiscountableItemsRoundsAsSetAndRefusesWhatItCannotTake()
         Ui.Run(Sub()
                    Start()
