@@ -198,6 +198,27 @@ Public Class StockTests
     End Sub
 
     <Fact>
+    Public Sub AReturnPickCannotBeRaisedAboveTheStock()
+        Ui.Run(Sub()
+                   Start()
+                   Dim sel As New frmPosItemSel With {.m_blnIsCTFlag = True}
+                   sel.Show()
+                   SelectRow(sel.ListView1, "ST103")
+                   Ui.OnShown(Of frmPosStockItemSel)(Sub(q) q.Button1.PerformClick())
+                   sel.Button0.PerformClick()
+                   sel.ListView2.Items(0).Selected = True
+                   Ui.OnShown(Of frmPosStockItemSel)(Sub(q)
+                                                         q.TextBox5.Text = (Lave("ST103") + 1).ToString()
+                                                         q.Button1.PerformClick()
+                                                     End Sub)
+                   sel.Button4.PerformClick()
+                   Assert.Equal("1", sel.ListView2.Items(0).SubItems(4).Text)
+                   Assert.Contains(Ui.Messages, Function(m) m.StartsWith("对不起,库存数不足,不能退货！"))
+                   sel.Close()
+               End Sub)
+    End Sub
+
+    <Fact>
     Public Sub StockOnHandShowsEachItemAndEachWarehouse()
         Ui.Run(Sub()
                    Start()
