@@ -193,6 +193,8 @@ Public Class GroupTests
                    Dim chooseRoom = Sub(room As String)
                                         Ui.OnShown(Of frmBookSelRoom)(Sub(s)
                                                                           s.ComboBox1.Text = "G01|集团一店"
+                                                                          ' Two nights: departure is two days after arrival.
+                                                                          s.NumericUpDown1.Value = 2
                                                                           s.Button1.PerformClick()
                                                                           offered.Add(Session.Rows(s.ListView1).Select(Function(r) r(0) & ":" & r(4)).ToList())
                                                                           Dim item = s.ListView1.Items.Cast(Of ListViewItem)().FirstOrDefault(Function(x) x.Text = room)
@@ -226,8 +228,8 @@ Public Class GroupTests
         Assert.Equal("该房间在指定日期内有重复的预订单据，不能提交预订！", refused)
         Assert.DoesNotContain("8101:150", offered(1))
         Assert.Equal("8104 登记 已存", saved)
-        Assert.Equal("G01/8104/标准间/150.00/GS0101/集团会员甲/1/0", DataHost.Scalar(
-            "select string_agg(Chain_No||'/'||Room_No||'/'||Room_Type||'/'||Room_Price||'/'||VIP_SubNo||'/'||VIP_SubName||'/'||TradeType||'/'||BillState, ',') from Web_Order_Inform where TradeType = 1 and CheckIn_Time = current_date"))
+        Assert.Equal("G01/8104/标准间/150.00/GS0101/集团会员甲/1/0/2", DataHost.Scalar(
+            "select string_agg(Chain_No||'/'||Room_No||'/'||Room_Type||'/'||Room_Price||'/'||VIP_SubNo||'/'||VIP_SubName||'/'||TradeType||'/'||BillState||'/'||Stay_Days, ',') from Web_Order_Inform where TradeType = 1 and CheckIn_Time = current_date"))
     End Sub
 
     <Fact>
