@@ -13,8 +13,6 @@ Public Class frmReportConsumeChain
         ' 23.9999 hours is 23 h 59 min 59.64 s, so the end is 23:59 on screen and 23:59:59 once
         ' formatted with seconds for the query.
         DateTimePicker2.Value = DateTimePicker1.Value.AddHours(23.9999)
-        '加载
-        Call InitBasic()
         '设置可设置权限
         If main_ParamList.m_blnIsAllChain = True Then
             If main_ParamList.m_blnReportCanSelChain = True Then
@@ -25,6 +23,8 @@ Public Class frmReportConsumeChain
         Else
             ComboBox1.Enabled = False
         End If
+        '加载
+        Call InitBasic()
 
         '如果是集中查询,则刷新列表
         If main_ParamList.m_intDataSourceType = 0 Then
