@@ -6,7 +6,6 @@ Public Class frmReportConsumeChainA
         ' 23.9999 hours is 23:59:59.64, so the default range covers all of today and the query
         ' string ends at "23:59:59".
         DateTimePicker2.Value = DateTimePicker1.Value.AddHours(23.9999)
-        Call InitBasic()
         ' The home branch can be changed only when both flags are set; otherwise the report stays
         ' on the current branch.
         If main_ParamList.m_blnIsAllChain = True Then
@@ -18,6 +17,7 @@ Public Class frmReportConsumeChainA
         Else
             ComboBox1.Enabled = False
         End If
+        Call InitBasic()
         ' The report loads itself only when m_intDataSourceType is 0; otherwise it waits for the
         ' query button.
         If main_ParamList.m_intDataSourceType = 0 Then Call RefreshReport()
