@@ -11,7 +11,6 @@ Public Class frmReportConsumeDubt
         ' 23:59:59 of the same day.
         DateTimePicker2.Value = DateTimePicker1.Value.AddHours(23.9999#)
 
-        Call InitBasic()
         ' The branch list can be changed only when both parameters are true.
         If main_ParamList.m_blnIsAllChain Then
             If main_ParamList.m_blnReportCanSelChain Then
@@ -22,6 +21,7 @@ Public Class frmReportConsumeDubt
         Else
             ComboBox1.Enabled = False
         End If
+        Call InitBasic()
 
         ' The report runs on open only when the data-source type is 0. Otherwise the user must
         ' press query.
