@@ -18,10 +18,7 @@ Public Class frmReportConsumeDubtTouch
         ' The range covers the whole of today: 00:00 plus 23.9999 h is 86,399,640 ms, so the end
         ' is 23:59:59.640. The queries send it as "23:59:59".
         DateTimePicker2.Value = DateTimePicker1.Value.AddHours(23.9999)
-        ' InitBasic reads ComboBox1.Enabled to decide whether to list other branches. It runs
-        ' before the Enabled state below is set, so it sees the box's state as it is at that
-        ' moment.
-        Call InitBasic() : If main_ParamList.m_blnIsAllChain = True Then
+        If main_ParamList.m_blnIsAllChain = True Then
             If main_ParamList.m_blnReportCanSelChain = True Then
                 ComboBox1.Enabled = True
             Else
@@ -30,6 +27,7 @@ Public Class frmReportConsumeDubtTouch
         Else
             ComboBox1.Enabled = False
         End If
+        Call InitBasic()
         ' The report is filled on open only when m_intDataSourceType is 0; for any other value the
         ' list stays empty until the user queries.
         If main_ParamList.m_intDataSourceType = 0 Then
