@@ -7,7 +7,6 @@ Public Class frmReportConsumeTJ
         ' The end time is the same day at 23:59. It is sent to the query formatted to seconds as
         ' 23:59:59, so the default range covers the whole of today.
         DateTimePicker2.Value = DateTimePicker1.Value.AddHours(23.9999)
-        Call InitBasic()
         ' Choosing the store is allowed only when both settings are on. Otherwise the list stays
         ' on the current store.
         If main_ParamList.m_blnIsAllChain = True Then
@@ -19,6 +18,7 @@ Public Class frmReportConsumeTJ
         Else
             ComboBox1.Enabled = False
         End If
+        Call InitBasic()
         ' Only data source type 0 loads the report on opening. Otherwise the list stays empty
         ' until the query button is pressed.
         If main_ParamList.m_intDataSourceType = 0 Then
