@@ -8,9 +8,6 @@ Public Class frmReportConsumeTypeList
         ' 0.9999 hours is 3599.64 seconds, so the default range ends at 23:59:59.64 on the same
         ' day. It shows as 23:59 and is sent to SQL as 23:59:59.
         DateTimePicker2.Value = DateTimePicker1.Value.AddHours(23.9999)
-        ' This runs before Enabled is set below, so the branch query in InitBasic sees ComboBox1
-        ' in its designer state, which is enabled.
-        InitBasic()
         If main_ParamList.m_blnIsAllChain Then
             If main_ParamList.m_blnReportCanSelChain Then
                 ComboBox1.Enabled = True
@@ -20,6 +17,7 @@ Public Class frmReportConsumeTypeList
         Else
             ComboBox1.Enabled = False
         End If
+        InitBasic()
         ' The report runs on load only when m_intDataSourceType is 0. Otherwise the user must
         ' press 查询.
         If main_ParamList.m_intDataSourceType = 0 Then
