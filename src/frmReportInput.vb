@@ -10,10 +10,6 @@ Public Class frmReportInput
         ' 23.9999 hours is about 23:59:59.6, so the range covers the whole selected day without
         ' reaching the next date. The query then sends it as 23:59:59.
         DateTimePicker2.Value = DateTimePicker1.Value.AddHours(23.9999)
-        '初始化基本信息控件
-        Call InitBasic()
-        ' This runs after InitBasic has filled the lists. It only decides whether the user may
-        ' change the preselected branch.
         If main_ParamList.m_blnIsAllChain Then
             If main_ParamList.m_blnReportCanSelChain = True Then
                 ComboBox1.Enabled = True
@@ -23,6 +19,8 @@ Public Class frmReportInput
         Else
             ComboBox1.Enabled = False
         End If
+        '初始化基本信息控件
+        Call InitBasic()
         ' The report fills automatically only for data source type 0. Otherwise it waits for the
         ' 查询 button.
         If main_ParamList.m_intDataSourceType = 0 Then Call RefreshReport()
