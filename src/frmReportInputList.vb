@@ -6,7 +6,6 @@ Public Class frmReportInputList
         ' 23.9999 hours is 23 h 59 min 59.64 s, so the range ends just before midnight of the same
         ' day. The picker shows 23:59, and the query sends 23:59:59.
         DateTimePicker2.Value = DateTimePicker1.Value.AddHours(23.9999)
-        Call InitBasic()
         ' The branch list can be changed only when all-chain mode is on and reports may select a
         ' branch. Otherwise it stays on the current branch.
         If main_ParamList.m_blnIsAllChain = True Then
@@ -18,6 +17,7 @@ Public Class frmReportInputList
         Else
             ComboBox1.Enabled = False
         End If
+        Call InitBasic()
         ' The report loads on open only for data source type 0. Otherwise the user must press
         ' Query.
         If main_ParamList.m_intDataSourceType = 0 Then
