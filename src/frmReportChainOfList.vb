@@ -3,7 +3,6 @@ Imports VipApp.mdlPublic
 Public Class frmReportChainOfList
     Private Sub frmReportChainOfList_Load(ByVal sender As Object, ByVal e As System.EventArgs) Handles MyBase.Load
         Call SetFormIcon(Me)
-        Call InitBasic()
 
         ' The branch filter can be changed only when both settings allow it; otherwise the report
         ' stays on the branch chosen in InitBasic.
@@ -16,6 +15,7 @@ Public Class frmReportChainOfList
         Else
             ComboBox1.Enabled = False
         End If
+        Call InitBasic()
 
         ' The list loads automatically only for data source type 0; otherwise it stays empty until
         ' the query button is pressed.
