@@ -5,7 +5,6 @@ Public Class frmReportChainTJ
         ' 0.9999 hours is 3599.64 seconds, so the default range ends at 23:59:59.64 of the same
         ' day. The query text cuts this to 23:59:59.
         DateTimePicker2.Value = DateTimePicker1.Value.AddHours(23.9999)
-        Call InitBasic()
 
         If main_ParamList.m_blnReportCanSelClass = True Then
             ComboBox1.Enabled = True
@@ -17,6 +16,7 @@ Public Class frmReportChainTJ
         Else
             ComboBox2.Enabled = False
         End If
+        Call InitBasic()
         ' Only source type 0 fills the report when the form loads. Otherwise the report waits for
         ' the query button.
         If main_ParamList.m_intDataSourceType = 0 Then Call RefreshReport()
