@@ -8,7 +8,6 @@ Public Class frmReportConsume
         ' 23.9999 hours is 23:59:59.64, so the default range covers all of today. The query's
         ' "HH:mm:ss" text turns it into 23:59:59.
         DateTimePicker2.Value = DateTimePicker1.Value.AddHours(23.9999)
-        Call InitBasic()
         If main_ParamList.m_blnIsAllChain = True Then
             If main_ParamList.m_blnReportCanSelChain = True Then
                 ComboBox1.Enabled = True
@@ -18,6 +17,7 @@ Public Class frmReportConsume
         Else
             ComboBox1.Enabled = False
         End If
+        Call InitBasic()
         ' The report is loaded automatically only when the data source type is 0; otherwise staff
         ' must press Query.
         If main_ParamList.m_intDataSourceType = 0 Then
