@@ -6,9 +6,6 @@ Public Class frmReportConsumeChainList
         ' 23.9999 hours is 23 h 59 min 59.64 s, so the range ends just before midnight. The picker
         ' shows 23:59, and the query's seconds format sends 23:59:59.
         DateTimePicker2.Value = DateTimePicker1.Value.AddHours(23.9999)
-        ' This runs before the Enabled settings below, so it sees ComboBox1's Enabled state from
-        ' the designer.
-        Call InitBasic()
         If main_ParamList.m_blnIsAllChain = True Then
             If main_ParamList.m_blnReportCanSelChain = True Then
                 ComboBox1.Enabled = True
@@ -18,6 +15,7 @@ Public Class frmReportConsumeChainList
         Else
             ComboBox1.Enabled = False
         End If
+        Call InitBasic()
         ' This must run after the Enabled settings above. When ComboBox1 is disabled, the operator
         ' list is limited to the current outlet.
         Call InitUserNameList()
