@@ -6,7 +6,6 @@ Public Class frmReportConsumeChainOrderA
         ' Adding 23.9999 hours gives 23:59:59.64 on the same day, so the default range covers the
         ' whole of today once the query formats it down to whole seconds.
         Me.DateTimePicker2.Value = Me.DateTimePicker1.Value.AddHours(23.9999)
-        Call InitBasic()
 
         ' The home-store box is usable only when both chain flags are set; otherwise it stays on
         ' the current store.
@@ -15,6 +14,7 @@ Public Class frmReportConsumeChainOrderA
         Else
             Me.ComboBox1.Enabled = False
         End If
+        Call InitBasic()
         '控制数据源来源途径标识标识 0:本地库 1:远程数据源
         If main_ParamList.m_intDataSourceType = 0 Then
             '如果是本地数据库，不管操作人是谁，都只能显示本地数据源分店的相关数据
