@@ -7,8 +7,6 @@ Public Class frmReportConsumeType
         ' only minutes, but the query text uses seconds, so the range ends at 23:59:59.
         DateTimePicker2.Value = DateTimePicker1.Value.AddHours(23.9999)
 
-        Call InitBasic()
-
         If main_ParamList.m_blnIsAllChain = True Then
             If main_ParamList.m_blnReportCanSelChain = True Then
                 ComboBox1.Enabled = True
@@ -18,6 +16,7 @@ Public Class frmReportConsumeType
         Else
             ComboBox1.Enabled = False
         End If
+        Call InitBasic()
 
         '非联网
         If main_ParamList.m_intDataSourceType = 0 Then
