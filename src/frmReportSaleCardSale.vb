@@ -6,7 +6,6 @@ Public Class frmReportSaleCardSale
         ' 23.9999 hours is 23 h 59 min 59.64 s, so the range runs from midnight to 23:59:59 of
         ' today once the query formats it to whole seconds.
         DateTimePicker2.Value = DateTimePicker1.Value.AddHours(23.9999)
-        Call InitBasic()
         If main_ParamList.m_blnReportCanSelArea = True Then
             ComboBox1.Enabled = True
         Else
@@ -17,6 +16,7 @@ Public Class frmReportSaleCardSale
         Else
             ComboBox2.Enabled = False
         End If
+        Call InitBasic()
         '肯定是单机版
         If main_ParamList.m_intDataSourceType = 0 Then
             Call RefreshReport()
