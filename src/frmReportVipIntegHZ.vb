@@ -22,8 +22,6 @@ ErrorHandler:
         ' seconds, ends at 23:59:59 of the same day.
         DateTimePicker2.Value = DateTimePicker1.Value.AddHours(23.9999)
 
-        Call InitBasic()
-
         ' Branch choice is allowed only when the user sees all branches and reports may switch
         ' branch.
         If main_ParamList.m_blnIsAllChain = True Then
@@ -35,6 +33,7 @@ ErrorHandler:
         Else
             ComboBox1.Enabled = False
         End If
+        Call InitBasic()
 
         ' The report loads on open only for data source type 0. For other types the user must
         ' press Query.
