@@ -375,6 +375,11 @@ Public Class Rep9Tests
                    frm.TextBox1.Text = "P9S01"
                    frm.Button1.PerformClick()
                    Assert.Equal({"", "消费会员总数:|0", "消费总额:|0", ""}, Lines(frm.ListView1))
+                   ' All kiosks and places: four spending entries by three members.
+                   frm.TextBox1.Text = ""
+                   frm.ComboBox3.Text = "<所有>"
+                   frm.Button1.PerformClick()
+                   Assert.Contains("消费会员总数:|3", Lines(frm.ListView1))
                End Sub)
     End Sub
 
