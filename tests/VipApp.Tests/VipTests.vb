@@ -304,6 +304,7 @@ Public Class VipTests
                    StartVip()
                    Dim invoices As List(Of String()) = Nothing
                    Dim detailsNo As String = ""
+                   Dim waiting As Boolean = True
                    Ui.OnShown(Of frmVipDubt)(Sub(f)
                                                  ReadCard(f, "V501")
                                                  Ui.OnShown(Of frmVIPInvoiceList)(Sub(l)
@@ -320,6 +321,9 @@ Public Class VipTests
                                                  f.Button5.PerformClick()
                                                  Ui.OnShown(Of frmReportConsumeDubtVIP)(Sub(d)
                                                                                             detailsNo = d.TextBox1.Text
+                                                                                            d.TextBox1.Text = ""
+                                                                                            d.Button1.PerformClick()
+                                                                                            waiting = d.UcWaiterFor1.Visible
                                                                                             d.Close()
                                                                                         End Sub)
                                                  f.Button6.PerformClick()
@@ -331,6 +335,7 @@ Public Class VipTests
                    Assert.Equal("合计:", invoices(1)(0))
                    Assert.Equal("88.5", invoices(1)(6))
                    Assert.Equal("V501", detailsNo)
+                   Assert.False(waiting, "the wait notice stays over the empty list")
                End Sub)
     End Sub
 End Class
