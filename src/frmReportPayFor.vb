@@ -29,10 +29,6 @@ GSCreateErr:
         DateTimePicker1.Value = Today
         DateTimePicker2.Value = DateTimePicker1.Value.AddHours(23.9999)
 
-        ' InitBasic reads ComboBox1.Enabled to decide whether to load the other branches, and it
-        ' runs before the Enabled state below is set.
-        Call InitBasic()
-
         If (main_ParamList.m_blnIsAllChain = True) Then
             If (main_ParamList.m_blnReportCanSelChain = True) Then
                 ComboBox1.Enabled = True
@@ -42,6 +38,7 @@ GSCreateErr:
         Else
             ComboBox1.Enabled = False
         End If
+        Call InitBasic()
         TextBox1.Text = ""
         ' Only data source type 0 fills the report on opening. With any other type it stays empty
         ' until the query button is pressed.
