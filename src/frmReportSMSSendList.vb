@@ -10,11 +10,6 @@ Public Class frmReportSMSSendList
         ' it to whole seconds as 23:59:59.
         DateTimePicker2.Value = DateTimePicker1.Value.AddHours(23.9999)
 
-        ' InitBasic reads ComboBox1.Enabled to decide whether to load the other branches. At this
-        ' call it still holds its designer value, so moving the Enabled settings above this call
-        ' changes which branches are listed.
-        Call InitBasic()
-
         ' Other branches can be picked only when both chain flags are set. Otherwise the list
         ' stays fixed on the current branch.
         If main_ParamList.m_blnIsAllChain = True Then
@@ -26,6 +21,7 @@ Public Class frmReportSMSSendList
         Else
             ComboBox1.Enabled = False
         End If
+        Call InitBasic()
 
         TextBox1.Text = ""
 
