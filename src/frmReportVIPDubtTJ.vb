@@ -9,10 +9,6 @@ Public Class frmReportVIPDubtTJ
         ' 23.9999 hours is 23 h 59 min 59.64 s, so the end of the range is the last second of
         ' today. The picker shows 23:59, and the query string keeps 23:59:59.
         DateTimePicker2.Value = DateTimePicker1.Value.AddHours(23.9999)
-        ' InitBasic runs before the Enabled rules below, so ComboBox1 still has its designer
-        ' default when InitBasic tests it. Moving this call changes whether other branches are
-        ' loaded.
-        Call InitBasic()
 
         If main_ParamList.m_blnIsAllChain = True Then
             If main_ParamList.m_blnReportCanSelChain = True Then
@@ -23,6 +19,7 @@ Public Class frmReportVIPDubtTJ
         Else
             ComboBox1.Enabled = False
         End If
+        Call InitBasic()
 
         ' The report loads on open only when m_intDataSourceType is 0. Otherwise it waits for the
         ' query button.
