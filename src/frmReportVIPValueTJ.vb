@@ -15,10 +15,7 @@ Public Class frmReportVIPValueTJ
         ' 23.9999 hours is 23h 59m 59.64s, so the range ends at 23:59:59 once formatted to seconds
         ' and still covers the whole day.
         DateTimePicker2.Value = DateTimePicker1.Value.AddHours(23.9999)
-        InitBasic()
 
-        ' InitBasic has already run by this point, so its branch query saw the Enabled value from
-        ' the designer, which defaults to True, not the value chosen here.
         If main_ParamList.m_blnIsAllChain = True Then
             If main_ParamList.m_blnReportCanSelChain = True Then
                 ComboBox1.Enabled = True
@@ -28,6 +25,7 @@ Public Class frmReportVIPValueTJ
         Else
             ComboBox1.Enabled = False
         End If
+        InitBasic()
 
         If main_ParamList.m_intDataSourceType = 0 Then
             RefreshReport()
