@@ -11,7 +11,6 @@ Public Class frmReportSaleCardList
         ' 23.9999 hours is 23 h 59.994 min, so the end picker lands on the same day. It shows
         ' 23:59, and the query sends it with seconds as 23:59:59.
         DateTimePicker2.Value = DateTimePicker1.Value.AddHours(23.9999)
-        Call InitBasic()
         If main_ParamList.m_blnReportCanSelArea = True Then
             ComboBox1.Enabled = True
         Else
@@ -22,6 +21,7 @@ Public Class frmReportSaleCardList
         Else
             ComboBox2.Enabled = False
         End If
+        Call InitBasic()
         ' The report loads at once only for data source type 0. Otherwise it waits for the query
         ' button.
         If main_ParamList.m_intDataSourceType = 0 Then
@@ -63,12 +63,13 @@ Public Class frmReportSaleCardList
         strTemp = Trim(main_ParamList.m_strSelChainNo) & "|" & Trim(main_ParamList.m_strSelChainName)
         ComboBox2.Items.Add(strTemp)
 
-        ' This checks Enabled as it stands when InitBasic runs. When both are off, only the
-        ' current branch is offered and no lookup is made.
+        ' When both are off, only the current branch and its salespeople are offered and no
+        ' branch or area lookup is made.
         If ComboBox1.Enabled = False And ComboBox2.Enabled = False Then
             ComboBox1.Text = "<所有>"
             strTemp = Trim(main_ParamList.m_strSelChainNo) & "|" & Trim(main_ParamList.m_strSelChainName)
             ComboBox2.Text = strTemp
+            Call InitSalerList()
             UcWaiterFor1.CloseWaitFor()
             Exit Sub
         End If
