@@ -335,7 +335,7 @@ GSCreateErr:
         If Trim(TextBox1.Text) <> "" Then
             ' Val reads leading digits only: "123ab" gives 123 and "ab" gives 0, which is then
             ' compared with List_No. A number too large for Long makes CLng fail, and the error
-            ' handler leaves the list empty.
+            ' handler leaves the list empty and shows the error.
             mlngTempVal = CLng(Val(TextBox1.Text))
             ' The term matches the sub-account number, the member number, any part of the member
             ' name, or the list number.
@@ -618,6 +618,7 @@ GSCreateErr:
         Exit Sub
 GSCreateErr:
         Call UcWaiterFor1.CloseWaitFor()
+        MsgBox(Err.Description, MsgBoxStyle.Exclamation)
         Err.Clear()
     End Sub
 
@@ -874,6 +875,7 @@ GSCreateErr:
         Exit Sub
 GSCreateErr:
         Call UcWaiterFor1.CloseWaitFor()
+        MsgBox(Err.Description, MsgBoxStyle.Exclamation)
         Err.Clear()
     End Sub
 
