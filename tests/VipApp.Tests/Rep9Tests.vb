@@ -119,6 +119,9 @@ Public Class Rep9Tests
                                                      p.Button1.PerformClick()
                                                  End Sub)
                    DoubleClick(frm.ListView1, 2)
+                   ' A top-up found by its list number counts in the totals per payment too.
+                   frm.TextBox1.Text = DataHost.Scalar("select List_No from VIP_Consume_List where Sub_No = 'P9S02' and PayFor_Val = 300")
+                   Assert.Equal({"合计:|||||300|0", "", "|P9支票|300", "|付款合计:|300", "|赠送合计:|0"}, Report(frm, P01).Skip(1))
                    frm.TextBox1.Text = "P9无此人"
                    frm.Button1.PerformClick()
                    Assert.Empty(frm.ListView1.Items)
