@@ -7,9 +7,6 @@ Public Class frmReportSitedCommisHZ
         ' 23.9999 hours is 23:59:59.64, so the range covers the whole day; the query sends it as
         ' 23:59:59.
         DateTimePicker2.Value = DateTimePicker1.Value.AddHours(23.9999)
-        ' InitBasic runs before ComboBox1.Enabled is set below, so it sees the Enabled state the
-        ' control has at that moment.
-        InitBasic()
         If main_ParamList.m_blnIsAllChain Then
             If main_ParamList.m_blnReportCanSelChain Then
                 ComboBox1.Enabled = True
@@ -19,6 +16,7 @@ Public Class frmReportSitedCommisHZ
         Else
             ComboBox1.Enabled = False
         End If
+        InitBasic()
         ' The report loads on open only when the data source type is 0; otherwise the user must
         ' press the query button.
         If main_ParamList.m_intDataSourceType = 0 Then
