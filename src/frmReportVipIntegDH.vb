@@ -6,7 +6,6 @@ Public Class frmReportVipIntegDH
         ' 0.9999 h is 3599.64 s, so the end is 23:59:59.64 of the same day. The query sends it to
         ' the second (23:59:59), which covers the whole day.
         DateTimePicker2.Value = DateTimePicker1.Value.AddHours(23.9999)
-        Call InitBasic()
 
         ' Choosing another chain is allowed only when both parameter flags are set.
         If main_ParamList.m_blnIsAllChain Then
@@ -18,6 +17,7 @@ Public Class frmReportVipIntegDH
         Else
             ComboBox1.Enabled = False
         End If
+        Call InitBasic()
 
         ' The report loads on open only when m_intDataSourceType is 0. Otherwise the list stays
         ' empty until the user queries.
