@@ -12,8 +12,6 @@ Public Class frmReportVipIntegList
         ' query, which formats only whole seconds.
         DateTimePicker2.Value = DateTimePicker1.Value.AddHours(23.9999)
 
-        Call InitBasic()
-
         ' The store box can be changed only when both flags are set.
         If main_ParamList.m_blnIsAllChain Then
             If main_ParamList.m_blnReportCanSelChain Then
@@ -24,6 +22,7 @@ Public Class frmReportVipIntegList
         Else
             ComboBox1.Enabled = False
         End If
+        Call InitBasic()
 
         ' With any other data source type, the report waits for the query button.
         If main_ParamList.m_intDataSourceType = 0 Then
