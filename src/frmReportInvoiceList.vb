@@ -6,7 +6,6 @@ Public Class frmReportInvoiceList
         ' 23.9999 hours is 23:59:59.64, so the end stays on the same day. The "HH:mm:ss" format
         ' drops the fraction, giving 23:59:59 for the inclusive <= query.
         DateTimePicker2.Value = DateTimePicker1.Value.AddHours(23.9999)
-        InitBasic()
 
         If main_ParamList.m_blnIsAllChain = True Then
             If main_ParamList.m_blnReportCanSelChain = True Then
@@ -17,6 +16,7 @@ Public Class frmReportInvoiceList
         Else
             ComboBox1.Enabled = False
         End If
+        InitBasic()
         TextBox1.Text = ""
         ' Only data source type 0 loads the list on open; otherwise the list stays empty until
         ' Query is pressed.
@@ -53,8 +53,6 @@ Public Class frmReportInvoiceList
         ComboBox1.Items.Add(strItem)
         '获取下级分店
         sqlstr = ""
-        ' Load calls InitBasic before it sets ComboBox1.Enabled, so on that call this check sees
-        ' the control's default state.
         If ComboBox1.Enabled = True Then
             sqlstr = "Select 1 As IdTemp,'" & "分店名称" & "' As Basic_Type,Chain_Name As ItemText,Chain_No As ItemNo From Chain_Infor"
             ' The own chain was already added above, so it is left out here to avoid a duplicate
