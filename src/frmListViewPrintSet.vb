@@ -711,11 +711,14 @@ err_:
             ProgressBar1.Value = 1
             ProgressBar1.Visible = True
             For i = 1 To lvListViewObj.Items.Count
-                SHEET.Cells(intRowLine, 1) = lvListViewObj.Items(i - 1).Text
-                SHEET.Cells(intRowLine, 1).Font.Size = dblFontSize
-                ' Sheet column 1 always holds the item text, so subitems start at column 2 and
+                ' The item text is the first column, so it is left out like any hidden column;
                 ' only visible columns advance j.
-                j = 2
+                j = 1
+                If lvListViewObj.Columns(0).Width > 3 Then          '不显示为0的列
+                    SHEET.Cells(intRowLine, 1) = lvListViewObj.Items(i - 1).Text
+                    SHEET.Cells(intRowLine, 1).Font.Size = dblFontSize
+                    j = 2
+                End If
                 If intColCount > 1 Then
                     For intSubCol = 1 To intColCount - 1
                         If lvListViewObj.Columns(intSubCol).Width > 3 Then          '不显示为0的列
