@@ -440,6 +440,27 @@ Public Class Rep9Tests
     End Sub
 
     <Fact>
+    Public Sub PrintSetupLeavesAnUncheckedFirstColumnOutOfTheExcelExport()
+        Dim sheet As String() = Nothing
+        Ui.Run(Sub()
+                   Session.Start()
+                   Dim frm = Open(Of frmReportConsumeChain)("分店消费统计ToolStripMenuItem")
+                   Report(frm, P01)
+                   Dim started As DateTime = DateTime.Now.AddSeconds(-1)
+                   WithPrintSet(frm, Sub(p)
+                                         p.ListView1.Items(0).Checked = False       '消费地
+                                         p.ListView1.Items(1).Checked = False       '消费会员数
+                                         p.Button4.PerformClick()
+                                     End Sub)
+                   Dim tsv = New DirectoryInfo(Path.GetTempPath()).GetFiles("VipAppExcel_*.tsv").Where(Function(f) f.LastWriteTime >= started).OrderBy(Function(f) f.LastWriteTime).Last()
+                   sheet = File.ReadAllLines(tsv.FullName).Skip(2).Select(Function(l) l.TrimEnd(ControlChars.Tab)).ToArray()
+               End Sub)
+        Assert.Equal({"消费总额" & vbTab & "卡消费额" & vbTab & "现金消费" & vbTab & "其他消费",
+                      "360" & vbTab & "300.00" & vbTab & "50.00" & vbTab & "10.00",
+                      "360" & vbTab & "300" & vbTab & "50" & vbTab & "10"}, sheet)
+    End Sub
+
+    <Fact>
     Public Sub PrintingGoesToThePrinterAndWithoutItTheDialogSaysSo()
         Const strKey As String = "frmReportConsumeChainListView1"
         Dim strSaved As String = mdlIniFile.ReadReportConfig(strKey)
