@@ -15,10 +15,6 @@ Public Class frmReportChainTJHZ
 
         Call InitBasicCity()
 
-        ' This runs before ComboBox2.Enabled is set from the parameters below, so here ComboBox2
-        ' still has its designer Enabled state.
-        Call InitBasic()
-
         If main_ParamList.m_blnReportCanSelClass Then
             ComboBox1.Enabled = True
         Else
@@ -30,6 +26,7 @@ Public Class frmReportChainTJHZ
         Else
             ComboBox2.Enabled = False
         End If
+        Call InitBasic()
 
         ' The report is only filled on open for data source type 0; otherwise staff must press
         ' Query.
