@@ -1,7 +1,7 @@
 Imports System.Reflection
 
 ''' <summary>
-''' The 集团查询 menu (issue 11): branch reports of the hotel PMS figures, the live room board
+''' The 集团查询 menu: branch reports of the hotel PMS figures, the live room board
 ''' and its bookings, the central booking list and the fund applications, on the branches G01/G02
 ''' of tests/data/group.sql.
 ''' </summary>

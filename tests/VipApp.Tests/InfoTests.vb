@@ -1,5 +1,5 @@
 ''' <summary>
-''' 信息维护 (issue 8) and 会员管理 > 6.短信发送管理 / 7.电子券管理 (issue 7, items 3 and 4), each job
+''' 信息维护 and 会员管理 > 6.短信发送管理 / 7.电子券管理, each job
 ''' from its menu item behind the licence check. Data: tests/data/info.sql (branches I01 and I02,
 ''' member types 信息金卡 and 信息删卡, members 信息张三/李四/王五 of branch 001, the template
 ''' 信息生日祝福, room types 信息大床房/信息双床房, item type 信息小吃 with item 9101, the e-voucher

@@ -1,4 +1,4 @@
-''' <summary>The login dialog, the licence check and the rights that follow the login (issue 3).</summary>
+''' <summary>The login dialog, the licence check and the rights that follow the login.</summary>
 Public Class LoginTests
 
     <Fact>

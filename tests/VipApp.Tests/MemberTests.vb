@@ -1,5 +1,5 @@
 ''' <summary>
-''' 会员管理 > 1.会员信息管理 (toolbar 会员管理) and 5.会员生日查询 (issue 7, items 1 and 2), each job
+''' 会员管理 > 1.会员信息管理 (toolbar 会员管理) and 5.会员生日查询, each job
 ''' from its menu item behind the licence check. Data: tests/data/member.sql (branches M01 and M02,
 ''' member types M金卡/M银卡/M铜卡, salesmen M营销甲/乙, accounts MA001-MA005 and MA009 with cards MS001-MS009).
 ''' </summary>

@@ -1,7 +1,7 @@
 Imports System.Reflection
 
 ''' <summary>
-''' The business system (营业系统, issue 12): bill desk and checkout, cashier report, settled
+''' The business system (营业系统): bill desk and checkout, cashier report, settled
 ''' bills, item sales, outlets, customers and their service records. Data: tests/data/pos.sql.
 ''' </summary>
 Public Class PosTests

@@ -3,7 +3,7 @@ Imports System.Reflection
 
 ''' <summary>
 ''' The 报表查询 menu's top-up and consumption reports, member account details and the shared
-''' print/export dialog frmListViewPrintSet (issue 9), on the branches P01/P02 and their members'
+''' print/export dialog frmListViewPrintSet, on the branches P01/P02 and their members'
 ''' top-ups and spending of 2033-06-15 (tests/data/rep9.sql).
 ''' </summary>
 Public Class Rep9Tests

@@ -1,5 +1,5 @@
 ''' <summary>
-''' The report menu (issues 4 and 10): each report opened from its menu item after the login, queried
+''' The report menu: each report opened from its menu item after the login, queried
 ''' on the branches R01/R02 of tests/data/rep.sql, its rows and totals row checked, and a filter that
 ''' matches nothing checked to give no rows.
 ''' </summary>

@@ -1,6 +1,6 @@
 Imports System.ServiceModel
 
-''' <summary>The program's start, as far as the licence allows, and what it does behind it (issues 2 and 5).</summary>
+''' <summary>The program's start, as far as the licence allows, and what it does behind it.</summary>
 Public Class StartTests
 
     <Fact>

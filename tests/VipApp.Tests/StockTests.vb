@@ -1,7 +1,7 @@
 Imports System.Reflection
 
 ''' <summary>
-''' 营业系统 (2), issue 13: sales staff, warehouses, purchase documents, stock on hand, stock ledger,
+''' 营业系统: sales staff, warehouses, purchase documents, stock on hand, stock ledger,
 ''' suppliers and their accounts. Data: tests/data/stock.sql (items ST101-ST103 of type ST饮料,
 ''' warehouse ST一号仓, handler ST张库管, supplier ST01 with an approved purchase of ST103).
 ''' </summary>

@@ -1,4 +1,4 @@
-''' <summary>系统 menu (issue 6): settings, users and groups, rights, re-login, about, the update check and the login's settings dialog.</summary>
+''' <summary>系统 menu: settings, users and groups, rights, re-login, about, the update check and the login's settings dialog.</summary>
 Public Class SysAdmTests
 
     ''' <summary>Answers the next frmLoad with a user of branch 001 and an empty password.</summary>
@@ -237,7 +237,7 @@ Public Class SysAdmTests
     End Sub
 End Class
 
-''' <summary>微信商城 menu (issue 14): the mall's items and what it sold.</summary>
+''' <summary>微信商城 menu: the mall's items and what it sold.</summary>
 Public Class WeChatMallTests
 
     <Fact>

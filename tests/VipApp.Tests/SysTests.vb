@@ -1,5 +1,5 @@
 ''' <summary>
-''' 系统 > 更改密码 and 操作日志, 信息维护 > 分店信息设置 and 销售区域设置 (issue 4, items 1-4).
+''' 系统 > 更改密码 and 操作日志, 信息维护 > 分店信息设置 and 销售区域设置.
 ''' Data: tests/data/sys.sql (users S81-S84, log rows of 2032-07-01/02, branches SY1/SY3/SY5,
 ''' areas SYA1/SYA3, the choices of the dialogs, cards of SY2 and SY5).
 ''' </summary>

@@ -1,6 +1,6 @@
 ''' <summary>
 ''' The program's T-SQL, sent as the program sends it through GetDateSet/RunCommSql, gives the
-''' results SQL Server gave (the data host translates it; issue 3). One test per construct group.
+''' results SQL Server gave (the data host translates it). One test per construct group.
 ''' </summary>
 Public Class TSqlTests
 

@@ -1,5 +1,5 @@
 ''' <summary>
-''' Member accounts and card business (issue 5): 登记会员账户 (frmVipMainEdit), 会员卡充值 and
+''' Member accounts and card business: 登记会员账户 (frmVipMainEdit), 会员卡充值 and
 ''' 会员卡务管理 (frmVipDubt with frmReadCard, frmInputCash, frmPayForPrint), and the rules they
 ''' rest on. Data: tests/data/vip.sql (members V501-V504 of branch 001).
 ''' </summary>

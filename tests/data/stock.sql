@@ -1,4 +1,4 @@
--- Stock area (issue 13): items kept in stock, a warehouse, a stock handler and a supplier of
+-- Stock area: items kept in stock, a warehouse, a stock handler and a supplier of
 -- branch 001, the branch the tests log in to. Numbers begin with ST so no other area's data meets them.
 -- ST101 has no purchase price yet: the first approved purchase records it.
 insert into Item_Type (Type_Name, Chain_No) values ('ST饮料', '001');

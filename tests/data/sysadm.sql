@@ -1,4 +1,4 @@
--- System administration (issue 6) and WeChat mall (issue 14) tests: a branch SA1 for a group's
+-- System administration and WeChat mall tests: a branch SA1 for a group's
 -- extra branches; in branch 001 a group that may only manage rights (user SA01) and one that may
 -- only see the member menu (user SA02), both with empty passwords; two SMS records to clear;
 -- WeChat mall sales of 2020-05-01 and one of the day after.

@@ -1,4 +1,4 @@
--- Member tests (issue 5): two member types of their own, one with a fixed-tier top-up scheme
+-- Member tests: two member types of their own, one with a fixed-tier top-up scheme
 -- (CaseType 2), and members of branch 001 with their first cards.
 insert into VIP_PayForCase (CaseName, CaseType, Remarks) values ('V5固定充值', 2, '会员测试');
 insert into VIP_PayForCaseItem (CListNo, Chain_No, ItemPayVal, ItemFreeVal, Send_IntegVal)
