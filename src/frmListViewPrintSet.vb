@@ -66,7 +66,7 @@ Public Class frmListViewPrintSet
         Dim InBox As Boolean
         Dim TitleFont As Font
         Dim SubTitleFont As Font
-        Dim GroupFong As Font
+        Dim GroupFont As Font
         Dim SaveFont As Font
         Dim PageFont As Font
         Dim sngColWidth As Single
@@ -94,7 +94,7 @@ Public Class frmListViewPrintSet
         SaveFont = m_objListView.Font
         TitleFont = New Font(SaveFont.Name, SaveFont.Size, FontStyle.Bold)
         SubTitleFont = New Font("Arial", 13, FontStyle.Bold)
-        GroupFong = New Font("Arial", 9, FontStyle.Bold)
+        GroupFont = New Font("Arial", 9, FontStyle.Bold)
         PrintPen = New Pen(Black)
         ' The dashed pen is used for every grid line, including the header.
         If Check4.Checked = True Then
@@ -144,9 +144,9 @@ Public Class frmListViewPrintSet
         e.Graphics.DrawString(m_strReportTitle, SubTitleFont, Brushes.Black, X, intTemp)
         Y1 = intTemp + 20
 
-        sngColWidth = GroupFong.GetHeight(e.Graphics)
+        sngColWidth = GroupFont.GetHeight(e.Graphics)
         intTemp = Y1 + sngColWidth
-        e.Graphics.DrawString(m_strReportSubTitle, GroupFong, Brushes.Black, X1, intTemp)
+        e.Graphics.DrawString(m_strReportSubTitle, GroupFont, Brushes.Black, X1, intTemp)
         Y1 = intTemp
         '打印列表表头信息
         sngColWidth = TitleFont.GetHeight(e.Graphics)
@@ -262,11 +262,11 @@ Public Class frmListViewPrintSet
             PageNum = 0
             LastY = 0
         End If
-        DisposePrintObjects(PageFont, TitleFont, SubTitleFont, GroupFong, PrintPen)
+        DisposePrintObjects(PageFont, TitleFont, SubTitleFont, GroupFont, PrintPen)
         Exit Sub
 err_:
         MsgBox(Err.Description, MsgBoxStyle.Exclamation, "错误")
-        DisposePrintObjects(PageFont, TitleFont, SubTitleFont, GroupFong, PrintPen)
+        DisposePrintObjects(PageFont, TitleFont, SubTitleFont, GroupFont, PrintPen)
         Err.Clear()
     End Sub
 
