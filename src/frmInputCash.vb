@@ -14,7 +14,7 @@ Public Class frmInputCash
     Public m_strVIPChainNo As String
     Private m_blnCanInputFuShu As Boolean
 
-    Private m_blnListNo As String
+    Private m_strListNo As String
     Private m_strPayCaseListNo As String
     Private m_strPayCaseName As String
     Private m_intPayCaseType As Integer
@@ -131,7 +131,7 @@ ErrHand:
 
     ''' <summary>
     ''' The order is save, print, SMS, close. Printing must follow the save because the save sets
-    ''' m_blnListNo, the receipt number. The SMS re-reads the amounts from the text boxes.
+    ''' m_strListNo, the receipt number. The SMS re-reads the amounts from the text boxes.
     ''' </summary>
     Private Sub Button1_Click(ByVal sender As Object, ByVal e As System.EventArgs) Handles Button1.Click
         If SavePayForItem() = True Then
@@ -155,7 +155,7 @@ ErrHand:
 
 
     ''' <summary>
-    ''' Prints the receipt. m_blnListNo is empty until a save has run. Button3 is disabled in
+    ''' Prints the receipt. m_strListNo is empty until a save has run. Button3 is disabled in
     ''' InitControl, so this runs only from the save paths.
     ''' </summary>
     Private Sub Button3_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles Button3.Click
@@ -172,7 +172,7 @@ ErrHand:
         frmPrint.m_strVIPSubNo = m_strVIPSubNo
         frmPrint.m_strVIPSubName = m_strVIPSubName
         frmPrint.m_strVIPChainNo = m_strVIPChainNo
-        frmPrint.m_strListNo = m_blnListNo
+        frmPrint.m_strListNo = m_strListNo
         frmPrint.ShowDialog()
         frmPrint.Dispose()
         frmPrint = Nothing
@@ -249,7 +249,7 @@ ErrHand:
         TextBox7.Text = Trim(main_ParamList.m_strSelChainNo)
         TextBox8.Text = Trim(main_ParamList.m_strSelChainName)
 
-        m_blnListNo = ""
+        m_strListNo = ""
         InitBasic()
 
         m_blnCanInputFuShu = True
@@ -404,7 +404,7 @@ ErrHand:
         blnExeR = RunCommSql(sqlstr, True, False)
 
         ' Fetched after the procedure so that the receipt gets the row just written.
-        m_blnListNo = GetNowMaxListNo(strChainNo, m_strVIPNo, m_strVIPSubNo, Trim(main_ParamList.m_strUserName))
+        m_strListNo = GetNowMaxListNo(strChainNo, m_strVIPNo, m_strVIPSubNo, Trim(main_ParamList.m_strUserName))
 
         Dim blnUploadFlag As Boolean
         blnUploadFlag = False

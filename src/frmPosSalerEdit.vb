@@ -148,11 +148,11 @@ errProc:
             Exit Function
         End If
 
-        Dim lngReturnPer As Double
+        Dim dblReturnPer As Double
         ' Val yields 0 for empty or non-numeric text. It reads only the leading number, so "12.5%"
         ' gives 12.5. TextBox5 is hidden but is filled from ReturnPer when editing, so an existing
         ' rate is written back unchanged.
-        lngReturnPer = Val(TextBox5.Text)
+        dblReturnPer = Val(TextBox5.Text)
         Dim strRemark As String
         strRemark = Trim(TextBox7.Text)
         strRemark = Replace(strRemark, "'", "")
@@ -179,7 +179,7 @@ errProc:
             ' the column list.
             sqlstr = "Insert Into Pos_Saler(Chain_No,Pos_No,Saler_Name,Tel_No,ReturnPer,Address,Remarks,NewUser,NewTime)"
             sqlstr = sqlstr & " Values('" & SqlText(Trim(TextBox1.Tag)) & "','" & SqlText(Trim(TextBox2.Tag)) & "','" & SqlText(Trim(TextBox3.Text)) & "','"
-            sqlstr = sqlstr & SqlText(Trim(TextBox4.Text)) & "','" & Trim(lngReturnPer.ToString)
+            sqlstr = sqlstr & SqlText(Trim(TextBox4.Text)) & "','" & Trim(dblReturnPer.ToString)
             sqlstr = sqlstr & "','" & SqlText(Trim(TextBox6.Text)) & "','" & SqlText(Trim(TextBox7.Text)) & "'"
             sqlstr = sqlstr & ",'" & SqlText(Trim(TextBoxNew.Text)) & "',GetDate())"
             Dim strAddSql As String
@@ -218,7 +218,7 @@ errProc:
             End If
 
             sqlstr = "Update Pos_Saler Set Saler_Name='" & SqlText(Trim(TextBox3.Text)) & "'"
-            sqlstr = sqlstr & ",Tel_No='" & SqlText(Trim(TextBox4.Text)) & "',ReturnPer=" & Trim(lngReturnPer.ToString)
+            sqlstr = sqlstr & ",Tel_No='" & SqlText(Trim(TextBox4.Text)) & "',ReturnPer=" & Trim(dblReturnPer.ToString)
             ' Remarks here use strRemark, which has its single quotes removed rather than doubled,
             ' so "it's" is saved as "its". The Insert keeps them escaped.
             sqlstr = sqlstr & ",Address='" & SqlText(Trim(TextBox6.Text)) & "',Remarks='" & strRemark & "'"

@@ -160,7 +160,7 @@ L0:
         Dim Sub_TotalSumScore As Double
 
         Dim Items As System.Windows.Forms.ListViewItem
-        Dim strTemp As Double
+        Dim dblTemp As Double
         Dim lngPos As Long
         Dim strDate As String
         Dim strChain As String
@@ -345,8 +345,8 @@ L0:
 
                         ' Balance is top-up plus bonus minus spending, rounded to 2 places. For
                         ' example, 500 + 50 - 120.35 = 429.65.
-                        strTemp = Math.Round((r_Arr(0) + r_Arr(1) - r_Arr(2)), 2)
-                        Items.SubItems.Add(strTemp.ToString)
+                        dblTemp = Math.Round((r_Arr(0) + r_Arr(1) - r_Arr(2)), 2)
+                        Items.SubItems.Add(dblTemp.ToString)
 
                         ListView1.Items.Add(Items)
                     Next
@@ -366,8 +366,8 @@ L0:
 
                     ' The total balance is computed from the column totals, not by summing the
                     ' rounded per-row balances.
-                    strTemp = Math.Round((Sub_TotalSumPayFor + Sub_TotalSumPayFree - Sub_TotalSumScore), 2)
-                    Items.SubItems.Add(strTemp.ToString)
+                    dblTemp = Math.Round((Sub_TotalSumPayFor + Sub_TotalSumPayFree - Sub_TotalSumScore), 2)
+                    Items.SubItems.Add(dblTemp.ToString)
 
                     Items.ForeColor = Drawing.Color.Red
 

@@ -342,7 +342,7 @@ L0:
     Private Sub RefreshChainState()
         On Error GoTo L0
         Dim strTemp As String
-        Dim intWeb_State As Integer, strWeb_Date As Date, strWebCheck_Date As Date
+        Dim intWeb_State As Integer, dtmWeb_Date As Date, dtmWebCheck_Date As Date
         Dim dtmHotelDate As Date, dtmServerTime As Date
         strTemp = Trim(ComboBox1.Text)
         If strTemp <> "<所有>" Then
@@ -371,11 +371,11 @@ L0:
                         intWeb_State = 0
                     End If
                     If (IsDBNull(mds.Tables(0).Rows(0).Item("Web_Date")) = False) Then
-                        strWeb_Date = mds.Tables(0).Rows(0).Item("Web_Date")
+                        dtmWeb_Date = mds.Tables(0).Rows(0).Item("Web_Date")
                     Else
                         ' A null sync time falls back to 2001-01-01. Any current server time is
                         ' later than that, so the state shows as stopped.
-                        strWeb_Date = "2001-01-01"
+                        dtmWeb_Date = "2001-01-01"
                     End If
                     If (IsDBNull(mds.Tables(0).Rows(0).Item("HotelDate")) = False) Then
                         dtmHotelDate = mds.Tables(0).Rows(0).Item("HotelDate")
@@ -391,7 +391,7 @@ L0:
                     ' example, server 10:00 gives 09:55; a Web_Date of 09:54 is earlier, so the
                     ' state is set to 0.
                     dtmServerTime = dtmServerTime.AddMinutes(-5)
-                    If dtmServerTime > strWeb_Date Then
+                    If dtmServerTime > dtmWeb_Date Then
                         intWeb_State = 0
                     End If
                     Select Case intWeb_State
@@ -404,7 +404,7 @@ L0:
                         Case Else
                             LabelW1.Text = "停止"
                     End Select
-                    LabelW2.Text = Format(strWeb_Date, "yyyy-MM-dd HH:mm:ss")
+                    LabelW2.Text = Format(dtmWeb_Date, "yyyy-MM-dd HH:mm:ss")
                     LabelW3.Text = Format(dtmHotelDate, "yyyy-MM-dd")
                 End If
             End If
