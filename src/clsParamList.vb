@@ -314,9 +314,7 @@ halaErrtt:
     ''' </summary>
     Public Function StringToLong(ByVal p_strVal As String) As Long
         On Error GoTo halaErrDT
-        Dim lngTemp As Long = 0
-        lngTemp = Convert.ToInt32(p_strVal)
-        Return lngTemp
+        Return Convert.ToInt32(p_strVal)
 halaErrDT:
         Err.Clear()
     End Function
@@ -326,9 +324,7 @@ halaErrDT:
     ''' </summary>
     Public Function StringToDouble(ByVal p_strVal As String) As Double
         On Error GoTo halaErrDT
-        Dim lngTemp As Double = 0
-        lngTemp = Convert.ToDouble(p_strVal)
-        Return lngTemp
+        Return Convert.ToDouble(p_strVal)
 halaErrDT:
         Err.Clear()
     End Function

@@ -47,7 +47,7 @@ Public Class frmBookSelRoom
 
         ' The current branch is listed first as "No|Name", and the query excludes it so it appears
         ' only once. Every reader takes the text before the first "|" as the branch number.
-        L_strBasicInfor = CStr(Trim(main_ParamList.m_strSelChainNo) & "|" & Trim(main_ParamList.m_strSelChainName))
+        L_strBasicInfor = Trim(main_ParamList.m_strSelChainNo) & "|" & Trim(main_ParamList.m_strSelChainName)
         ComboBox1.Items.Add(L_strBasicInfor)
 
         sqlstr = "Select 1 As IdTemp,'分店名称' As Basic_Type,Chain_Name As ItemText,Chain_No As ItemNo From Chain_Infor"
@@ -77,7 +77,7 @@ Public Class frmBookSelRoom
             mds.Clear()
         End If
 
-        L_strBasicInfor = CStr(Trim(main_ParamList.m_strSelChainNo) & "|" & Trim(main_ParamList.m_strSelChainName))
+        L_strBasicInfor = Trim(main_ParamList.m_strSelChainNo) & "|" & Trim(main_ParamList.m_strSelChainName)
         ' Selecting the item raises SelectedIndexChanged, but the guard is still True, so room
         ' types are loaded explicitly below instead.
         ComboBox1.Text = L_strBasicInfor

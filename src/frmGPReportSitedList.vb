@@ -150,7 +150,7 @@ L0:
             End If
         End If
         '使用日期来判断
-        strShowText = Trim(CDate(DateTimePicker1.Value).Year.ToString("0000")) & "-" & Trim(CDate(DateTimePicker1.Value).Month.ToString("00")) & "-" & Trim(CDate(DateTimePicker1.Value).Day.ToString("00"))
+        strShowText = Trim(DateTimePicker1.Value.Year.ToString("0000")) & "-" & Trim(DateTimePicker1.Value.Month.ToString("00")) & "-" & Trim(DateTimePicker1.Value.Day.ToString("00"))
 
         sqlstr = "Select * From QUAVOTIX_HotelDaySitedReport Where HotelDate='" & strShowText & "' And Room_No<>'已退房'"
         sqlstr = sqlstr & " And Room_No<>'临时帐'"
