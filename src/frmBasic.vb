@@ -175,7 +175,7 @@ Err_RefreshItemList:
     End Sub
 
     Private Sub ListView2_KeyDown(ByVal sender As Object, ByVal e As System.Windows.Forms.KeyEventArgs) Handles ListView2.KeyDown
-        If e.KeyValue = 13 Then
+        If e.KeyValue = Keys.Enter Then
             Call Button2_Click(sender, e)
         End If
     End Sub

@@ -309,15 +309,15 @@ L0:
         strEndTime = DateTimePicker5.Value.ToString("yyyy-MM-dd")
         ' Chain, room and member must each be chosen; the first one missing stops the save.
         If strChainNo.Length < 1 Then
-            MsgBox("请选择入住的分店信息！", 48, "提示")
+            MsgBox("请选择入住的分店信息！", MsgBoxStyle.Exclamation, "提示")
             Exit Sub
         End If
         If strRoomNo.Length < 1 Then
-            MsgBox("请选择入住的房间信息！", 48, "提示")
+            MsgBox("请选择入住的房间信息！", MsgBoxStyle.Exclamation, "提示")
             Exit Sub
         End If
         If strSubNo.Length < 1 Then
-            MsgBox("请选择会员信息！", 48, "提示")
+            MsgBox("请选择会员信息！", MsgBoxStyle.Exclamation, "提示")
             Exit Sub
         End If
         blnExitsBill = False
@@ -343,7 +343,7 @@ L0:
             mds.Clear()
         End If
         If blnExitsBill = True Then
-            MsgBox("该房间在指定日期内有重复的预订单据，不能提交预订！", 48, "提示")
+            MsgBox("该房间在指定日期内有重复的预订单据，不能提交预订！", MsgBoxStyle.Exclamation, "提示")
             Exit Sub
         End If
         ' Web_RoomCheckIn receives chain, member, room, start, end and remarks in that order, each
@@ -504,7 +504,7 @@ L0:
 
     Private Sub Button3_Click(ByVal eventSender As System.Object, ByVal eventArgs As System.EventArgs) Handles Button3.Click
         ' 4 + 32 is a Yes/No box with a question icon; only Yes proceeds.
-        If (MsgBox("确实要取消该预订单吗？", 4 + 32, "提示——取消预订") = MsgBoxResult.Yes) Then
+        If (MsgBox("确实要取消该预订单吗？", MsgBoxStyle.YesNo + MsgBoxStyle.Question, "提示——取消预订") = MsgBoxResult.Yes) Then
             sqlstr = "EXECUTE Web_WCommandDoWith " & Trim(m_strListNo) & ",1,0"
             If RunCommSql(sqlstr, True, False) Then
                 ' Disabled after success so the cancel command is not sent again.

@@ -500,7 +500,7 @@ ERR_PROC:
 
     Private Sub ListView1_KeyDown(ByVal sender As Object, ByVal e As KeyEventArgs) Handles ListView1.KeyDown
         ' Enter (key value 13) opens the selected item for editing, the same as a double-click.
-        If e.KeyValue = 13 Then
+        If e.KeyValue = Keys.Enter Then
             Call Button2_Click(sender, e)
         End If
     End Sub

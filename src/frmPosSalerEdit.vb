@@ -250,26 +250,26 @@ errProc:
     End Sub
 
     Private Sub TextBox3_KeyDown(ByVal sender As System.Object, ByVal e As System.Windows.Forms.KeyEventArgs) Handles TextBox3.KeyDown
-        If e.KeyValue = 13 Then
+        If e.KeyValue = Keys.Enter Then
             TextBox5.Focus()
         End If
     End Sub
 
     Private Sub TextBox5_KeyDown(ByVal sender As System.Object, ByVal e As System.Windows.Forms.KeyEventArgs) Handles TextBox5.KeyDown
         ' Enter moves through name, rate, phone, address, then remarks.
-        If e.KeyValue = 13 Then
+        If e.KeyValue = Keys.Enter Then
             TextBox4.Focus()
         End If
     End Sub
 
     Private Sub TextBox4_KeyDown(ByVal sender As System.Object, ByVal e As System.Windows.Forms.KeyEventArgs) Handles TextBox4.KeyDown
-        If e.KeyValue = 13 Then
+        If e.KeyValue = Keys.Enter Then
             TextBox6.Focus()
         End If
     End Sub
 
     Private Sub TextBox6_KeyDown(ByVal sender As System.Object, ByVal e As System.Windows.Forms.KeyEventArgs) Handles TextBox6.KeyDown
-        If e.KeyValue = 13 Then
+        If e.KeyValue = Keys.Enter Then
             TextBox7.Focus()
         End If
     End Sub

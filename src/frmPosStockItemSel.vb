@@ -53,10 +53,10 @@ Public Class frmPosStockItemSel
     End Sub
 
     Private Sub TextBox4_KeyDown(ByVal sender As System.Object, ByVal e As System.Windows.Forms.KeyEventArgs) Handles TextBox4.KeyDown
-        If e.KeyValue = 13 Then TextBox5.Focus()
+        If e.KeyValue = Keys.Enter Then TextBox5.Focus()
     End Sub
 
     Private Sub TextBox5_KeyDown(ByVal sender As System.Object, ByVal e As System.Windows.Forms.KeyEventArgs) Handles TextBox5.KeyDown
-        If e.KeyValue = 13 Then Button1_Click(sender, e)
+        If e.KeyValue = Keys.Enter Then Button1_Click(sender, e)
     End Sub
 End Class

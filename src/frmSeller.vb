@@ -307,7 +307,7 @@ Err_RefreshItemList:
 
     Private Sub ListView2_KeyDown(ByVal sender As Object, ByVal e As System.Windows.Forms.KeyEventArgs) Handles ListView2.KeyDown
         ' 13 is Enter, which opens the selected row for editing, like a double-click.
-        If e.KeyValue = 13 Then
+        If e.KeyValue = Keys.Enter Then
             Call Button2_Click(sender, e)
         End If
     End Sub
