@@ -491,10 +491,10 @@ PathErr:
             MsgBox("请输入有效的数字!", MsgBoxStyle.Exclamation, "提示")
             Exit Sub
         End If
-        main_ParamList.m_PFintBillPrintTop = Convert.ToInt32(TextBox1.Text)
-        main_ParamList.m_PFintBillPrintLeft = Convert.ToInt32(TextBox2.Text)
-        main_ParamList.m_PFintBillPrintPages = Convert.ToInt32(TextBox3.Text)
-        main_ParamList.m_PFintBillPrintBC = Convert.ToInt32(TextBox4.Text)
+        main_ParamList.m_PFintBillPrintTop = p_intTop
+        main_ParamList.m_PFintBillPrintLeft = p_intLeft
+        main_ParamList.m_PFintBillPrintPages = p_intPages
+        main_ParamList.m_PFintBillPrintBC = p_intBC
         main_ParamList.WriteConfigPart()
 
         MsgBox("已成功保存为默认格式!", MsgBoxStyle.Information, "提示")
