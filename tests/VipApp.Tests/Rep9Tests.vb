@@ -65,6 +65,8 @@ Public Class Rep9Tests
 
     ''' <summary>The pages a print preview shows and the orientation of the document it previews.</summary>
     Private Shared Function Preview(ByVal d As PrintPreviewDialog) As String
+        ' The control makes its pages when it first paints, which may not have happened yet.
+        d.PrintPreviewControl.Refresh()
         Return Pages(d.PrintPreviewControl).Length & If(d.Document.DefaultPageSettings.Landscape, "页横向", "页纵向")
     End Function
 
